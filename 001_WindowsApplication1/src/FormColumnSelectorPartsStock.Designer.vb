@@ -1,0 +1,138 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FormColumnSelectorPartsStock
+    Inherits System.Windows.Forms.Form
+
+    'Das Formular überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Wird vom Windows Form-Designer benötigt.
+    Private components As System.ComponentModel.IContainer
+
+    'Hinweis: Die folgende Prozedur ist für den Windows Form-Designer erforderlich.
+    'Das Bearbeiten ist mit dem Windows Form-Designer möglich.  
+    'Das Bearbeiten mit dem Code-Editor ist nicht möglich.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormColumnSelectorPartsStock))
+        Me.dgvAllCols = New System.Windows.Forms.DataGridView()
+        Me.dgvSelectedCols = New System.Windows.Forms.DataGridView()
+        Me.cmdOK = New System.Windows.Forms.Button()
+        Me.cmdAdd = New System.Windows.Forms.Button()
+        Me.cmdRemove = New System.Windows.Forms.Button()
+        Me.Button2 = New System.Windows.Forms.Button()
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.BindingSource1 = New System.Windows.Forms.BindingSource(Me.components)
+        Me.BindingSource2 = New System.Windows.Forms.BindingSource(Me.components)
+        CType(Me.dgvAllCols, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvSelectedCols, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.BindingSource1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.BindingSource2, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'dgvAllCols
+        '
+        Me.dgvAllCols.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dgvAllCols.Location = New System.Drawing.Point(12, 12)
+        Me.dgvAllCols.Name = "dgvAllCols"
+        Me.dgvAllCols.Size = New System.Drawing.Size(180, 204)
+        Me.dgvAllCols.TabIndex = 0
+        '
+        'dgvSelectedCols
+        '
+        Me.dgvSelectedCols.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dgvSelectedCols.Location = New System.Drawing.Point(266, 12)
+        Me.dgvSelectedCols.MultiSelect = False
+        Me.dgvSelectedCols.Name = "dgvSelectedCols"
+        Me.dgvSelectedCols.Size = New System.Drawing.Size(180, 204)
+        Me.dgvSelectedCols.TabIndex = 1
+        '
+        'cmdOK
+        '
+        Me.cmdOK.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cmdOK.Location = New System.Drawing.Point(466, 188)
+        Me.cmdOK.Name = "cmdOK"
+        Me.cmdOK.Size = New System.Drawing.Size(65, 28)
+        Me.cmdOK.TabIndex = 4
+        Me.cmdOK.Text = "OK"
+        Me.cmdOK.UseVisualStyleBackColor = True
+        '
+        'cmdAdd
+        '
+        Me.cmdAdd.BackgroundImage = CType(resources.GetObject("cmdAdd.BackgroundImage"), System.Drawing.Image)
+        Me.cmdAdd.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Center
+        Me.cmdAdd.Location = New System.Drawing.Point(209, 67)
+        Me.cmdAdd.Name = "cmdAdd"
+        Me.cmdAdd.Size = New System.Drawing.Size(40, 44)
+        Me.cmdAdd.TabIndex = 8
+        Me.cmdAdd.UseVisualStyleBackColor = True
+        '
+        'cmdRemove
+        '
+        Me.cmdRemove.BackgroundImage = CType(resources.GetObject("cmdRemove.BackgroundImage"), System.Drawing.Image)
+        Me.cmdRemove.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Center
+        Me.cmdRemove.Location = New System.Drawing.Point(209, 117)
+        Me.cmdRemove.Name = "cmdRemove"
+        Me.cmdRemove.Size = New System.Drawing.Size(40, 44)
+        Me.cmdRemove.TabIndex = 7
+        Me.cmdRemove.UseVisualStyleBackColor = True
+        '
+        'Button2
+        '
+        Me.Button2.BackgroundImage = CType(resources.GetObject("Button2.BackgroundImage"), System.Drawing.Image)
+        Me.Button2.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Center
+        Me.Button2.Location = New System.Drawing.Point(466, 55)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(37, 37)
+        Me.Button2.TabIndex = 6
+        Me.Button2.UseVisualStyleBackColor = True
+        '
+        'Button1
+        '
+        Me.Button1.BackgroundImage = CType(resources.GetObject("Button1.BackgroundImage"), System.Drawing.Image)
+        Me.Button1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Center
+        Me.Button1.Location = New System.Drawing.Point(466, 12)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(37, 37)
+        Me.Button1.TabIndex = 5
+        Me.Button1.UseVisualStyleBackColor = True
+        '
+        'FormColumnSelectorPartsStock
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(543, 229)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.cmdAdd)
+        Me.Controls.Add(Me.cmdRemove)
+        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.cmdOK)
+        Me.Controls.Add(Me.dgvSelectedCols)
+        Me.Controls.Add(Me.dgvAllCols)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.Name = "FormColumnSelectorPartsStock"
+        Me.Text = "Column-Chooser [Partsstock]"
+        CType(Me.dgvAllCols, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvSelectedCols, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.BindingSource1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.BindingSource2, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents dgvAllCols As System.Windows.Forms.DataGridView
+    Friend WithEvents dgvSelectedCols As System.Windows.Forms.DataGridView
+    Friend WithEvents cmdOK As System.Windows.Forms.Button
+    Friend WithEvents BindingSource1 As System.Windows.Forms.BindingSource
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents BindingSource2 As System.Windows.Forms.BindingSource
+    Friend WithEvents cmdRemove As System.Windows.Forms.Button
+    Friend WithEvents cmdAdd As System.Windows.Forms.Button
+End Class

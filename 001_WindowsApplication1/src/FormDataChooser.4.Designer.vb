@@ -1,0 +1,57 @@
+Partial Class FormDataChooser
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripButton5 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents dcwTree As WindowControls.DockingWindow
+    Friend WithEvents trvMain As System.Windows.Forms.TreeView
+    Friend WithEvents cmsTree As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents SearchInToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents picPreview As System.Windows.Forms.PictureBox
+    Friend WithEvents TimerShowPicDetail As System.Windows.Forms.Timer
+    Friend WithEvents SaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TagEditorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton7 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton8 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblPaging As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents txtPagin As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents SearchToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem26 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents WindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ResetWindowLayoutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ColumnsChooserToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents lblFileCount As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripMenuItem27 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem28 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents dgvDetails As System.Windows.Forms.DataGridView
+    Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents sctTreeMain As System.Windows.Forms.SplitContainer
+    Friend WithEvents sctTreeDetails As System.Windows.Forms.SplitContainer
+    Friend WithEvents SearchOptionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RenameToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents dcwWebBrowser As WindowControls.DockingWindow
+    Friend WithEvents BindingNavigator1 As System.Windows.Forms.BindingNavigator
+    Friend WithEvents BindingNavigatorAddNewItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorCountItem As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents BindingNavigatorDeleteItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorMoveFirstItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorMovePreviousItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BindingNavigatorPositionItem As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents BindingNavigatorSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BindingNavigatorMoveNextItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorMoveLastItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BindingNavigatorSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents wbbMain As System.Windows.Forms.WebBrowser
+    Friend WithEvents FilenameToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MoveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtUrl As System.Windows.Forms.TextBox
+    Friend WithEvents pnlBrowserTop As System.Windows.Forms.Panel
+    Friend WithEvents OtherToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
