@@ -1,0 +1,114 @@
+Imports System.ComponentModel
+
+''' <summary>
+''' A pane with a header and a body panel (ContainerPanel). Where Moveable is set, the pane is
+''' moved by its header, and FormDockShow shows the buttons that dock it.
+''' </summary>
+<Designer(GetType(MyDesigner))> _
+Public Class DockingWindow
+
+    Private _ShowOrientation As Boolean = True
+    Private _MyActiveLayout As Boolean = True
+    Private _Moveable As Boolean = True
+    Private m_ptMouseDown As Point
+    Private m_frmDockShow As FormDockShow
+
+    <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)> _
+    Public ReadOnly Property ContainerPanel() As Panel
+        Get
+            Return pnlContainer
+        End Get
+    End Property
+
+    Public Property HeaderText() As String
+        Get
+            Return lblHeader.Text
+        End Get
+        Set(ByVal value As String)
+            lblHeader.Text = value
+        End Set
+    End Property
+
+    Public Property HeaderColor() As Color
+        Get
+            Return lblHeader.ForeColor
+        End Get
+        Set(ByVal value As Color)
+            lblHeader.ForeColor = value
+        End Set
+    End Property
+
+    Public Property BodyBackcolor() As Color
+        Get
+            Return pnlContainer.BackColor
+        End Get
+        Set(ByVal value As Color)
+            pnlContainer.BackColor = value
+        End Set
+    End Property
+
+    ''' <summary>Shows FormDockShow's dock buttons while the pane is moved.</summary>
+    Public Property ShowOrientation() As Boolean
+        Get
+            Return _ShowOrientation
+        End Get
+        Set(ByVal value As Boolean)
+            _ShowOrientation = value
+        End Set
+    End Property
+
+    ''' <summary>Marks the header of the pane that holds the focus.</summary>
+    Public Property MyActiveLayout() As Boolean
+        Get
+            Return _MyActiveLayout
+        End Get
+        Set(ByVal value As Boolean)
+            _MyActiveLayout = value
+        End Set
+    End Property
+
+    Public Property Moveable() As Boolean
+        Get
+            Return _Moveable
+        End Get
+        Set(ByVal value As Boolean)
+            _Moveable = value
+        End Set
+    End Property
+
+    Private Sub lblHeader_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblHeader.MouseDown
+        m_ptMouseDown = e.Location
+    End Sub
+
+    Private Sub lblHeader_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblHeader.MouseMove
+        If Not _Moveable OrElse e.Button <> Windows.Forms.MouseButtons.Left Then Exit Sub
+        Me.Dock = DockStyle.None
+        Me.Location = New Point(Me.Left + e.X - m_ptMouseDown.X, Me.Top + e.Y - m_ptMouseDown.Y)
+    End Sub
+
+    Private Sub lblHeader_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblHeader.MouseUp
+        If Not _Moveable OrElse Not _ShowOrientation OrElse Me.Dock <> DockStyle.None Then Exit Sub
+        If m_frmDockShow Is Nothing Then
+            m_frmDockShow = New FormDockShow
+            m_frmDockShow.MyDockingWindow(Me)
+        End If
+        ' The dock buttons stand over the middle of the pane's form.
+        Dim frm As Form = Me.FindForm
+        m_frmDockShow.StartPosition = FormStartPosition.Manual
+        m_frmDockShow.Location = New Point(frm.Left + (frm.Width - m_frmDockShow.Width) \ 2, frm.Top + (frm.Height - m_frmDockShow.Height) \ 2)
+        m_frmDockShow.Show(frm)
+    End Sub
+
+    Private Sub DockingWindow_DockChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DockChanged
+        If m_frmDockShow IsNot Nothing AndAlso Me.Dock <> DockStyle.None Then m_frmDockShow.Hide()
+    End Sub
+
+    Private Sub DockingWindow_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
+        If _MyActiveLayout Then lblHeader.BackColor = SystemColors.GradientActiveCaption
+    End Sub
+
+    Private Sub DockingWindow_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave
+        If _MyActiveLayout Then lblHeader.BackColor = Color.Transparent
+    End Sub
+
+End Class

@@ -1,0 +1,41 @@
+Imports System.Reflection
+Imports WindowControls
+
+Public Class DockingWindowTests
+
+    Private Shared Sub Raise(ctl As Control, name As String, e As EventArgs)
+        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {e})
+    End Sub
+
+    Private Shared Function MoveByHeader(moveable As Boolean) As DockingWindow
+        Dim frm As New Form With {.Size = New Size(600, 400)}
+        Dim dcw As New DockingWindow With {.HeaderText = "Library", .Dock = DockStyle.Left, .Moveable = moveable}
+        frm.Controls.Add(dcw)
+        frm.Show()
+        Dim header As Control = dcw.Controls("lblHeader")
+        Raise(header, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Raise(header, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 45, 35, 0))
+        Raise(header, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 45, 35, 0))
+        Return dcw
+    End Function
+
+    <Fact>
+    Public Sub MovedWindowDocksOnTheHoveredSide()
+        Dim dcw As DockingWindow = MoveByHeader(True)
+        Assert.Equal(DockStyle.None, dcw.Dock)
+        Dim dockShow As Form = Application.OpenForms.OfType(Of FormDockShow)().Single()
+        Assert.True(dockShow.Visible)
+        Raise(dockShow.Controls("cmdBottom"), "OnMouseEnter", EventArgs.Empty)
+        Assert.Equal(DockStyle.Bottom, dcw.Dock)
+        Assert.False(dockShow.Visible)
+        dcw.FindForm().Close()
+    End Sub
+
+    <Fact>
+    Public Sub FixedWindowStaysDocked()
+        Dim dcw As DockingWindow = MoveByHeader(False)
+        Assert.Equal(DockStyle.Left, dcw.Dock)
+        dcw.FindForm().Close()
+    End Sub
+
+End Class
