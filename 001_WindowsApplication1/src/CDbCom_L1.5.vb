@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports WindowsApplication1.CDbCom_L0
 Imports Microsoft.VisualBasic.FileIO
 
 Partial Class CDbCom_L1

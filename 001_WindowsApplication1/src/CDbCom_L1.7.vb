@@ -1,8 +1,6 @@
-Imports WindowsApplication1.Interop.Cadstar
 Imports System.Data.SqlClient
 Imports System.Windows.Forms
 Imports System.Threading
-Imports ADODB
 Partial Class CDbCom_L1
 
     ''' <summary>

@@ -7,6 +7,9 @@ Public Class CMP3Tag
     Dim _SongTitle As String
     Dim _Album As String
     Dim _Year As String
+    Dim _Comment As String
+    Dim _TrackNr As String
+    Dim _Genre As String
 
     ' Artist of the song
     Public ReadOnly Property Artist() As String
@@ -36,6 +39,33 @@ Public Class CMP3Tag
         End Get
     End Property
 
+    ' Comment on the song
+    Public ReadOnly Property Comment() As String
+        Get
+            Return _Comment
+        End Get
+    End Property
+
+    ' Number of the song on its album (ID3v1.1), "" where the tag has none
+    Public ReadOnly Property TrackNr() As String
+        Get
+            Return _TrackNr
+        End Get
+    End Property
+
+    ' Genre of the song, the name of the genre number the tag holds
+    Public ReadOnly Property Genre() As String
+        Get
+            Return _Genre
+        End Get
+    End Property
+
+    ' The genre numbers 0 to 79 of ID3v1
+    Private Shared ReadOnly Genres() As String = ("Blues|Classic Rock|Country|Dance|Disco|Funk|Grunge|Hip-Hop|Jazz|Metal|New Age|Oldies|Other|Pop|R&B|Rap|Reggae|Rock|Techno|Industrial|" & _
+        "Alternative|Ska|Death Metal|Pranks|Soundtrack|Euro-Techno|Ambient|Trip-Hop|Vocal|Jazz+Funk|Fusion|Trance|Classical|Instrumental|Acid|House|Game|Sound Clip|Gospel|Noise|" & _
+        "AlternRock|Bass|Soul|Punk|Space|Meditative|Instrumental Pop|Instrumental Rock|Ethnic|Gothic|Darkwave|Techno-Industrial|Electronic|Pop-Folk|Eurodance|Dream|Southern Rock|Comedy|Cult|Gangsta|" & _
+        "Top 40|Christian Rap|Pop/Funk|Jungle|Native American|Cabaret|New Wave|Psychadelic|Rave|Showtunes|Trailer|Lo-Fi|Tribal|Acid Punk|Acid Jazz|Polka|Retro|Musical|Rock & Roll|Hard Rock").Split("|"c)
+
     ' Extracts the tag data from a MP3 file
     Public Sub ReadFromFile(ByVal filename As String)
 
@@ -44,6 +74,9 @@ Public Class CMP3Tag
         _Artist = ""
         _Album = ""
         _Year = ""
+        _Comment = ""
+        _TrackNr = ""
+        _Genre = ""
 
         ' Open the MP3 file for reading
         Dim stream As FileStream = New FileStream(filename, FileMode.Open, FileAccess.Read)
@@ -77,6 +110,20 @@ Public Class CMP3Tag
 
             ' 4 chars for the year of the album
             _Year = GetTagData(stream, 4)
+
+            ' 30 bytes of comment; where byte 29 is zero and byte 30 isn't, byte 30 is the
+            ' track number (ID3v1.1) and the comment has 28 bytes
+            Dim comment() As Byte = New Byte(29) {}
+            stream.Read(comment, 0, 30)
+            If comment(28) = 0 AndAlso comment(29) <> 0 Then
+                _TrackNr = comment(29).ToString
+                comment(29) = 0
+            End If
+            _Comment = Encoding.Default.GetString(comment).Trim(Char.Parse(" "), Char.Parse(vbNullChar))
+
+            ' 1 byte for the genre number
+            Dim genre As Integer = stream.ReadByte()
+            If genre >= 0 AndAlso genre < Genres.Length Then _Genre = Genres(genre)
         End If
 
         ' Close the MP3 file

@@ -5,12 +5,12 @@ Friend Class CStatic
     ''' shared by the whole program.
     ''' </summary>
     Public Shared StandardForm1 As New Form1
-    Public Shared StandardFormDocking As New FormDocking
+    Public Shared StandardFormDocking As New WindowControls.FormDockShow
     Public Shared StandardForm2 As New Form2
     Public Shared StandardFormDatagridView As New FormDatagridView
     Public Shared StandardFormTabellenErzeugen As New FormTabellenErzeugen
     Public Shared StandardFormMaster As New FormMaster
-    Public Shared StandardFormDbWahl As New FormDbWahl
+    Public Shared StandardFormDbWahl As New FormConnect_to_Server
     Public Shared StandardFormConnect_to_Server As New FormConnect_to_Server
     Public Shared m_inst_Control As New CControls.MenuControls
     Public Shared m_Timer As New CTimeSpan

@@ -123,7 +123,7 @@ Public Class FormBuildPartsStockTree
                     FormS = frmTemp
 
                     ' The main window is only refreshed while it shows the parts stock.
-                    If FormS.ShowFormat = FormMain.MyShowFormat.Partstock Then
+                    If FormS.ShowFormat = FormColumnMapping.MyShowFormat.Partstock Then
 
                         'Clean up the dialog
                         FormS.WriteRegistryEntries()

@@ -1,5 +1,5 @@
 Imports System.Data.OleDb
-Imports CControls
+Imports ControlLibrary.CControls
 Imports System.Windows.Forms
 Public Class FormCSV
     Dim m_inst_Control As New MenuControls

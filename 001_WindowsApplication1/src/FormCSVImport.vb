@@ -1220,7 +1220,7 @@ ExitOK:
                             If frm.Name = frmMain.Name Then
 
                                 frmMain = CType(frm, FormMain)
-                                If frmMain.ShowFormat = FormMain.MyShowFormat.Partstock Then
+                                If frmMain.ShowFormat = FormColumnMapping.MyShowFormat.Partstock Then
                                     Dim mycAllPartsStock As New CPartsStock
 
                                     frmMain.WriteRegistryEntries()

@@ -1,4 +1,3 @@
-Imports Cadstar
 
 Public Class FormCadstarApp_ws
 

@@ -1,4 +1,3 @@
-Imports Interop.Cadstar
 Imports Microsoft.Win32
 Imports ControlLibrary
 

@@ -1,5 +1,5 @@
 Imports ControlLibrary
-Imports ControlLibrary.CRegistry
+Imports WindowsApplication1.CRegistry
 Public Class FormChooseHelpLanguage
     Private m_strSoftware As String = "Software"
     Private m_strCADSystemeNordanix As String = "CAD Systeme Nordanix"

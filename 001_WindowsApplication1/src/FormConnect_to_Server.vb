@@ -1,6 +1,5 @@
 Option Explicit On
 Imports System.IO
-Imports CS_CadstarApp
 Imports System.Data
 Imports System.Reflection
 
@@ -646,7 +645,7 @@ Public Class FormConnect_to_Server
         obj.InfoText = "Load Forms..."
 
         'START INITIALISE FORM1 'PartsStock'
-        CMyApp.g_frmPartsStock.ShowFormat = FormMain.MyShowFormat.Partstock
+        CMyApp.g_frmPartsStock.ShowFormat = FormColumnMapping.MyShowFormat.Partstock
         CMyApp.g_frmPartsStock.MdiParent = CMyApp.g_frmMaster
         CMyApp.g_frmPartsStock.ControlBox = False
         CMyApp.g_frmPartsStock.WindowState = FormWindowState.Maximized
@@ -679,7 +678,7 @@ Public Class FormConnect_to_Server
         'END INITIALISE FORM1 'PartsStock'
 
         'START LOAD FORM2 'CadstarParts'
-        CMyApp.g_frmMain.ShowFormat = FormMain.MyShowFormat.CadstarParts
+        CMyApp.g_frmMain.ShowFormat = FormColumnMapping.MyShowFormat.CadstarParts
         CMyApp.g_frmMain.MdiParent = CMyApp.g_frmMaster
         CMyApp.g_frmMain.ControlBox = False
         CMyApp.g_frmMain.WindowState = FormWindowState.Maximized

@@ -1,7 +1,6 @@
-Imports ActiveAvatar.lib
 Imports System.Xml.XPath
 Imports System.Data.OleDb
-Imports ActiveAvatar.ControlLibrary
+Imports ControlLibrary
 Imports System.ComponentModel
 
 Partial Public Class FormDataChooser

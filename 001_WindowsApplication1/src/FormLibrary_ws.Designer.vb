@@ -1,6 +1,5 @@
 Imports System
 Imports System.Drawing
-Imports Interop.CADSTAR
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FormLibrary_ws

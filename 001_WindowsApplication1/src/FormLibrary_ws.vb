@@ -1,4 +1,3 @@
-Imports Interop.CADSTAR
 
 ''' <summary>
 ''' The layout and the buttons' WithEvents fields come from the designer partial class.

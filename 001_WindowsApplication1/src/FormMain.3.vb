@@ -110,9 +110,9 @@ Partial Public Class FormMain
     Public Function Searching(ByVal ShowMsgBox As Boolean, Optional ByVal OnlyReturnSQL_String As Boolean = False, Optional ByVal WithoutID As Boolean = False) As String
 
         Select Case Me._ShowFormat
-            Case MyShowFormat.CadStarPart
+            Case FormColumnMapping.MyShowFormat.CadstarParts
                 Return Searching_CadStarParts(ShowMsgBox, OnlyReturnSQL_String, WithoutID)
-            Case MyShowFormat.PartStock
+            Case FormColumnMapping.MyShowFormat.Partstock
                 Return Searching_PartsStock(ShowMsgBox, OnlyReturnSQL_String, WithoutID)
         End Select
         ' Any other view mode returns Nothing, so callers must handle a missing result.

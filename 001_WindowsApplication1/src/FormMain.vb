@@ -1,5 +1,4 @@
 Imports System.Data
-Imports CDbCom_L1.CDbCom
 Imports System.Data.SqlClient
 Imports System.Threading
 Imports System.Drawing
@@ -31,7 +30,7 @@ Partial Public Class FormMain
     Dim m_blnSelectSubFolders As Boolean = False
     Dim m_blnCellMouseDown As Boolean = False
     Dim m_Moving As Boolean
-    Dim _ShowFormat As MyShowFormat
+    Dim _ShowFormat As FormColumnMapping.MyShowFormat
     Dim _AllColumns As ArrayList
     ''' <summary>
     ''' Unlike m_dtData, this and the tables below stay Nothing until something assigns them.

@@ -1,4 +1,4 @@
-Imports SolsaRio.CControls
+Imports ControlLibrary.CControls
 Public Class FormTree
 
     Dim m_blnCheckSubFolder As Boolean

@@ -1,0 +1,6 @@
+''' <summary>
+''' A window with one grid, which FormFilterTest and FormTabellenErzeugen fill.
+''' </summary>
+Public Class FormDatagridView
+
+End Class

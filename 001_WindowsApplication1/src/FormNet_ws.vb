@@ -1,0 +1,6 @@
+''' <summary>
+''' A test window of the CAD application's classes, as the other *_ws forms; its designer adds no controls.
+''' </summary>
+Public Class FormNet_ws
+
+End Class

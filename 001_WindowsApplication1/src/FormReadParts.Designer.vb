@@ -1,0 +1,46 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FormReadParts
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.trvLibTree = New System.Windows.Forms.TreeView
+        Me.SuspendLayout()
+        '
+        'trvLibTree
+        '
+        Me.trvLibTree.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.trvLibTree.Location = New System.Drawing.Point(0, 0)
+        Me.trvLibTree.Size = New System.Drawing.Size(600, 450)
+        Me.trvLibTree.TabIndex = 0
+        Me.trvLibTree.Name = "trvLibTree"
+        '
+        'FormReadParts
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(600, 450)
+        Me.Controls.Add(Me.trvLibTree)
+        Me.Name = "FormReadParts"
+        Me.Text = "Parts"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents trvLibTree As System.Windows.Forms.TreeView
+End Class
