@@ -3,12 +3,6 @@ Imports System.IO
 
 Namespace Global.ControlLibrary.CControls
 
-    ''' <summary>
-    ''' A navigation kept in a database table (SourceTable): one row an entry, with its number
-    ''' (ID), the number of the entry it stands under (ParentID, 0 at the top), the text shown
-    ''' (Name) and the window it opens (Action, a form's class name). The table is filled from a
-    ''' CSV file with the header ID;ParentID;Name;Action and shown as a menu or a tree.
-    ''' </summary>
     ''' <summary>The database connection a control class keeps its table in.</summary>
     Public MustInherit Class DbConnectionControl
 
@@ -45,6 +39,12 @@ Namespace Global.ControlLibrary.CControls
 
     End Class
 
+    ''' <summary>
+    ''' A navigation kept in a database table (SourceTable): one row an entry, with its number
+    ''' (ID), the number of the entry it stands under (ParentID, 0 at the top), the text shown
+    ''' (Name) and the window it opens (Action, a form's class name). The table is filled from a
+    ''' CSV file with the header ID;ParentID;Name;Action and shown as a menu or a tree.
+    ''' </summary>
     Public Class MenuControls
         Inherits DbConnectionControl
 

@@ -176,7 +176,7 @@ Partial Public Class FormDataChooser
         CMyApp.g_bmpBackImageH = CreateBitmap(col1, False)
         CMyApp.g_bmpBackImageV = CreateBitmap(col1, True)
 
-        For Each f In My.Application.OpenForms
+        For Each f In My.Application.OpenForms.Cast(Of Form).ToList
 
             Dim frm As New FormDataChooser
             ' Forms are matched by Name, so the theme reaches every open instance of each form

@@ -837,7 +837,7 @@ Partial Class FormDataChooser
         'txtPagin
         '
         Me.txtPagin.BackColor = System.Drawing.Color.Silver
-        Me.txtPagin.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.txtPagin.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.txtPagin.Name = "txtPagin"
         Me.txtPagin.ReadOnly = True
         Me.txtPagin.Size = New System.Drawing.Size(60, 25)
@@ -1057,7 +1057,7 @@ Partial Class FormDataChooser
         Me.BindingNavigatorPositionItem.AccessibleName = "Position"
         Me.BindingNavigatorPositionItem.AutoSize = False
         Me.BindingNavigatorPositionItem.BackColor = System.Drawing.Color.Silver
-        Me.BindingNavigatorPositionItem.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.BindingNavigatorPositionItem.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.BindingNavigatorPositionItem.Name = "BindingNavigatorPositionItem"
         Me.BindingNavigatorPositionItem.Size = New System.Drawing.Size(50, 21)
         Me.BindingNavigatorPositionItem.Text = "0"

@@ -65,7 +65,7 @@ Public Class FormDataMaster
         CMyApp.g_frmDataChooserMusic.ControlsIni()
         ' MdiParent must be set before Show so the music view opens inside this window rather than
         ' as a top-level form.
-        CMyApp.g_frmDataChooserMusic.MdiParent = Me
+        If CMyApp.g_frmDataChooserMusic.MdiParent IsNot Me Then CMyApp.g_frmDataChooserMusic.MdiParent = Me
         CMyApp.g_frmDataChooserMusic.ShowFormat = FormDataChooser.eShowFormat.Music
         CMyApp.g_frmDataChooserMusic.Show()
         ' Maximized after Show so the view fills the MDI client area.
