@@ -17,7 +17,17 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.WindowsApplication1.FormDataMaster
+            ' "/Start Master" opens the parts database and CAD libraries, "/Start PicView" the desktop
+            ' companion; without it the media library opens.
+            Dim i As Integer = Me.CommandLineArgs.IndexOf("/Start")
+            Select Case If(i >= 0 AndAlso i + 1 < Me.CommandLineArgs.Count, Me.CommandLineArgs(i + 1), "")
+                Case "Master"
+                    Me.MainForm = Global.WindowsApplication1.FormMaster
+                Case "PicView"
+                    Me.MainForm = Global.WindowsApplication1.FormPicView
+                Case Else
+                    Me.MainForm = Global.WindowsApplication1.FormDataMaster
+            End Select
         End Sub
     End Class
 End Namespace
