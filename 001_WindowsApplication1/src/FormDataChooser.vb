@@ -213,4 +213,211 @@ Partial Public Class FormDataChooser
             MessageBox.Show(ex.Message, CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
     End Sub
+#Region "Library: tree, filter, sort, paging"
+
+    ''' <summary>A literal for a DataView filter: the text in quotes, its quotes doubled.</summary>
+    Private Shared Function FilterLiteral(ByVal Value As String) As String
+        Return "'" & Value.Replace("'", "''") & "'"
+    End Function
+
+    ''' <summary>Shows the library again from the first page, without reading its file anew.</summary>
+    Private Sub RefreshFirstPage()
+        m_intPagingStep = 0
+        RefreshSub(False)
+    End Sub
+
+    Private Sub TreeSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ArtistToolStripMenuItem.Click, _
+            AlbumToolStripMenuItem.Click, GenreToolStripMenuItem.Click, YearToolStripMenuItem.Click, TracknrToolStripMenuItem.Click
+        Dim strColumn As String = "Artist"
+        If sender Is AlbumToolStripMenuItem Then strColumn = "Album"
+        If sender Is GenreToolStripMenuItem Then strColumn = "Genre"
+        If sender Is YearToolStripMenuItem Then strColumn = "Year"
+        If sender Is TracknrToolStripMenuItem Then strColumn = "TrackNr"
+        m_strTreeTagFilter = ""
+        FillTree(strColumn)
+        RefreshFirstPage()
+    End Sub
+
+    ''' <summary>A value node of the tree filters the library by its value; the top node shows all.</summary>
+    Private Sub trvMain_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trvMain.AfterSelect
+        If e.Node.Tag Is Nothing Then
+            m_strTreeTagFilter = ""
+        Else
+            m_strTreeTagFilter = "[" & m_strTreeFilterColumn & "] = " & FilterLiteral(e.Node.Tag.ToString)
+        End If
+        RefreshFirstPage()
+    End Sub
+
+    Private Sub SearchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchToolStripMenuItem.Click
+        If trvMain.SelectedNode IsNot Nothing Then trvMain_AfterSelect(trvMain, New TreeViewEventArgs(trvMain.SelectedNode))
+    End Sub
+
+    ''' <summary>A double click on a value node puts its files into the playlist.</summary>
+    Private Sub trvMain_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles trvMain.DoubleClick
+        If trvMain.SelectedNode Is Nothing OrElse trvMain.SelectedNode.Tag Is Nothing Then Exit Sub
+        AddToPlaylist(m_dtAll.Select("[" & m_strTreeFilterColumn & "] = " & FilterLiteral(trvMain.SelectedNode.Tag.ToString)))
+    End Sub
+
+    Private Sub SearchInToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchInToolStripMenuItem.Click
+        m_strTreeTagFilter = ""
+        RefreshFirstPage()
+    End Sub
+
+    Private Sub FilterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilterToolStripMenuItem.Click
+        ClearFilter()
+        RefreshFirstPage()
+    End Sub
+
+    ''' <summary>The filter box starts with the value of the clicked cell.</summary>
+    Private Sub ToolStriptxtFilter_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStriptxtFilter.MouseDown
+        If ToolStriptxtFilter.Text = "" AndAlso dgvAll.CurrentCell IsNot Nothing Then ToolStriptxtFilter.Text = dgvAll.CurrentCell.FormattedValue.ToString
+    End Sub
+
+    Private Sub ToolStriptxtFilter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStriptxtFilter.Click
+        ToolStriptxtFilter.SelectAll()
+    End Sub
+
+    ''' <summary>Enter in the filter box shows the rows whose remembered column holds its text.</summary>
+    Private Sub ToolStriptxtFilter_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ToolStriptxtFilter.KeyDown
+        If e.KeyCode <> Keys.Enter OrElse m_strDgvAllCurrentColName = "" Then Exit Sub
+        m_strDgvAllFilter = "[" & m_strDgvAllCurrentColName & "] LIKE " & FilterLiteral("%" & ToolStriptxtFilter.Text.Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]") & "%")
+        cmsAll.Close()
+        RefreshFirstPage()
+    End Sub
+
+    ''' <summary>"Search same": the rows that hold the clicked cell's value in its column.</summary>
+    Private Sub SearchSameToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchSameToolStripMenuItem.Click
+        If dgvAll.CurrentCell Is Nothing OrElse m_strDgvAllCurrentColName = "" Then Exit Sub
+        m_strDgvAllFilter = "[" & m_strDgvAllCurrentColName & "] = " & FilterLiteral(dgvAll.CurrentCell.FormattedValue.ToString)
+        RefreshFirstPage()
+    End Sub
+
+    ''' <summary>A header click sorts by that column; a second click on it turns the direction.</summary>
+    Private Sub dgvAll_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvAll.ColumnHeaderMouseClick
+        Dim strColumn As String = dgvAll.Columns(e.ColumnIndex).DataPropertyName
+        If strColumn = "" Then Exit Sub
+        If m_strDgvAllSort = "[" & strColumn & "] ASC" Then
+            m_strDgvAllSort = "[" & strColumn & "] DESC"
+        Else
+            m_strDgvAllSort = "[" & strColumn & "] ASC"
+        End If
+        RefreshFirstPage()
+    End Sub
+
+    ''' <summary>Remembers the clicked cell's column; a right click selects its row for the menu, a left click shows its details.</summary>
+    Private Sub dgvAll_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvAll.CellMouseDown
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
+        m_blnDgvAllCellMouseDown = True
+        m_strDgvAllCurrentColName = dgvAll.Columns(e.ColumnIndex).DataPropertyName
+        If e.Button = Windows.Forms.MouseButtons.Right Then
+            If Not dgvAll.Rows(e.RowIndex).Selected Then dgvAll.ClearSelection()
+            dgvAll.CurrentCell = dgvAll.Rows(e.RowIndex).Cells(e.ColumnIndex)
+            dgvAll.Rows(e.RowIndex).Selected = True
+        Else
+            m_intCountTimerShow = e.RowIndex
+            TimerShowPicDetail.Start()
+        End If
+    End Sub
+
+    ''' <summary>Enter puts the selected files into the playlist.</summary>
+    Private Sub dgvAll_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dgvAll.KeyPress
+        If e.KeyChar = ControlChars.Cr Then AddSelectedToPlaylist()
+    End Sub
+
+    Private Sub cmsAll_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsAll.Opening
+        SearchSameToolStripMenuItem.Enabled = (dgvAll.CurrentCell IsNot Nothing)
+        FilterToolStripMenuItem.Enabled = (m_strDgvAllFilter <> "")
+        ToolStriptxtFilter.Text = ""
+        AddExternalToolsList()
+    End Sub
+
+    Private Sub PageButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click, ToolStripButton1.Click, _
+            ToolStripButton2.Click, ToolStripButton8.Click
+        If sender Is ToolStripButton7 Then m_intPagingStep = 0
+        If sender Is ToolStripButton1 Then m_intPagingStep = Math.Max(0, m_intPagingStep - 1)
+        If sender Is ToolStripButton2 Then m_intPagingStep = Math.Min(m_intPagingStepMax, m_intPagingStep + 1)
+        If sender Is ToolStripButton8 Then m_intPagingStep = m_intPagingStepMax
+        RefreshSub(False)
+    End Sub
+
+    ''' <summary>"Refresh view": the library read anew in the background, behind the wait picture.</summary>
+    Private Sub RefreshToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshToolStripMenuItem.Click
+        If bgwFillDgvAll.IsBusy Then Exit Sub
+        ShowReflexPic()
+        bgwFillDgvAll.RunWorkerAsync()
+    End Sub
+
+    Private Sub bgwFillDgvAll_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwFillDgvAll.DoWork
+        m_dtAllFilteredInBgw = FillDgvAll(True, m_strDgvAllSort, m_strDgvAllFilter, m_strTreeTagFilter, m_intPagingStep, m_arlLocalExtensions, True)
+    End Sub
+
+    Private Sub bgwFillDgvAll_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwFillDgvAll.RunWorkerCompleted
+        lblPaging.Text = m_strlblPaging
+        txtPagin.Text = m_strtxtPagin
+        lblFileCount.Text = m_strlblFileCount
+        SetBindingControlsAll(m_dtAllFilteredInBgw)
+        HideDgvColsAll()
+        m_frmReflex.Hide()
+    End Sub
+
+    ''' <summary>"Refresh library": the scan with the stored settings, as the start runs it.</summary>
+    Private Sub FileSearchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileSearchToolStripMenuItem.Click
+        Dim explorer As New FormMyExplorer
+        explorer.HideSearch = True
+        explorer.Show()
+    End Sub
+
+    ''' <summary>"Search Options...": the scan's window with its settings.</summary>
+    Private Sub SearchOptionsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchOptionsToolStripMenuItem.Click
+        Dim explorer As New FormMyExplorer
+        explorer.Show()
+    End Sub
+
+    ''' <summary>The details of the clicked row: its picture in picPreview, its fields in dgvDetails.</summary>
+    Private Sub TimerShowPicDetail_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerShowPicDetail.Tick
+        TimerShowPicDetail.Stop()
+        If m_intCountTimerShow < 0 OrElse m_intCountTimerShow >= dgvAll.Rows.Count Then Exit Sub
+        Dim row As DataRowView = TryCast(dgvAll.Rows(m_intCountTimerShow).DataBoundItem, DataRowView)
+        If row Is Nothing Then Exit Sub
+        If ShowFormat = eShowFormat.Picture Then Call New CPaint().ShowThumbnail(picPreview, row("FullPath").ToString)
+        Dim dtDetails As New DataTable
+        dtDetails.Columns.Add("Name")
+        dtDetails.Columns.Add("Value")
+        For Each col As DataColumn In row.Row.Table.Columns
+            dtDetails.Rows.Add(col.ColumnName, row(col.ColumnName).ToString)
+        Next
+        dgvDetails.DataSource = dtDetails
+    End Sub
+
+    Private Sub dgvDetails_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvDetails.Resize
+        dgvDetails.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
+    End Sub
+
+#End Region
+
+#Region "Playlist"
+
+    ''' <summary>Puts library rows at the end of the playlist; a file already in it isn't added twice.</summary>
+    Private Sub AddToPlaylist(ByVal Rows As IEnumerable(Of DataRow))
+        If m_dtSelected.Columns.Count = 0 Then StartSel(False)
+        For Each row As DataRow In Rows
+            If m_dtSelected.Select("FullPath = " & FilterLiteral(row("FullPath").ToString)).Length > 0 Then Continue For
+            Dim newRow As DataRow = m_dtSelected.NewRow
+            For Each col As DataColumn In m_dtSelected.Columns
+                If row.Table.Columns.Contains(col.ColumnName) Then newRow(col.ColumnName) = row(col.ColumnName)
+            Next
+            m_dtSelected.Rows.Add(newRow)
+        Next
+    End Sub
+
+    Private Sub AddSelectedToPlaylist()
+        Dim rows As New List(Of DataRow)
+        For Each gridRow As DataGridViewRow In dgvAll.SelectedRows
+            Dim view As DataRowView = TryCast(gridRow.DataBoundItem, DataRowView)
+            If view IsNot Nothing Then rows.Insert(0, view.Row)
+        Next
+        AddToPlaylist(rows)
+    End Sub
+
+#End Region
 End Class

@@ -191,7 +191,7 @@ Public Class FormMyExplorer
     ''' </summary>
     Sub SaveXmlAsAllFiles()
 
-        Dim strPathAndFilename As String = CMyApp.g_DralatixFolderInPersonal & "\Allfiles.xml"
+        Dim strPathAndFilename As String = CMyApp.g_DralatixFolderInPersonal & "\AllFiles.xml"
 
         Try
             Dim wtm As System.Data.XmlWriteMode = XmlWriteMode.WriteSchema
@@ -318,7 +318,7 @@ Public Class FormMyExplorer
             NewDataRow.Item("FullPath") = strFullPath
             NewDataRow.Item("Path") = strPath
             NewDataRow.Item("File") = strFile
-            NewDataRow.Item("Ext") = strExt
+            NewDataRow.Item("Ext") = "." & strExt
             m_dt.Rows.Add(NewDataRow)
         Next
     End Sub

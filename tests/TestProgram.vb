@@ -1,0 +1,67 @@
+Imports System.IO
+Imports System.Reflection
+Imports WindowsApplication1
+
+''' <summary>
+''' The program as the tests drive it: its application data in a folder of the test run, the
+''' media views as FormDataMaster opens them, and the program's message boxes answered.
+''' </summary>
+Public Module TestProgram
+
+    Public ReadOnly DataFolder As String = Path.Combine(Path.GetTempPath(), "program-" & Guid.NewGuid.ToString("N"))
+
+    Sub New()
+        Directory.CreateDirectory(DataFolder)
+        ' The program keeps its library, playlists and settings files in the application-data
+        ' folder, which Mono takes from XDG_CONFIG_HOME.
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", DataFolder)
+    End Sub
+
+    ''' <summary>A media view set up as FormDataMaster.OpenForms sets it up, and shown.</summary>
+    Friend Function OpenView(ByVal View As FormDataChooser, ByVal Format As FormDataChooser.eShowFormat) As FormDataChooser
+        View.ShowFormat = Format
+        View.Show()
+        Application.DoEvents()
+        Return View
+    End Function
+
+    ''' <summary>Pumps the program's messages until Done, pressing OK on every message box meanwhile.</summary>
+    Public Sub WaitFor(ByVal Done As Func(Of Boolean), Optional ByVal Seconds As Integer = 30)
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(Seconds)
+        Do Until Done() OrElse DateTime.Now > deadline
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Assert.True(Done(), "timed out")
+    End Sub
+
+    ''' <summary>
+    ''' Runs Action while a timer presses the default button of each message box that opens;
+    ''' returns how many it answered.
+    ''' </summary>
+    Public Function AnswerMessageBoxes(ByVal Action As Action) As Integer
+        Dim answered As Integer = 0
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                       If f.GetType.Name = "MessageBoxForm" AndAlso f.AcceptButton IsNot Nothing Then
+                                           f.AcceptButton.PerformClick()
+                                           answered += 1
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            Action()
+        Finally
+            timer.Stop()
+        End Try
+        Return answered
+    End Function
+
+    ''' <summary>Calls a private handler of a form with its event arguments, as the control's event does.</summary>
+    Public Sub Raise(ByVal Target As Object, ByVal Handler As String, ByVal e As EventArgs)
+        Target.GetType.GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, New Object() {Nothing, e})
+    End Sub
+
+End Module
