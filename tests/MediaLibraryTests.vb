@@ -35,7 +35,7 @@ Public Class MediaLibraryTests
         reg.SetKeyValue("Software", key, "MinimumFileSize", "0", CRegistry.eRegFolder.CurrentUser)
         Dim explorer As New FormMyExplorer
         explorer.HideSearch = True
-        TestProgram.AnswerMessageBoxes(Sub()
+        TestProgram.AnswerDialogs(Sub()
                                            explorer.Show()
                                            TestProgram.WaitFor(Function() explorer.IsDisposed)
                                        End Sub)
@@ -101,7 +101,7 @@ Public Class MediaLibraryTests
             explorer.clbExtList.SetItemChecked(i, False)
         Next
         explorer.chkImportAllFiles.Checked = False
-        Dim answered As Integer = TestProgram.AnswerMessageBoxes(Sub()
+        Dim answered As Integer = TestProgram.AnswerDialogs(Sub()
                                                                     explorer.cmdSearch.PerformClick()
                                                                     Dim until As DateTime = DateTime.Now.AddSeconds(1)
                                                                     TestProgram.WaitFor(Function() DateTime.Now > until)

@@ -35,18 +35,40 @@ Public Module TestProgram
         Assert.True(Done(), "timed out")
     End Sub
 
+    ''' <summary>Calls a private handler of a form with its event arguments, as the control's event does.</summary>
+    Public Sub Raise(ByVal Target As Object, ByVal Handler As String, ByVal e As EventArgs)
+        Target.GetType.GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, New Object() {Nothing, e})
+    End Sub
+
     ''' <summary>
-    ''' Runs Action while a timer presses the default button of each message box that opens;
-    ''' returns how many it answered.
+    ''' Runs Action while a timer answers each dialog that opens: the default button of a message
+    ''' box, FileName (a full path, or Nothing to cancel) into the file dialog Dialog, the entry
+    ''' Choice in a FormSelectOne; returns how many message boxes and file dialogs it answered.
     ''' </summary>
-    Public Function AnswerMessageBoxes(ByVal Action As Action) As Integer
+    Friend Function AnswerDialogs(ByVal Action As Action, Optional ByVal Dialog As FileDialog = Nothing, Optional ByVal FileName As String = Nothing, Optional ByVal Choice As String = Nothing) As Integer
         Dim answered As Integer = 0
+        Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog)
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
+                                   Dim openSave As Button = If(Dialog Is Nothing, Nothing, CType(field("openSaveButton"), Button))
+                                   If openSave IsNot Nothing AndAlso openSave.FindForm IsNot Nothing AndAlso openSave.FindForm.Visible Then
+                                       answered += 1
+                                       If FileName Is Nothing Then
+                                           CType(field("cancelButton"), Button).PerformClick()
+                                       Else
+                                           CType(field("fileNameComboBox"), ComboBox).Text = FileName
+                                           openSave.PerformClick()
+                                       End If
+                                   End If
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
                                        If f.GetType.Name = "MessageBoxForm" AndAlso f.AcceptButton IsNot Nothing Then
                                            f.AcceptButton.PerformClick()
                                            answered += 1
+                                       End If
+                                       Dim selectOne As WindowsApplication1.FormSelectOne = TryCast(f, WindowsApplication1.FormSelectOne)
+                                       If selectOne IsNot Nothing AndAlso selectOne.Visible Then
+                                           selectOne.lbxSelection.SelectedItem = Choice
+                                           selectOne.cmdOK.PerformClick()
                                        End If
                                    Next
                                End Sub
@@ -58,10 +80,5 @@ Public Module TestProgram
         End Try
         Return answered
     End Function
-
-    ''' <summary>Calls a private handler of a form with its event arguments, as the control's event does.</summary>
-    Public Sub Raise(ByVal Target As Object, ByVal Handler As String, ByVal e As EventArgs)
-        Target.GetType.GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, New Object() {Nothing, e})
-    End Sub
 
 End Module

@@ -85,16 +85,14 @@ Partial Public Class FormDataChooser
 
     ''' <summary>Asks for a playlist name and saves the playlist under it; it becomes the current playlist.</summary>
     Public Sub SaveFormulaAs()
-        Using dlg As New SaveFileDialog
-            dlg.Filter = "Playlists (*.xml)|*.xml"
-            dlg.InitialDirectory = PlaylistFolder()
-            dlg.FileName = m_strCurrentPlayListName
-            If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
-            SaveXML(m_dtSelected, dlg.FileName)
-            m_strCurrentPlayListName = IO.Path.GetFileNameWithoutExtension(dlg.FileName)
-            m_strFormulaName = m_strCurrentPlayListName
-            dcwSelected.HeaderText = m_strCurrentPlayListName
-        End Using
+        SaveFileDialog1.Filter = "Playlists (*.xml)|*.xml"
+        SaveFileDialog1.InitialDirectory = PlaylistFolder()
+        SaveFileDialog1.FileName = m_strCurrentPlayListName
+        If SaveFileDialog1.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        SaveXML(m_dtSelected, SaveFileDialog1.FileName)
+        m_strCurrentPlayListName = IO.Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName)
+        m_strFormulaName = m_strCurrentPlayListName
+        dcwSelected.HeaderText = m_strCurrentPlayListName
     End Sub
 
     ''' <summary>Keeps the current playlist's name, so that the next start opens it again.</summary>
@@ -417,6 +415,187 @@ Partial Public Class FormDataChooser
             If view IsNot Nothing Then rows.Insert(0, view.Row)
         Next
         AddToPlaylist(rows)
+    End Sub
+
+#End Region
+#Region "Playlist: files, rows, drag and drop"
+
+    Private Function CurrentPlaylistFile() As String
+        Return PlaylistFolder() & "\" & m_strCurrentPlayListName & ".xml"
+    End Function
+
+    Private Sub ShowPlaylist(ByVal dt As DataTable, ByVal Name As String)
+        m_dtSelected = dt
+        m_strCurrentPlayListName = Name
+        m_strFormulaName = Name
+        dcwSelected.HeaderText = If(Name = "", "Playlist", Name)
+        SetBindingControls(m_dtSelected)
+        HideDgvCols()
+    End Sub
+
+    Private Sub NewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripMenuItem.Click
+        If m_dtSelected.Rows.Count > 0 OrElse m_strCurrentPlayListName <> "" Then SaveQuestion()
+        ShowPlaylist(GetEmptyDT(), "")
+    End Sub
+
+    ''' <summary>"Open Playlist...": one of the view's playlists, chosen by name.</summary>
+    Private Sub LoadFormulaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadFormulaToolStripMenuItem.Click
+        Dim frm As New FormSelectOne
+        For Each strFile As String In IO.Directory.GetFiles(PlaylistFolder(), "*.xml")
+            frm.Input.Add(IO.Path.GetFileNameWithoutExtension(strFile))
+            frm.Input.Add(strFile)
+        Next
+        frm.ShowDialog(Me)
+        If frm.Output Is Nothing OrElse frm.Output = "" Then Exit Sub
+        FillSelectedDgv(PlaylistFolder() & "\" & frm.Output & ".xml")
+        ShowPlaylist(m_dtSelected, frm.Output)
+    End Sub
+
+    ''' <summary>"Save": under the playlist's name; a playlist without one asks for it.</summary>
+    Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click, SaveToolStripMenuItem1.Click
+        If m_strCurrentPlayListName = "" Then
+            SaveFormulaAs()
+        Else
+            SaveXML(m_dtSelected, CurrentPlaylistFile())
+        End If
+    End Sub
+
+    Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click, ToolStripMenuItem18.Click
+        SaveFormulaAs()
+    End Sub
+
+    Private Sub ClearListToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearListToolStripMenuItem.Click
+        m_dtSelected.Rows.Clear()
+    End Sub
+
+    ''' <summary>The selected rows leave the playlist.</summary>
+    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click, cmdRemove.Click
+        Dim rows As New ArrayList
+        For Each gridRow As DataGridViewRow In dgvSelected.SelectedRows
+            rows.Add(gridRow.Index)
+        Next
+        If rows.Count = 0 Then Exit Sub
+        RemoveLinesX(rows)
+        m_dtSelected.AcceptChanges()
+        SetBindingControls(m_dtSelected)
+    End Sub
+
+    Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click, dgvAll.CellDoubleClick, dgvAll.DoubleClick
+        AddSelectedToPlaylist()
+    End Sub
+
+    ''' <summary>Moves the selected playlist row one place up (Up) or down, the selection with it.</summary>
+    Private Sub MoveSelectedRow(ByVal Up As Boolean)
+        If dgvSelected.CurrentRow Is Nothing Then Exit Sub
+        Dim intI As Integer = dgvSelected.CurrentRow.Index
+        Dim intJ As Integer = If(Up, intI - 1, intI + 1)
+        If intJ < 0 OrElse intJ >= m_dtSelected.Rows.Count Then Exit Sub
+        Dim values() As Object = m_dtSelected.Rows(intI).ItemArray
+        m_dtSelected.Rows(intI).ItemArray = m_dtSelected.Rows(intJ).ItemArray
+        m_dtSelected.Rows(intJ).ItemArray = values
+        dgvSelected.ClearSelection()
+        dgvSelected.CurrentCell = dgvSelected.Rows(intJ).Cells(dgvSelected.CurrentCell.ColumnIndex)
+        dgvSelected.Rows(intJ).Selected = True
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click, Button1.DoubleClick
+        MoveSelectedRow(True)
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        MoveSelectedRow(False)
+    End Sub
+
+    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>"Exit": the program closes; each view saves as it closes.</summary>
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+        If Me.MdiParent IsNot Nothing Then Me.MdiParent.Close() Else Me.Close()
+    End Sub
+
+    Private Sub cmsSelected_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsSelected.Opening
+        Dim blnRows As Boolean = (m_dtSelected.Rows.Count > 0)
+        DeleteToolStripMenuItem.Enabled = blnRows
+        ClearListToolStripMenuItem.Enabled = blnRows
+    End Sub
+
+    ''' <summary>Remembers the pressed playlist row; a right click selects it for the menu.</summary>
+    Private Sub dgvSelected_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvSelected.CellMouseDown
+        If e.RowIndex < 0 Then Exit Sub
+        m_blnDgvSelectedCellMouseDown = True
+        m_intMouseDown = e.RowIndex
+        If e.Button = Windows.Forms.MouseButtons.Right Then
+            dgvSelected.ClearSelection()
+            dgvSelected.Rows(e.RowIndex).Selected = True
+        Else
+            m_blnMouseDown = True
+        End If
+    End Sub
+
+    ''' <summary>Moving with the button held drags the pressed row (to another place in the list, or onto the library to take it out).</summary>
+    Private Sub dgvSelected_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgvSelected.MouseMove
+        If Not m_blnMouseDown OrElse e.Button <> Windows.Forms.MouseButtons.Left OrElse m_intMouseDown < 0 Then Exit Sub
+        m_blnMouseDown = False
+        dgvSelected.DoDragDrop(m_intMouseDown, DragDropEffects.Move)
+    End Sub
+
+    Private Sub dgvSelected_ResetMouse(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvSelected.MouseUp, dgvSelected.Leave, dgvSelected.MouseLeave
+        m_blnMouseDown = False
+        m_blnDgvSelectedCellMouseDown = False
+    End Sub
+
+    ''' <summary>The playlist takes files from the file manager and its own rows.</summary>
+    Private Sub dgvSelected_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles dgvSelected.DragEnter
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.Link
+        ElseIf e.Data.GetDataPresent(GetType(Integer)) Then
+            e.Effect = DragDropEffects.Move
+        End If
+    End Sub
+
+    Private Sub dgvSelected_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles dgvSelected.DragDrop
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            Dim cs As New CString
+            Dim rows As New List(Of DataRow)
+            For Each strFile As String In CType(e.Data.GetData(DataFormats.FileDrop), String())
+                Dim found() As DataRow = m_dtAll.Select("FullPath = " & FilterLiteral(strFile))
+                If found.Length > 0 Then
+                    rows.Add(found(0))
+                Else
+                    Dim strPath As String = "", strName As String = "", strExt As String = ""
+                    cs.FileSplit(strFile, strPath, strName, strExt)
+                    Dim row As DataRow = GetEmptyDT().NewRow
+                    row("FullPath") = strFile
+                    row("Path") = strPath
+                    row("File") = strName
+                    row("Ext") = "." & strExt
+                    rows.Add(row)
+                End If
+            Next
+            AddToPlaylist(rows)
+        ElseIf e.Data.GetDataPresent(GetType(Integer)) Then
+            Dim target As DataGridView.HitTestInfo = dgvSelected.HitTest(dgvSelected.PointToClient(New Point(e.X, e.Y)).X, dgvSelected.PointToClient(New Point(e.X, e.Y)).Y)
+            Dim intFrom As Integer = CInt(e.Data.GetData(GetType(Integer)))
+            Dim intTo As Integer = If(target.RowIndex < 0, m_dtSelected.Rows.Count - 1, target.RowIndex)
+            If intTo = intFrom Then Exit Sub
+            Dim values() As Object = m_dtSelected.Rows(intFrom).ItemArray
+            m_dtSelected.Rows.RemoveAt(intFrom)
+            Dim row As DataRow = m_dtSelected.NewRow
+            row.ItemArray = values
+            m_dtSelected.Rows.InsertAt(row, intTo)
+        End If
+    End Sub
+
+    ''' <summary>The library takes playlist rows dropped on it out of the playlist.</summary>
+    Private Sub dgvAll_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles dgvAll.DragEnter
+        If e.Data.GetDataPresent(GetType(Integer)) Then e.Effect = DragDropEffects.Move
+    End Sub
+
+    Private Sub dgvAll_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles dgvAll.DragDrop
+        If Not e.Data.GetDataPresent(GetType(Integer)) Then Exit Sub
+        m_dtSelected.Rows.RemoveAt(CInt(e.Data.GetData(GetType(Integer))))
     End Sub
 
 #End Region
