@@ -23,6 +23,11 @@ Public Class PlaylistTests
         view.SaveXML(library, CMyApp.g_DralatixFolderInPersonal & "\AllFiles.xml")
         view.ClearFilter()
         view.RefreshSub(True)
+        ' Sorted by title, ascending (a header click turns the direction of an earlier sort).
+        Dim titleColumn As Integer = view.dgvAll.Columns("Title").Index
+        Do
+            TestProgram.Raise(view, "dgvAll_ColumnHeaderMouseClick", New DataGridViewCellMouseEventArgs(titleColumn, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        Loop Until view.dgvAll.Rows(0).Cells("Title").Value.ToString = "A"
         view.ClearListToolStripMenuItem.PerformClick()
         TestProgram.AnswerDialogs(Sub() view.NewToolStripMenuItem.PerformClick(), view.SaveFileDialog1)
         Return view

@@ -599,4 +599,50 @@ Partial Public Class FormDataChooser
     End Sub
 
 #End Region
+#Region "Options, tools and windows"
+
+    Private Sub ResetWindowLayoutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetWindowLayoutToolStripMenuItem.Click
+        ResetWindowLayout()
+    End Sub
+
+    ''' <summary>"My Tools": the user's own programs, as FormDataOptions opens them.</summary>
+    Private Sub ExternalToolsToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExternalToolsToolStripMenuItem1.Click
+        Dim frmExternalTools As New FormDataExterneTools
+        frmExternalTools.BackgroundImage = CMyApp.g_bmpBackImageV
+        frmExternalTools.BackgroundImageLayout = ImageLayout.Stretch
+        frmExternalTools.TextColor = CMyApp.g_colFontBackColor
+        frmExternalTools.Show()
+    End Sub
+
+    ''' <summary>"Filename...": the filename template, as FormDataOptions opens it.</summary>
+    Private Sub FilenameToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilenameToolStripMenuItem.Click
+        Dim frmFormulaEditor As New FormDataFormulaEditor
+        frmFormulaEditor.BackgroundImage = CMyApp.g_bmpBackImageV
+        frmFormulaEditor.BackgroundImageLayout = ImageLayout.Stretch
+        frmFormulaEditor.ShowDialog(Me)
+    End Sub
+
+    Private Sub OptionsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionsToolStripMenuItem.Click
+        CMyApp.g_FormSettings.Show()
+        CMyApp.g_FormSettings.BringToFront()
+    End Sub
+
+    Private Sub ColorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ColorToolStripMenuItem.Click
+        CMyApp.g_FormSettings.OpenColorDialag()
+    End Sub
+
+    Private Sub AboutSEMediaBaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutSEMediaBaseToolStripMenuItem.Click
+        Dim frmAbout As New FormDataAbout
+        frmAbout.ShowDialog(Me)
+    End Sub
+
+    ''' <summary>"Hide Modus": the main window goes to the tray icon, which brings it back with a double click.</summary>
+    Private Sub HideToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HideToolStripMenuItem.Click
+        Dim frmMaster As FormDataMaster = TryCast(Me.MdiParent, FormDataMaster)
+        If frmMaster Is Nothing Then Exit Sub
+        frmMaster.NotifyIcon1.Visible = True
+        frmMaster.Visible = False
+    End Sub
+
+#End Region
 End Class
