@@ -75,11 +75,7 @@ Partial Public Class FormDataChooser
     Public Sub SaveQuestion()
         Dim strName As String = If(m_strCurrentPlayListName = "", "the playlist", "'" & m_strCurrentPlayListName & "'")
         If MessageBox.Show("Save " & strName & "?", CMyApp.g_MyApplicationName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-            If m_strCurrentPlayListName = "" Then
-                SaveFormulaAs()
-            Else
-                SaveXML(m_dtSelected, PlaylistFolder() & "\" & m_strCurrentPlayListName & ".xml")
-            End If
+            SaveToolStripMenuItem_Click(Me, EventArgs.Empty)
         End If
     End Sub
 
