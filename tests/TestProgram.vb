@@ -15,7 +15,51 @@ Public Module TestProgram
         ' The program keeps its library, playlists and settings files in the application-data
         ' folder, which Mono takes from XDG_CONFIG_HOME.
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", DataFolder)
+        ' The desktop's opener and the media players are the opener stand-in, first on PATH.
+        Environment.SetEnvironmentVariable("PATH", OpenerFolder & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
     End Sub
+
+    Public ReadOnly OpenerFolder As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/Opener/bin/Debug/net48/path"))
+
+    ''' <summary>Runs Action and returns what the opener stand-in logs for it: each file it opened, a list file's entries after a tab.</summary>
+    Public Function Opened(ByVal Action As Action, Optional ByVal Lines As Integer = 1) As String()
+        Dim log As String = Path.Combine(OpenerFolder, "..", "opener.log")
+        File.Delete(log)
+        Action()
+        WaitFor(Function() File.Exists(log) AndAlso File.ReadAllLines(log).Length >= Lines)
+        Return File.ReadAllLines(log)
+    End Function
+
+    Friend Function Titles(ByVal View As FormDataChooser) As String()
+        Return View.dgvSelected.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Title").Value.ToString).ToArray
+    End Function
+
+    Public Sub SelectRow(ByVal Grid As DataGridView, ByVal Index As Integer)
+        Grid.ClearSelection()
+        Grid.CurrentCell = Grid.Rows(Index).Cells(0)
+        Grid.Rows(Index).Selected = True
+    End Sub
+
+    ''' <summary>The music view over a library of songs A, B, C, D (sorted by title).</summary>
+    Friend Function MusicView() As FormDataChooser
+        Dim view As FormDataChooser = TestProgram.OpenView(CMyApp.g_frmDataChooserMusic, FormDataChooser.eShowFormat.Music)
+        Dim library As DataTable = view.GetEmptyDT()
+        For Each t As String In {"A", "B", "C", "D"}
+            library.Rows.Add("/music/" & t & ".mp3", "/music/", t, ".mp3", "Artist", t)
+        Next
+        view.SaveXML(library, CMyApp.g_DralatixFolderInPersonal & "\AllFiles.xml")
+        view.ClearFilter()
+        view.RefreshSub(True)
+        ' Sorted by title, ascending (a header click turns the direction of an earlier sort).
+        Dim titleColumn As Integer = view.dgvAll.Columns("Title").Index
+        Do
+            TestProgram.Raise(view, "dgvAll_ColumnHeaderMouseClick", New DataGridViewCellMouseEventArgs(titleColumn, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        Loop Until view.dgvAll.Rows(0).Cells("Title").Value.ToString = "A"
+        view.ClearListToolStripMenuItem.PerformClick()
+        TestProgram.AnswerDialogs(Sub() view.NewToolStripMenuItem.PerformClick(), view.SaveFileDialog1)
+        Return view
+    End Function
+
 
     ''' <summary>A media view set up as FormDataMaster.OpenForms sets it up, and shown.</summary>
     Friend Function OpenView(ByVal View As FormDataChooser, ByVal Format As FormDataChooser.eShowFormat) As FormDataChooser

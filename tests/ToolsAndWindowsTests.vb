@@ -17,9 +17,10 @@ Public Class ToolsAndWindowsTests
     <Fact>
     Public Sub ToolSavedInMyToolsIsStartedOnTheSelectedFile()
         Dim view As FormDataChooser = TestProgram.OpenView(CMyApp.g_frmDataChooserMusic, FormDataChooser.eShowFormat.Music)
-        Dim target As String = Path.Combine(TestProgram.DataFolder, "touched-" & Guid.NewGuid.ToString("N") & ".mp3")
+        Dim target As String = Path.Combine(TestProgram.DataFolder, "tool.mp3")
+        File.WriteAllText(target, "")
         Dim library As DataTable = view.GetEmptyDT()
-        library.Rows.Add(target, TestProgram.DataFolder & "/", "touched", ".mp3", "Artist", "Title")
+        library.Rows.Add(target, TestProgram.DataFolder & "/", "tool", ".mp3", "Artist", "Title")
         view.SaveXML(library, CMyApp.g_DralatixFolderInPersonal & "\AllFiles.xml")
         view.ClearFilter()
         view.RefreshSub(True)
@@ -28,14 +29,13 @@ Public Class ToolsAndWindowsTests
         Dim tools As New FormDataExterneTools
         tools.Show()
         tools.dgvTools.Rows.Clear()
-        tools.dgvTools.Rows.Add("Touch", "/usr/bin/touch")
+        tools.dgvTools.Rows.Add("Open", Path.Combine(TestProgram.OpenerFolder, "xdg-open"))
         tools.cmdOK.PerformClick()
-        Dim item As ToolStripItem = view.ExternalToolsToolStripMenuItem1.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Touch")
+        Dim item As ToolStripItem = view.ExternalToolsToolStripMenuItem1.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Open")
         Assert.False(view.NoItemsToolStripMenuItem.Visible)
 
         view.dgvAll.Rows(0).Selected = True
-        item.PerformClick()
-        TestProgram.WaitFor(Function() File.Exists(target))
+        Assert.Equal({target}, TestProgram.Opened(Sub() item.PerformClick()))
     End Sub
 
 End Class

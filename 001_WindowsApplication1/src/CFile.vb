@@ -116,6 +116,18 @@ Namespace Global.ControlLibrary
         End Function
 
         ''' <summary>
+        ''' Opens a file or folder with the program the desktop has for it. Mono hands a document to
+        ''' no opener, so there the desktop's opener, xdg-open, is started with it.
+        ''' </summary>
+        Public Shared Sub OpenWithDesktop(ByVal FullPath As String)
+            Try
+                Process.Start(FullPath)
+            Catch ex As System.ComponentModel.Win32Exception When Environment.OSVersion.Platform = PlatformID.Unix
+                Process.Start("xdg-open", """" & FullPath & """")
+            End Try
+        End Sub
+
+        ''' <summary>
         ''' Writes the file paths in column PathColumn of the table as a playlist file
         ''' Folder + Name + ".wpl". True when written.
         ''' </summary>

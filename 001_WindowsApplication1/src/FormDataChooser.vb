@@ -595,6 +595,142 @@ Partial Public Class FormDataChooser
     End Sub
 
 #End Region
+#Region "Playing, opening and exporting"
+
+    ''' <summary>The full paths of a grid's selected rows, in the grid's order.</summary>
+    Private Function SelectedFullPaths(ByVal dgv As DataGridView) As List(Of String)
+        Dim files As New List(Of String)
+        For Each row As DataGridViewRow In dgv.Rows
+            If row.Selected AndAlso Not row.IsNewRow Then files.Add(row.Cells("FullPath").Value.ToString)
+        Next
+        Return files
+    End Function
+
+    ''' <summary>Opens each file with Program, or with the program the desktop has for it where Program is empty.</summary>
+    Private Sub OpenFiles(ByVal Files As List(Of String), Optional ByVal Program As String = "")
+        For Each strFile As String In Files
+            Try
+                If Program = "" Then CFile.OpenWithDesktop(strFile) Else Process.Start(Program, """" & strFile & """")
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Exit Sub
+            End Try
+        Next
+    End Sub
+
+    ''' <summary>Writes the playlist to a file in the format its extension names: .wpl, .csv, .xml, else .m3u.</summary>
+    Private Sub WritePlaylistFile(ByVal FileName As String)
+        Select Case IO.Path.GetExtension(FileName).ToLower
+            Case ".wpl"
+                Call New CFile().WriteFormatedFile(m_dtSelected, m_dtSelected.Columns.IndexOf("FullPath"), IO.Path.GetDirectoryName(FileName), _
+                                                   IO.Path.GetFileNameWithoutExtension(FileName), CFile.eFileFormat.WPL)
+            Case ".csv"
+                Call New CString().DataTableToCSV(m_dtSelected, FileName, ";"c, """"c, CString.eCharacterFormat.UTF8, CString.eIfCsvExist.Replace, True)
+            Case ".xml"
+                SaveXML(m_dtSelected, FileName)
+            Case Else
+                Dim lines As New List(Of String) From {"#EXTM3U"}
+                For Each row As DataRow In m_dtSelected.Rows
+                    lines.Add(row("FullPath").ToString)
+                Next
+                IO.File.WriteAllLines(FileName, lines)
+        End Select
+    End Sub
+
+    ''' <summary>The playlist as an .m3u file beside the library, for the players; Nothing when the playlist is empty.</summary>
+    Private Function PlaylistAsM3U() As String
+        If m_dtSelected.Rows.Count = 0 Then
+            MessageBox.Show("The playlist is empty.", CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return Nothing
+        End If
+        Dim strFile As String = CMyApp.g_DralatixFolderInPersonal & "\" & If(m_strCurrentPlayListName = "", "Playlist", m_strCurrentPlayListName) & ".m3u"
+        WritePlaylistFile(strFile)
+        Return strFile
+    End Function
+
+    Private Sub PlayToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlayToolStripMenuItem.Click
+        OpenFiles(SelectedFullPaths(dgvSelected))
+    End Sub
+
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
+        OpenFiles(SelectedFullPaths(dgvAll))
+    End Sub
+
+    ''' <summary>"Play all", "Default M3U-Player": the playlist as an .m3u, opened by the desktop.</summary>
+    Private Sub PlayAllToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlayAllToolStripMenuItem1.Click, DefaultM3UPlayerToolStripMenuItem.Click
+        Dim strFile As String = PlaylistAsM3U()
+        If strFile IsNot Nothing Then OpenFiles(New List(Of String) From {strFile})
+    End Sub
+
+    ''' <summary>The playlist in the player the item names.</summary>
+    Private Sub PlayerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MediaPlayerToolStripMenuItem.Click, RealPlayerToolStripMenuItem.Click, WinampToolStripMenuItem1.Click
+        Dim strProgram As String = "winamp.exe"
+        If sender Is MediaPlayerToolStripMenuItem Then strProgram = "wmplayer.exe"
+        If sender Is RealPlayerToolStripMenuItem Then strProgram = "realplay.exe"
+        Dim strFile As String = PlaylistAsM3U()
+        If strFile IsNot Nothing Then OpenFiles(New List(Of String) From {strFile}, strProgram)
+    End Sub
+
+    ''' <summary>"Add to › Winamp": the selected entries join Winamp's own list.</summary>
+    Private Sub ToolStripMenuItem16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem16.Click
+        Dim files As New List(Of String)
+        For Each strFile As String In SelectedFullPaths(dgvSelected)
+            files.Add("""" & strFile & """")
+        Next
+        Try
+            Process.Start("winamp.exe", "/ADD " & String.Join(" ", files.ToArray))
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub OpenWithToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenWithToolStripMenuItem.Click
+        Dim frmApplicationSelect As New FormApplicationSelect
+        frmApplicationSelect.ShowDialog(Me)
+        If frmApplicationSelect.Output <> "" Then OpenFiles(SelectedFullPaths(dgvAll), frmApplicationSelect.Output)
+    End Sub
+
+    ''' <summary>A double click opens the playlist entry; in the picture view it shows it in the image viewer.</summary>
+    Private Sub dgvSelected_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSelected.CellDoubleClick
+        If e.RowIndex < 0 OrElse e.RowIndex >= m_dtSelected.Rows.Count Then Exit Sub
+        If ShowFormat = eShowFormat.Picture Then
+            ImageViewerToolStripMenuItem_Click(sender, e)
+            m_frmImageViewer.lbxFiles.SelectedIndex = e.RowIndex
+        Else
+            OpenFiles(New List(Of String) From {m_dtSelected.Rows(e.RowIndex)("FullPath").ToString})
+        End If
+    End Sub
+
+    ''' <summary>"Image-Viewer": the playlist's pictures.</summary>
+    Private Sub ImageViewerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageViewerToolStripMenuItem.Click
+        If m_frmImageViewer.IsDisposed Then m_frmImageViewer = New FormDataImageViewer
+        m_frmImageViewer.lbxFiles.Items.Clear()
+        For Each row As DataRow In m_dtSelected.Rows
+            m_frmImageViewer.lbxFiles.Items.Add(row("FullPath").ToString)
+        Next
+        m_frmImageViewer.Show()
+        If m_frmImageViewer.lbxFiles.Items.Count > 0 Then m_frmImageViewer.lbxFiles.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>"Export to...": its two kinds of export.</summary>
+    Private Sub ExportAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportAsToolStripMenuItem.Click
+        ExportAsToolStripMenuItem.ShowDropDown()
+    End Sub
+
+    ''' <summary>"External Player...": the playlist as a player's list file; "Other...": in the program's other formats.</summary>
+    Private Sub ExportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExternalPlayerToolStripMenuItem.Click, _
+            ExternalPlayerToolStripMenuItem1.Click, OtherToolStripMenuItem.Click, OtherToolStripMenuItem1.Click
+        If sender Is OtherToolStripMenuItem OrElse sender Is OtherToolStripMenuItem1 Then
+            SaveFileDialog2.Filter = "CSV files (*.csv)|*.csv|XML files (*.xml)|*.xml"
+        Else
+            SaveFileDialog2.Filter = "M3U playlists (*.m3u)|*.m3u|Windows Media playlists (*.wpl)|*.wpl"
+        End If
+        SaveFileDialog2.FilterIndex = 1
+        SaveFileDialog2.FileName = m_strCurrentPlayListName
+        If SaveFileDialog2.ShowDialog(Me) = DialogResult.OK Then WritePlaylistFile(SaveFileDialog2.FileName)
+    End Sub
+
+#End Region
 #Region "Options, tools and windows"
 
     Private Sub ResetWindowLayoutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetWindowLayoutToolStripMenuItem.Click

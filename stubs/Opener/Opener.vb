@@ -1,0 +1,28 @@
+' Stand-in for the desktop's file opener (xdg-open) and the media players the program starts
+' (wmplayer.exe, realplay.exe, winamp.exe), which can't be had here. It opens nothing: it writes
+' each file or folder it is asked to open, and the entries of a list file (.m3u, .wpl), to
+' opener.log beside itself, and returns.
+Module Opener
+
+    Function Main(ByVal args() As String) As Integer
+        Dim strLog As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "opener.log")
+        Dim lines As New List(Of String)
+        For Each strArg As String In args
+            If Not File.Exists(strArg) AndAlso Not Directory.Exists(strArg) Then Continue For
+            lines.Add(strArg)
+            Select Case Path.GetExtension(strArg).ToLowerInvariant
+                Case ".m3u"
+                    For Each strLine As String In File.ReadAllLines(strArg)
+                        If strLine.Trim <> "" AndAlso Not strLine.StartsWith("#") Then lines.Add(vbTab & strLine)
+                    Next
+                Case ".wpl"
+                    For Each media As Xml.Linq.XElement In Xml.Linq.XDocument.Load(strArg).Descendants("media")
+                        lines.Add(vbTab & media.Attribute("src").Value)
+                    Next
+            End Select
+        Next
+        File.AppendAllLines(strLog, lines)
+        Return 0
+    End Function
+
+End Module
