@@ -3,19 +3,6 @@ Imports WindowsApplication1
 
 Public Class MediaLibraryTests
 
-    ''' <summary>A music file with an ID3v1 tag (title, artist, album, year, track, genre).</summary>
-    Private Shared Sub WriteMp3(ByVal FileName As String, ByVal Title As String, ByVal Artist As String, ByVal Track As Byte)
-        Dim tag(127) As Byte
-        Text.Encoding.ASCII.GetBytes("TAG").CopyTo(tag, 0)
-        Text.Encoding.ASCII.GetBytes(Title).CopyTo(tag, 3)
-        Text.Encoding.ASCII.GetBytes(Artist).CopyTo(tag, 33)
-        Text.Encoding.ASCII.GetBytes("Album").CopyTo(tag, 63)
-        Text.Encoding.ASCII.GetBytes("2001").CopyTo(tag, 93)
-        tag(126) = Track
-        tag(127) = 17
-        File.WriteAllBytes(FileName, New Byte(999) {}.Concat(tag).ToArray)
-    End Sub
-
     Private Shared Function Column(ByVal View As FormDataChooser, ByVal Name As String) As List(Of String)
         Return View.dgvAll.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(Name).Value.ToString).ToList
     End Function
@@ -24,9 +11,9 @@ Public Class MediaLibraryTests
     Private Shared Function ScanFolder() As String
         Dim folder As String = Path.Combine(TestProgram.DataFolder, "media-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(folder)
-        WriteMp3(Path.Combine(folder, "one.mp3"), "Song One", "Alpha", 1)
-        WriteMp3(Path.Combine(folder, "two.mp3"), "Song Two", "Beta", 2)
-        WriteMp3(Path.Combine(folder, "three.mp3"), "Song Three", "Alpha", 3)
+        TestProgram.WriteMp3(Path.Combine(folder, "one.mp3"), "Song One", "Alpha", 1)
+        TestProgram.WriteMp3(Path.Combine(folder, "two.mp3"), "Song Two", "Beta", 2)
+        TestProgram.WriteMp3(Path.Combine(folder, "three.mp3"), "Song Three", "Alpha", 3)
         File.WriteAllBytes(Path.Combine(folder, "picture.jpg"), New Byte(99) {})
         Dim reg As New CRegistry
         Dim key As String = "DralatixEngineering\FileSearcher\1.0\Forms\MyExplorer"

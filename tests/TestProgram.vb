@@ -61,6 +61,19 @@ Public Module TestProgram
     End Function
 
 
+    ''' <summary>A music file with an ID3v1 tag (title, artist, album, year, track, genre).</summary>
+    Public Sub WriteMp3(ByVal FileName As String, ByVal Title As String, ByVal Artist As String, ByVal Track As Byte)
+        Dim tag(127) As Byte
+        Text.Encoding.ASCII.GetBytes("TAG").CopyTo(tag, 0)
+        Text.Encoding.ASCII.GetBytes(Title).CopyTo(tag, 3)
+        Text.Encoding.ASCII.GetBytes(Artist).CopyTo(tag, 33)
+        Text.Encoding.ASCII.GetBytes("Album").CopyTo(tag, 63)
+        Text.Encoding.ASCII.GetBytes("2001").CopyTo(tag, 93)
+        tag(126) = Track
+        tag(127) = 17
+        File.WriteAllBytes(FileName, New Byte(999) {}.Concat(tag).ToArray)
+    End Sub
+
     ''' <summary>A media view set up as FormDataMaster.OpenForms sets it up, and shown.</summary>
     Friend Function OpenView(ByVal View As FormDataChooser, ByVal Format As FormDataChooser.eShowFormat) As FormDataChooser
         View.ShowFormat = Format
@@ -87,9 +100,10 @@ Public Module TestProgram
     ''' <summary>
     ''' Runs Action while a timer answers each dialog that opens: the default button of a message
     ''' box, FileName (a full path, or Nothing to cancel) into the file dialog Dialog, the entry
-    ''' Choice in a FormSelectOne; returns how many message boxes and file dialogs it answered.
+    ''' Choice in a FormSelectOne, and Answer on each other open form; returns how many message
+    ''' boxes and file dialogs it answered.
     ''' </summary>
-    Friend Function AnswerDialogs(ByVal Action As Action, Optional ByVal Dialog As FileDialog = Nothing, Optional ByVal FileName As String = Nothing, Optional ByVal Choice As String = Nothing) As Integer
+    Friend Function AnswerDialogs(ByVal Action As Action, Optional ByVal Dialog As FileDialog = Nothing, Optional ByVal FileName As String = Nothing, Optional ByVal Choice As String = Nothing, Optional ByVal Answer As Action(Of Form) = Nothing) As Integer
         Dim answered As Integer = 0
         Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog)
         Dim timer As New Timer With {.Interval = 200}
@@ -108,6 +122,8 @@ Public Module TestProgram
                                        If f.GetType.Name = "MessageBoxForm" AndAlso f.AcceptButton IsNot Nothing Then
                                            f.AcceptButton.PerformClick()
                                            answered += 1
+                                       ElseIf Answer IsNot Nothing AndAlso f.Visible Then
+                                           Answer(f)
                                        End If
                                        Dim selectOne As WindowsApplication1.FormSelectOne = TryCast(f, WindowsApplication1.FormSelectOne)
                                        If selectOne IsNot Nothing AndAlso selectOne.Visible Then

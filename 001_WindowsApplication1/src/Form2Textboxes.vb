@@ -133,7 +133,7 @@ Public Class Form2Textboxes
         alVariables.Add("File")
         alVariables.Add(sFile)
         alVariables.Add("Ext")
-        alVariables.Add(sExt)
+        alVariables.Add("." & sExt)
 
         'for the rest of the fields, use tags
         ct = New CFile.GetTags

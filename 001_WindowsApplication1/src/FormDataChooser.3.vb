@@ -385,6 +385,7 @@ Partial Public Class FormDataChooser
 
         Catch ex As Exception
         End Try
+        ShowColumns(dgvAll, m_arlDgvAllCols)
 
     End Sub
     Private Function FillDgvAll(ByVal Reload As Boolean, ByVal SortString As String, ByVal FilterString As String, ByVal FilterStringTree As String, ByVal PagingStep As Integer, ByVal Extension As ArrayList, ByVal ExecuteInBgw As Boolean) As DataTable

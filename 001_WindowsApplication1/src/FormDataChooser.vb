@@ -140,6 +140,7 @@ Partial Public Class FormDataChooser
                     col.Width = 100
             End Select
         Next
+        ShowColumns(dgvSelected, m_arlDgvSelCols)
     End Sub
 
     ''' <summary>Fills the tree with the values of one library column (each once, sorted), within the view's file types.</summary>
@@ -728,6 +729,209 @@ Partial Public Class FormDataChooser
         SaveFileDialog2.FilterIndex = 1
         SaveFileDialog2.FileName = m_strCurrentPlayListName
         If SaveFileDialog2.ShowDialog(Me) = DialogResult.OK Then WritePlaylistFile(SaveFileDialog2.FileName)
+    End Sub
+
+#End Region
+#Region "Library file operations and columns"
+
+    ''' <summary>The library and the playlists follow files that have a new full path: pairs of old and new full path.</summary>
+    Private Sub FollowNewPaths(ByVal Moved As List(Of String()))
+        Dim cs As New CString
+        For Each pair() As String In Moved
+            Dim strPath As String = "", strName As String = "", strExt As String = ""
+            cs.FileSplit(pair(1), strPath, strName, strExt)
+            For Each row As DataRow In m_dtAll.Select("FullPath = " & FilterLiteral(pair(0)))
+                row("FullPath") = pair(1)
+                row("Path") = strPath
+                row("File") = strName
+            Next
+            Call New Form2Textboxes().ReplaceFullPath("FullPath", pair(0), pair(1))
+        Next
+        SaveXML(m_dtAll, m_strPathXmlAll)
+        RefreshSub(False)
+    End Sub
+
+    Private Sub CopyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyToolStripMenuItem.Click
+        Dim files As List(Of String) = SelectedFullPaths(dgvAll)
+        If files.Count > 0 Then Clipboard.SetText(String.Join(Environment.NewLine, files.ToArray))
+    End Sub
+
+    ''' <summary>"Explorer...": the folder of the selected file in the desktop's file manager.</summary>
+    Private Sub OpenFileFolderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenFileFolderToolStripMenuItem.Click
+        Dim files As List(Of String) = SelectedFullPaths(dgvAll)
+        If files.Count > 0 Then OpenFiles(New List(Of String) From {IO.Path.GetDirectoryName(files(0))})
+    End Sub
+
+    ''' <summary>"Delete": after a confirmation the selected files go, and their rows leave the library.</summary>
+    Private Sub DelteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DelteToolStripMenuItem.Click
+        Dim files As List(Of String) = SelectedFullPaths(dgvAll)
+        If files.Count = 0 Then Exit Sub
+        If MessageBox.Show("Delete " & files.Count.ToString & " file(s) from the disk?", CMyApp.g_MyApplicationName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Exit Sub
+        For Each strFile As String In files
+            Try
+                IO.File.Delete(strFile)
+                For Each row As DataRow In m_dtAll.Select("FullPath = " & FilterLiteral(strFile))
+                    m_dtAll.Rows.Remove(row)
+                Next
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End Try
+        Next
+        SaveXML(m_dtAll, m_strPathXmlAll)
+        RefreshSub(False)
+    End Sub
+
+    ''' <summary>"Rename...": each selected file gets the name the filename template builds from its tags.</summary>
+    Private Sub RenameToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RenameToolStripMenuItem.Click
+        If bgwRename.IsBusy Then Exit Sub
+        Dim cs As New CString
+        Dim pieces As ArrayList = cs.CSVLineToArraylist(New FormDataFormulaEditor().GetSchemaRegistryEntries("Default"), ";"c, """"c, 0)
+        Dim renames As New List(Of String())
+        For Each strFile As String In SelectedFullPaths(dgvAll)
+            Dim strPath As String = "", strName As String = "", strExt As String = ""
+            cs.FileSplit(strFile, strPath, strName, strExt)
+            Dim tags As New CFile.GetTags With {.Filename = strFile}
+            Dim strNewName As String = ""
+            For Each piece As String In pieces
+                Select Case piece
+                    Case "Artist", "Title", "Album", "TrackNr", "Year", "Genre", "Comment"
+                        strNewName &= CallByName(tags, piece, CallType.Get).ToString.Trim
+                    Case "File"
+                        strNewName &= strName
+                    Case Else
+                        strNewName &= piece
+                End Select
+            Next
+            renames.Add(New String() {strFile, strPath & strNewName & If(strExt = "", "", "." & strExt)})
+        Next
+        If renames.Count > 0 Then bgwRename.RunWorkerAsync(renames)
+    End Sub
+
+    ''' <summary>Moves each (old, new) pair of the list; the result holds the pairs done and the messages of those that failed.</summary>
+    Private Sub bgwRename_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwRename.DoWork
+        Dim done As New List(Of String())
+        Dim failed As New List(Of String)
+        For Each pair() As String In CType(e.Argument, List(Of String()))
+            Try
+                IO.File.Move(pair(0), pair(1))
+                done.Add(pair)
+            Catch ex As Exception
+                failed.Add(pair(0) & ": " & ex.Message)
+            End Try
+        Next
+        e.Result = New Object() {done, failed}
+    End Sub
+
+    ''' <summary>The renamed or moved files' rows follow them; the files that failed are named.</summary>
+    Private Sub bgwRename_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwRename.RunWorkerCompleted, bgwCopyFiles.RunWorkerCompleted
+        Dim result() As Object = CType(e.Result, Object())
+        FollowNewPaths(CType(result(0), List(Of String())))
+        Dim failed As List(Of String) = CType(result(1), List(Of String))
+        If failed.Count > 0 Then MessageBox.Show(String.Join(Environment.NewLine, failed.ToArray), CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    ''' <summary>"Move...", "Move Files": the selected files go to the folder the user picks.</summary>
+    Private Sub MoveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveToolStripMenuItem.Click, ToolStripMenuItem24.Click
+        If bgwCopyFiles.IsBusy Then Exit Sub
+        Dim files As List(Of String) = SelectedFullPaths(If(sender Is ToolStripMenuItem24, dgvSelected, dgvAll))
+        If files.Count = 0 OrElse FolderBrowserDialog1.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        m_arlCopyFileMapping.Clear()
+        For Each strFile As String In files
+            m_arlCopyFileMapping.Add(New String() {strFile, IO.Path.Combine(FolderBrowserDialog1.SelectedPath, IO.Path.GetFileName(strFile))})
+        Next
+        m_blnDeleteSourceFiles = True
+        bgwCopyFiles.RunWorkerAsync()
+    End Sub
+
+    ''' <summary>Copies each file of m_arlCopyFileMapping to its target, and deletes the source where m_blnDeleteSourceFiles is set.</summary>
+    Private Sub bgwCopyFiles_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwCopyFiles.DoWork
+        Dim done As New List(Of String())
+        Dim failed As New List(Of String)
+        For Each pair() As String In m_arlCopyFileMapping
+            Try
+                IO.File.Copy(pair(0), pair(1))
+                If m_blnDeleteSourceFiles Then IO.File.Delete(pair(0))
+                done.Add(pair)
+            Catch ex As Exception
+                failed.Add(pair(0) & ": " & ex.Message)
+            End Try
+        Next
+        e.Result = New Object() {If(m_blnDeleteSourceFiles, done, New List(Of String())), failed}
+    End Sub
+
+    ''' <summary>"MP3-Tag-Editor" for the selected file.</summary>
+    Private Sub TagEditorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TagEditorToolStripMenuItem.Click
+        Dim files As List(Of String) = SelectedFullPaths(dgvAll)
+        If files.Count = 0 Then Exit Sub
+        Dim frmTagEditor As New FormTagEditor
+        frmTagEditor.Text = "MP3-Tag-Editor - " & files(0)
+        frmTagEditor.Show()
+    End Sub
+
+    ''' <summary>"Quick replace...": a path, the current playlist entry's to begin with, replaced in every playlist.</summary>
+    Private Sub QuickReplaceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuickReplaceToolStripMenuItem.Click
+        Dim frmReplace As New Form2Textboxes
+        frmReplace.ShowFormat = Form2Textboxes.eShowFormat.QuickReplace
+        If dgvSelected.CurrentRow IsNot Nothing Then frmReplace.OldFullPath = dgvSelected.CurrentRow.Cells("FullPath").Value.ToString
+        frmReplace.TextColor = CMyApp.g_colFontBackColor
+        frmReplace.BackgroundImage = CMyApp.g_bmpBackImageV
+        frmReplace.BackgroundImageLayout = ImageLayout.Stretch
+        frmReplace.ShowDialog(Me)
+        SetBindingControls(m_dtSelected)
+    End Sub
+
+    ''' <summary>A grid's visible columns in display order, as ("", name) pairs, the column chooser's layout.</summary>
+    Private Shared Function VisibleColumns(ByVal dgv As DataGridView) As ArrayList
+        Dim arl As New ArrayList
+        For Each col As DataGridViewColumn In dgv.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex)
+            arl.Add("")
+            arl.Add(col.Name)
+        Next
+        Return arl
+    End Function
+
+    ''' <summary>Shows the list's columns of SelectedCols ("", name pairs) in their order and hides its other ones; an empty choice shows all.</summary>
+    Private Sub ShowColumns(ByVal dgv As DataGridView, ByVal SelectedCols As ArrayList)
+        If SelectedCols.Count = 0 Then Exit Sub
+        Dim listColumns As DataColumnCollection = GetEmptyDT().Columns
+        Dim intFirst As Integer = dgv.Columns.Cast(Of DataGridViewColumn).Count(Function(c) c.Frozen)
+        For Each col As DataGridViewColumn In dgv.Columns
+            If listColumns.Contains(col.Name) Then col.Visible = SelectedCols.Contains(col.Name)
+        Next
+        For i As Integer = SelectedCols.Count - 1 To 1 Step -2
+            If dgv.Columns.Contains(SelectedCols(i).ToString) Then dgv.Columns(SelectedCols(i).ToString).DisplayIndex = intFirst
+        Next
+    End Sub
+
+    ''' <summary>FormColumnChooser with the list's columns; the grid then shows the chosen ones in the chosen order.</summary>
+    Private Sub ManageColumns(ByVal dgv As DataGridView, ByRef SelectedCols As ArrayList)
+        Dim arlAllCols As New ArrayList
+        For Each col As DataColumn In GetEmptyDT().Columns
+            arlAllCols.Add("")
+            arlAllCols.Add(col.ColumnName)
+        Next
+        Dim frmChoose As New FormColumnChooser
+        With frmChoose
+            .Text = "Manage Columns"
+            .AllColumns = arlAllCols
+            .SelectedColumns = VisibleColumns(dgv)
+            .DefaultButtonOn = False
+            .cmdAddFormula.Visible = False
+            .BackgroundImage = CMyApp.g_bmpBackImageV
+            .BackgroundImageLayout = ImageLayout.Stretch
+            .ShowDialog(Me)
+            SelectedCols = .SelectedColumns
+        End With
+        ShowColumns(dgv, SelectedCols)
+    End Sub
+
+    Private Sub LibraryColumnsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ColumnsChooserToolStripMenuItem.Click, _
+            ManageColumnsToolStripMenuItem.Click, LibraryToolStripMenuItem.Click
+        ManageColumns(dgvAll, m_arlDgvAllCols)
+    End Sub
+
+    Private Sub PlaylistColumnsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlaylistToolStripMenuItem.Click, ToolStripMenuItem23.Click
+        ManageColumns(dgvSelected, m_arlDgvSelCols)
     End Sub
 
 #End Region
