@@ -38,4 +38,54 @@ Public Class ToolsAndWindowsTests
         Assert.Equal({target}, TestProgram.Opened(Sub() item.PerformClick()))
     End Sub
 
+    <Fact>
+    Public Sub ReportWritesXmlAndStyleSheetWithThePlaylistsRows()
+        Dim view As FormDataChooser = TestProgram.MusicView()
+        TestProgram.SelectRow(view.dgvAll, 2)
+        TestProgram.Raise(view, "cmdAdd_Click", EventArgs.Empty)
+        view.ReportDesignToolStripMenuItem.PerformClick()
+        Dim report As FormDataReportDialog = Application.OpenForms.OfType(Of FormDataReportDialog).Last
+        report.cmdSendToBrowser.PerformClick()
+        report.Close()
+        Dim xml As String = File.ReadAllText(CMyApp.g_DralatixFolderInPersonal & "\Report.xml")
+        Assert.Contains("/music/C.mp3", xml)
+        Assert.DoesNotContain("/music/A.mp3", xml)
+        Assert.Contains("ReportStyle.xsl", xml)
+        Assert.Contains("xsl:stylesheet", File.ReadAllText(CMyApp.g_DralatixFolderInPersonal & "\ReportStyle.xsl"))
+    End Sub
+
+    <Fact>
+    Public Sub RssViewShowsTheItemsOfTheFeedFile()
+        ' The program reads its feed from the fixed name D:\Programmieren\Avatar\dradio.txt. Under
+        ' Mono, File.Exists looks for a file of that very name in the working folder, and the
+        ' reader opens D:/Programmieren/Avatar/dradio.txt there: the feed is put at both.
+        Dim folder As String = Path.Combine(TestProgram.DataFolder, "rss")
+        Directory.CreateDirectory(Path.Combine(folder, "D:/Programmieren/Avatar"))
+        File.WriteAllText(Path.Combine(folder, "D:/Programmieren/Avatar/dradio.txt"),
+            "<rss><channel><title>Radio</title><description>News</description>" &
+            "<item><title>First</title><link>http://127.0.0.1/1</link><description>One</description></item>" &
+            "<item><title>Second</title><link>http://127.0.0.1/2</link><description>Two</description></item>" &
+            "<item><title>Third</title><description>Three</description></item></channel></rss>")
+        Dim copy As New ProcessStartInfo("cp", "D:/Programmieren/Avatar/dradio.txt ""D:\Programmieren\Avatar\dradio.txt""") With {.WorkingDirectory = folder, .UseShellExecute = False}
+        Process.Start(copy).WaitForExit()
+        TestProgram.OpenView(CMyApp.g_frmDataChooserRss, FormDataChooser.eShowFormat.Rss)
+        Dim before As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = folder
+        Try
+            TestProgram.Raise(New FormDataMaster, "cmdRss_Click", EventArgs.Empty)
+        Finally
+            Environment.CurrentDirectory = before
+        End Try
+        Dim titles As List(Of String) = CMyApp.g_frmDataChooserRss.dgvAll.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Title").Value.ToString).ToList
+        Assert.Contains("First", titles)
+        Assert.Contains("Second", titles)
+    End Sub
+
+    <Fact>
+    Public Sub AddressThatIsNoAddressIsRefusedWithAMessage()
+        Dim view As FormDataChooser = TestProgram.OpenView(CMyApp.g_frmDataChooserWebBrowser, FormDataChooser.eShowFormat.WebBrowser)
+        view.txtUrl.Text = "http://"
+        Assert.Equal(1, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(view, "txtUrl_KeyPress", New KeyPressEventArgs(ControlChars.Cr))))
+    End Sub
+
 End Class

@@ -980,5 +980,63 @@ Partial Public Class FormDataChooser
         frmMaster.Visible = False
     End Sub
 
+
+    ''' <summary>"No mdi": the view leaves the main window and stands on its own.</summary>
+    Private Sub ToolStripMenuItem25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem25.Click
+        Me.MdiParent = Nothing
+    End Sub
+
+    ''' <summary>Maximising and restoring raise no ResizeEnd: the panes are docked anew after each change of size.</summary>
+    Private Sub FormDataChooser_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
+        If Me.WindowState <> FormWindowState.Minimized Then ResetWindowLayout()
+    End Sub
+
+    ''' <summary>The developer's "test" item, the address box's text and the docking windows' own events: nothing to do.</summary>
+    Private Sub NothingToDo(ByVal sender As Object, ByVal e As System.EventArgs) Handles TestToolStripMenuItem.Click, txtUrl.TextChanged, dcwLibrary.Load, _
+            dcwSelected.Enter, dcwSelected.Load, dcwSelected.MouseEnter, dcwSelected.MouseHover, dcwSelected.MouseMove, dcwSelected.Move
+    End Sub
+
+    ''' <summary>"Report Designer": FormDataReportDialog with the playlist's rows, or the library's where the playlist is empty.</summary>
+    Private Sub ReportDesignToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportDesignToolStripMenuItem.Click
+        Dim frmReport As New FormDataReportDialog
+        frmReport.MyDT = If(m_dtSelected.Rows.Count > 0, m_dtSelected, m_dtAll)
+        frmReport.Show()
+    End Sub
+
+    ''' <summary>Enter in the address box goes to the typed address.</summary>
+    Private Sub txtUrl_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtUrl.KeyPress
+        If e.KeyChar <> ControlChars.Cr Then Exit Sub
+        Try
+            wbbMain.Url = New Uri(txtUrl.Text.Trim)
+        Catch ex As UriFormatException
+            MessageBox.Show(ex.Message, CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+#End Region
+#Region "Help"
+
+    Private Sub CustomerFeedbackToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CustomerFeedbackToolStripMenuItem.Click
+        OpenFiles(New List(Of String) From {"mailto:contact@mail.example"})
+    End Sub
+
+    Private Sub TechnicalSupportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TechnicalSupportToolStripMenuItem.Click
+        OpenFiles(New List(Of String) From {"http://www.media-site.example"})
+    End Sub
+
+    ''' <summary>"News and Updates", as the main window's News/Updates item shows them.</summary>
+    Private Sub NewsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewsToolStripMenuItem.Click
+        Dim frmMaster As FormDataMaster = TryCast(Me.MdiParent, FormDataMaster)
+        If frmMaster IsNot Nothing Then frmMaster.NewsUpdatesToolStripMenuItem.PerformClick()
+    End Sub
+
+    Private Sub cmdHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
+        Try
+            ' The help page lies beside the program; where it can't be opened, nothing happens.
+            System.Diagnostics.Process.Start("PlaylistManager_OnlineHelp.html")
+        Catch ex As Exception
+        End Try
+    End Sub
+
 #End Region
 End Class
