@@ -56,7 +56,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub DesktopCompanionStarts()
-        AssertStartShows("/Start PicView", "FormPicView")
+        AssertStartShows("/Start PicView", "Properties")
     End Sub
 
 End Class

@@ -24,7 +24,7 @@ Namespace My
                 Case "Master"
                     Me.MainForm = Global.WindowsApplication1.FormMaster
                 Case "PicView"
-                    Me.MainForm = Global.WindowsApplication1.FormPicView
+                    Me.MainForm = Global.WindowsApplication1.CMyApp.g_frmGetFiles
                 Case Else
                     Me.MainForm = Global.WindowsApplication1.FormDataMaster
             End Select

@@ -1,0 +1,127 @@
+Imports System.IO
+Imports WindowsApplication1
+
+''' <summary>The desktop companion as its start makes it: the Properties window, which shows the avatar.</summary>
+Public Class CompanionTests
+
+    Private Shared Function Picture(ByVal Name As String, ByVal Colour As Color) As String
+        Dim file As String = Path.Combine(TestProgram.DataFolder, Name & ".png")
+        Using bmp As New Bitmap(60, 60)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(Colour)
+            End Using
+            bmp.Save(file, Imaging.ImageFormat.Png)
+        End Using
+        Return file
+    End Function
+
+    ''' <summary>Chooses a picture of one type in the Properties window's Media page, as its Open... does.</summary>
+    Private Shared Sub ChoosePicture(ByVal Properties As FormAvatarProperties, ByVal PicType As String, ByVal File As String)
+        ' A type without a picture yet says it cannot show one.
+        TestProgram.AnswerDialogs(Sub() Properties.cboPicType.SelectedItem = PicType)
+        TestProgram.AnswerDialogs(Sub() TestProgram.Raise(Properties, "cmdOpen_Click", EventArgs.Empty), Properties.OpenFileDialog1, File)
+    End Sub
+
+    ''' <summary>The Properties window with a Standard picture, and the avatar its OK shows.</summary>
+    Private Shared Function Avatar() As FormPicView
+        For Each old As FormPicView In Application.OpenForms.OfType(Of FormPicView).ToList
+            old.Close()
+        Next
+        Dim properties As FormAvatarProperties = CMyApp.g_frmGetFiles
+        properties.Show()
+        Application.DoEvents()
+        ChoosePicture(properties, "Standard", Picture("standard", Color.Blue))
+        properties.cmdPicView.PerformClick()
+        Application.DoEvents()
+        Return Application.OpenForms.OfType(Of FormPicView).Single(Function(f) f.Visible)
+    End Function
+
+    <Fact>
+    Public Sub OkShowsTheAvatarAndOptionsBringTheProperties()
+        Dim view As FormPicView = Avatar()
+        Assert.Equal("Avatar", view.Text)
+        Assert.NotNull(view.picMain.Image)
+        Assert.False(CMyApp.g_frmGetFiles.Visible)
+        view.PropertiesToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Assert.True(CMyApp.g_frmGetFiles.Visible)
+        Assert.True(view.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub FavoritesOpenAndClose()
+        Dim view As FormPicView = Avatar()
+        view.FavoritesToolStripMenuItem.PerformClick()
+        Assert.True(Application.OpenForms.OfType(Of FormFavorites).Single.Visible)
+        view.FavoritesToolStripMenuItem.PerformClick()
+        Assert.False(Application.OpenForms.OfType(Of FormFavorites).Any(Function(f) f.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub AlarmIsKeptListedAndRingsWhenItsTimeComes()
+        Dim view As FormPicView = Avatar()
+        Dim ring As DateTime = DateTime.Now.AddMinutes(1)
+        view.AlarmControlToolStripMenuItem.PerformClick()
+        Dim overview As FormTimeOverview = Application.OpenForms.OfType(Of FormTimeOverview).Last
+        TestProgram.AnswerDialogs(Sub() overview.cmdNew.PerformClick(), Answer:=Sub(f)
+                                                                                    Dim alarm As FormAlarm = TryCast(f, FormAlarm)
+                                                                                    If alarm Is Nothing Then Exit Sub
+                                                                                    alarm.txtName.Text = "Wake"
+                                                                                    alarm.txtText.Text = "Time is up"
+                                                                                    alarm.dtpTime.Value = ring
+                                                                                    alarm.cmdOk.PerformClick()
+                                                                                End Sub)
+        Assert.Contains(ring.Hour & ":" & ring.ToString("mm"), overview.dgvMain.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value.ToString))
+        overview.Close()
+        ' The avatar's clock steps ring it once its minute has come.
+        TestProgram.WaitFor(Function()
+                                view.MainPicStep()
+                                Return view.cmdQuitAlarm.Visible
+                            End Function, 90)
+        Assert.Equal("Time is up", view.lblInfoText.Text)
+        view.cmdQuitAlarm.PerformClick()
+        Assert.False(view.cmdQuitAlarm.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub GhostScreenShowsThePictureBehindTheAvatarAndHidesIt()
+        ChoosePicture(CMyApp.g_frmGetFiles, "GhostScreen", Picture("ghost", Color.Gray))
+        Dim view As FormPicView = Avatar()
+        view.PicToBackgroundToolStripMenuItem.PerformClick()
+        Dim ghost As FormReflex = Application.OpenForms.OfType(Of FormReflex).Single(Function(f) f.Visible)
+        Assert.NotNull(ghost.PictureBox1.Image)
+        view.PicToBackgroundToolStripMenuItem.PerformClick()
+        Assert.False(ghost.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub HideGoesToTheTrayAndTheTrayBringsItBack()
+        Dim view As FormPicView = Avatar()
+        view.HideToolStripMenuItem.PerformClick()
+        TestProgram.WaitFor(Function() Not view.Visible)
+        Assert.True(view.myNotifyIcon.Visible)
+        TestProgram.Raise(view, "myNotifyIcon_MouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+        Assert.True(view.Visible)
+        Assert.False(view.myNotifyIcon.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub FilterChangesThePicture()
+        Dim view As FormPicView = Avatar()
+        Dim before As Image = view.picMain.Image
+        view.FilterToolStripMenuItem.PerformClick()
+        Assert.NotSame(before, view.picMain.Image)
+    End Sub
+
+    <Fact>
+    Public Sub FileThatIsNoPictureLeavesThePictureAsItWas()
+        Dim properties As FormAvatarProperties = CMyApp.g_frmGetFiles
+        properties.Show()
+        ChoosePicture(properties, "Standard", Picture("kept", Color.Red))
+        Dim notAPicture As String = Path.Combine(TestProgram.DataFolder, "notes.txt")
+        File.WriteAllText(notAPicture, "no picture")
+        ChoosePicture(properties, "Standard", notAPicture)
+        Assert.Equal(Path.Combine(TestProgram.DataFolder, "kept.png"), CMyApp.g_insPicControl.StandardPic)
+    End Sub
+
+End Class
