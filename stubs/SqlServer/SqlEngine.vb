@@ -1,0 +1,113 @@
+' Part of the SQL Server stand-in (see SqlServer.vb): the databases as SQLite files, the T-SQL
+' that SQLite takes otherwise, and SQLite's errors as SQL Server's.
+Imports System.Text.RegularExpressions
+Imports Mono.Data.Sqlite
+
+Friend Class SqlEngine
+
+    ''' <summary>An error with SQL Server's number for it.</summary>
+    Public Class SqlError
+        Inherits Exception
+        Public ReadOnly Number As Integer
+        Public Sub New(ByVal Number As Integer, ByVal Message As String)
+            MyBase.New(Message)
+            Me.Number = Number
+        End Sub
+    End Class
+
+    Private ReadOnly m_folder As String
+    Private m_connection As SqliteConnection
+    Public Database As String = ""
+    Public PreviousDatabase As String = ""
+
+    Public Sub New(ByVal Folder As String)
+        m_folder = Folder
+    End Sub
+
+    Private Function FileOf(ByVal Name As String) As String
+        Return Path.Combine(m_folder, Name.Trim("["c, "]"c, """"c) & ".sqlite")
+    End Function
+
+    ''' <summary>Opens a database: "" when done, else the message of SQL Server's error 4060.</summary>
+    Public Function Use(ByVal Name As String) As String
+        Name = Name.Trim("["c, "]"c)
+        If Not Name.Equals("master", StringComparison.OrdinalIgnoreCase) AndAlso Not File.Exists(FileOf(Name)) Then
+            Return "Cannot open database """ & Name & """ requested by the login. The login failed."
+        End If
+        Close()
+        m_connection = New SqliteConnection("Data Source=" & FileOf(Name))
+        m_connection.Open()
+        Database = Name
+        Return ""
+    End Function
+
+    Public Sub Close()
+        If m_connection IsNot Nothing Then m_connection.Close()
+        m_connection = Nothing
+    End Sub
+
+    ''' <summary>Runs a batch; each result set goes to ResultSet. Returns the rows changed, -1 for a batch that changes no rows (DDL).</summary>
+    Public Function Execute(ByVal Sql As String, ByVal Parameters As List(Of KeyValuePair(Of String, Object)), ByVal ResultSet As Action(Of IDataReader)) As Long
+        PreviousDatabase = Database
+        Dim m As Match = Regex.Match(Sql, "^\s*(CREATE|DROP)\s+DATABASE\s+(\S+)\s*;?\s*$", RegexOptions.IgnoreCase)
+        If m.Success Then
+            Dim file As String = FileOf(m.Groups(2).Value)
+            If m.Groups(1).Value.ToUpperInvariant = "CREATE" Then
+                If IO.File.Exists(file) Then Throw New SqlError(1801, "Database '" & m.Groups(2).Value.Trim("["c, "]"c) & "' already exists. Choose a different database name.")
+                Call New SqliteConnection("Data Source=" & file).Open()
+            Else
+                If Not IO.File.Exists(file) Then Throw New SqlError(3701, "Cannot drop the database '" & m.Groups(2).Value.Trim("["c, "]"c) & "', because it does not exist or you do not have permission.")
+                SqliteConnection.ClearAllPools()
+                IO.File.Delete(file)
+            End If
+            Return -1
+        End If
+        m = Regex.Match(Sql, "^\s*USE\s+(\S+)\s*;?\s*$", RegexOptions.IgnoreCase)
+        If m.Success Then
+            Dim message As String = Use(m.Groups(1).Value)
+            If message <> "" Then Throw New SqlError(911, "Database '" & m.Groups(1).Value.Trim("["c, "]"c) & "' does not exist. Make sure that the name is entered correctly.")
+            Return -1
+        End If
+        Try
+            Using cmd As New SqliteCommand(Translate(Sql), m_connection)
+                For Each p As KeyValuePair(Of String, Object) In Parameters
+                    cmd.Parameters.AddWithValue(p.Key, p.Value)
+                Next
+                Using reader As SqliteDataReader = cmd.ExecuteReader()
+                    Do
+                        If reader.FieldCount > 0 Then ResultSet(reader)
+                    Loop While reader.NextResult()
+                    If Regex.IsMatch(Sql, "^\s*(CREATE|DROP|ALTER)\s", RegexOptions.IgnoreCase) Then Return -1
+                    Return Math.Max(reader.RecordsAffected, 0)
+                End Using
+            End Using
+        Catch ex As SqliteException
+            Throw AsSqlError(ex.Message)
+        End Try
+    End Function
+
+    ''' <summary>SQLite's message as SQL Server's error for the same fault.</summary>
+    Private Shared Function AsSqlError(ByVal Message As String) As SqlError
+        Dim m As Match = Regex.Match(Message, "near ""([^""]*)"": syntax error")
+        If m.Success Then Return New SqlError(102, "Incorrect syntax near '" & m.Groups(1).Value & "'.")
+        m = Regex.Match(Message, "no such table: (\S+)")
+        If m.Success Then Return New SqlError(208, "Invalid object name '" & m.Groups(1).Value & "'.")
+        m = Regex.Match(Message, "no such column: (\S+)")
+        If m.Success Then Return New SqlError(207, "Invalid column name '" & m.Groups(1).Value & "'.")
+        m = Regex.Match(Message, "table (\S+) already exists")
+        If m.Success Then Return New SqlError(2714, "There is already an object named '" & m.Groups(1).Value & "' in the database.")
+        If Message.Contains("UNIQUE constraint failed") Then Return New SqlError(2627, "Violation of UNIQUE KEY constraint. Cannot insert duplicate key.")
+        Return New SqlError(50000, Message)
+    End Function
+
+    ''' <summary>What SQLite takes otherwise than SQL Server: TOP, N'' literals, the (MAX) types, GETDATE().</summary>
+    Public Shared Function Translate(ByVal Sql As String) As String
+        Dim m As Match = Regex.Match(Sql, "^(\s*SELECT\s+(?:DISTINCT\s+)?)TOP\s*\(?\s*(\d+)\s*\)?\s+", RegexOptions.IgnoreCase)
+        If m.Success Then Sql = m.Groups(1).Value & Sql.Substring(m.Length).TrimEnd().TrimEnd(";"c) & " LIMIT " & m.Groups(2).Value
+        Sql = Regex.Replace(Sql, "(?<![\w'])N'", "'")
+        Sql = Regex.Replace(Sql, "\bN?VARCHAR\s*\(\s*MAX\s*\)", "TEXT", RegexOptions.IgnoreCase)
+        Sql = Regex.Replace(Sql, "\bGETDATE\s*\(\s*\)", "CURRENT_TIMESTAMP", RegexOptions.IgnoreCase)
+        Return Sql
+    End Function
+
+End Class

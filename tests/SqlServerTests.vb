@@ -1,0 +1,62 @@
+Imports System.IO
+Imports WindowsApplication1
+
+''' <summary>The SQL Server stand-in, started on a free port of this machine for the tests of this class.</summary>
+Public Class SqlServerFixture
+    Implements IDisposable
+
+    Public ReadOnly Folder As String = Path.Combine(TestProgram.DataFolder, "sqlserver")
+    Public ReadOnly Port As Integer
+    Private ReadOnly m_server As Process
+
+    Public Sub New()
+        Dim exe As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/SqlServer/bin/Debug/net48/SqlServer.exe"))
+        m_server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ """ & Folder & """ 0") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Port = CInt(m_server.StandardOutput.ReadLine().Split(":"c).Last)
+    End Sub
+
+    ''' <summary>A connection string as CDbCom builds it for SQL Server, on the stand-in.</summary>
+    Public Function ConnectionString(ByVal Database As String) As String
+        Return New CDbCom().Build_ConnString("SQLNCLI", "127.0.0.1," & Port, "sa", "secret", Database)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Not m_server.HasExited Then m_server.Kill()
+    End Sub
+
+End Class
+
+Public Class SqlServerTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Private Const SqlClient As String = "System.Data.SqlClient"
+    Private ReadOnly m_server As SqlServerFixture
+
+    Public Sub New(ByVal Server As SqlServerFixture)
+        m_server = Server
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseIsCreatedAndItsTableTakesAndGivesRows()
+        Dim db As New CDbCom
+        Assert.True(db.CreateDatabaseSimple(5, SqlClient, m_server.ConnectionString("master"), New ArrayList From {"Parts"}))
+        Assert.True(File.Exists(Path.Combine(m_server.Folder, "Parts.sqlite")))
+        Dim constr As String = m_server.ConnectionString("Parts")
+        Assert.Equal(-1.0, db.DirectCommand(SqlClient, constr, "CREATE TABLE [P] ([ID] INT, [Name] NVARCHAR(MAX))"))
+        Assert.Equal(1.0, db.DirectCommand(SqlClient, constr, "INSERT INTO [P] ([ID], [Name]) VALUES (2, N'Resistor')"))
+        Assert.Equal(1.0, db.DirectCommand(SqlClient, constr, "INSERT INTO [P] ([ID], [Name]) VALUES (1, N'Diode')"))
+        Dim dt As DataTable = db.FillDataTable(SqlClient, constr, "SELECT TOP 1 [ID], [Name] FROM [P] ORDER BY [ID]")
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal(1, dt.Rows(0)("ID"))
+        Assert.Equal("Diode", dt.Rows(0)("Name"))
+        Assert.Equal("2", db.OneResult(SqlClient, constr, "SELECT COUNT(*) FROM [P]"))
+        Assert.True(db.DropDatabase(5, SqlClient, m_server.ConnectionString("master"), New ArrayList From {"Parts"}))
+        Assert.False(File.Exists(Path.Combine(m_server.Folder, "Parts.sqlite")))
+    End Sub
+
+    <Fact>
+    Public Sub StatementWithASyntaxErrorComesBackAsAnError()
+        Assert.Equal("error", New CDbCom().OneResult(SqlClient, m_server.ConnectionString("master"), "SELEC 1"))
+    End Sub
+
+End Class
