@@ -55,8 +55,55 @@ Public Class SqlServerTests
     End Sub
 
     <Fact>
+    Public Sub BulkCopyPutsTheRowsIntoTheTargetTable()
+        Dim db As New CDbCom
+        Assert.True(db.CreateDatabaseSimple(5, SqlClient, m_server.ConnectionString("master"), New ArrayList From {"Bulk"}))
+        Dim constr As String = m_server.ConnectionString("Bulk")
+        db.DirectCommand(SqlClient, constr, "CREATE TABLE [Source] ([ID] INT, [Name] NVARCHAR(MAX))")
+        db.DirectCommand(SqlClient, constr, "CREATE TABLE [Target] ([ID] INT, [Name] NVARCHAR(MAX))")
+        db.DirectCommand(SqlClient, constr, "INSERT INTO [Source] VALUES (1, N'Diode'), (2, NULL)")
+        Assert.Equal(-1.0, db.BulkCopyColumns(5, 5, SqlClient, SqlClient, constr, constr, New ArrayList From {"Source"}, New ArrayList From {"Target"},
+                                              New ArrayList From {"Source", "ID", "Source", "Name"}))
+        Dim dt As DataTable = db.FillDataTable(SqlClient, constr, "SELECT [ID], [Name] FROM [Target] ORDER BY [ID]")
+        Assert.Equal({"1|Diode", "2|"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & "|" & r(1).ToString).ToArray)
+    End Sub
+
+    <Fact>
     Public Sub StatementWithASyntaxErrorComesBackAsAnError()
         Assert.Equal("error", New CDbCom().OneResult(SqlClient, m_server.ConnectionString("master"), "SELEC 1"))
+    End Sub
+
+End Class
+
+Public Class AliasLayerTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Private Const SqlClient As String = "System.Data.SqlClient"
+    Private ReadOnly m_server As SqlServerFixture
+
+    Public Sub New(ByVal Server As SqlServerFixture)
+        m_server = Server
+    End Sub
+
+    <Fact>
+    Public Sub AliasTablesAndRowsThroughTheAliasLayer()
+        Assert.True(New CDbCom().CreateDatabaseSimple(5, SqlClient, m_server.ConnectionString("master"), New ArrayList From {"Alias"}))
+        Dim constr As String = m_server.ConnectionString("Alias")
+        Dim l1 As New CDbCom_L1
+        l1.CreateMySysDefTables(5, SqlClient, constr)
+        Assert.True(l1.CreateMySysDefTables(5, SqlClient, constr))
+        l1.CreateDefaultTable(5, SqlClient, constr, New ArrayList From {"Parts"})
+        Assert.True(l1.TableExist(5, SqlClient, constr, New ArrayList From {"Parts"}))
+        l1.AddColumns(5, SqlClient, constr, New ArrayList From {"Parts"}, New ArrayList From {"Parts", "Name", "nvarchar(255)", "DEFAULT ''", "Parts", "Price", "float", ""})
+        Assert.True(l1.ColumnExist(5, SqlClient, constr, New ArrayList From {"Parts"}, New ArrayList From {"Parts", "Price"}))
+        Assert.Equal(1.0, l1.InsertInto(5, SqlClient, constr, New ArrayList From {"Parts"}, New ArrayList From {"Parts", "Name", "'Diode'", "Parts", "Price", "1.5"}))
+        Dim diode As New ArrayList From {"Parts", "Name", "=", "'Diode'"}
+        Assert.Equal(1.0, l1.UpdateWhere(5, SqlClient, constr, New ArrayList From {"Parts"}, New ArrayList From {"Parts", "Price", "2.5"}, diode))
+        Dim dt As DataTable = l1.SelectWhere(5, SqlClient, constr, New ArrayList From {"Parts"}, New ArrayList From {"Parts", "Name", "Parts", "Price"}, diode)
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal(2.5, dt.Rows(0)("Price"))
+        Assert.Equal(1.0, l1.DeleteWhere(5, SqlClient, constr, New ArrayList From {"Parts"}, diode))
+        Assert.Equal(0, l1.SelectWhere(5, SqlClient, constr, New ArrayList From {"Parts"}, New ArrayList From {"Parts", "Name"}, diode).Rows.Count)
     End Sub
 
 End Class

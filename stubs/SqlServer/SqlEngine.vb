@@ -3,7 +3,7 @@
 Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 
-Friend Class SqlEngine
+Partial Friend Class SqlEngine
 
     ''' <summary>An error with SQL Server's number for it.</summary>
     Public Class SqlError
@@ -68,6 +68,41 @@ Friend Class SqlEngine
             If message <> "" Then Throw New SqlError(911, "Database '" & m.Groups(1).Value.Trim("["c, "]"c) & "' does not exist. Make sure that the name is entered correctly.")
             Return -1
         End If
+        m = Regex.Match(Sql, "^\s*select @@trancount;\s*SET FMTONLY ON select \* from (.+?) SET FMTONLY OFF exec \.\.sp_tablecollations_\d+ N'.*'\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        If m.Success Then
+            Dim trancount As DataTable = NewTable("count:Int32")
+            trancount.Rows.Add(0)
+            ResultSet(trancount.CreateDataReader())
+            Dim columns As New List(Of String)
+            Try
+                Using cmd As New SqliteCommand("SELECT * FROM " & m.Groups(1).Value & " LIMIT 0", m_connection)
+                    Using reader As SqliteDataReader = cmd.ExecuteReader()
+                        ResultSet(reader)
+                        For i As Integer = 0 To reader.FieldCount - 1
+                            columns.Add(reader.GetName(i))
+                        Next
+                    End Using
+                End Using
+            Catch ex As SqliteException
+                Throw AsSqlError(ex.Message)
+            End Try
+            Dim collations As DataTable = NewTable("colid:Int32", "name", "tds_collation", "collation_name")
+            For i As Integer = 0 To columns.Count - 1
+                collations.Rows.Add(i + 1, columns(i), DBNull.Value, DBNull.Value)
+            Next
+            ResultSet(collations.CreateDataReader())
+            Return -1
+        End If
+        m = Regex.Match(Sql, "^\s*insert\s+bulk\s+(\S+)\s*\(", RegexOptions.IgnoreCase)
+        If m.Success Then
+            BulkTable = m.Groups(1).Value
+            Return -1
+        End If
+        Dim catalog As DataTable = CatalogQuery(Sql, Parameters)
+        If catalog IsNot Nothing Then
+            ResultSet(catalog.CreateDataReader())
+            Return catalog.Rows.Count
+        End If
         Try
             Using cmd As New SqliteCommand(Translate(Sql), m_connection)
                 For Each p As KeyValuePair(Of String, Object) In Parameters
@@ -86,6 +121,31 @@ Friend Class SqlEngine
         End Try
     End Function
 
+    ''' <summary>The table that the last INSERT BULK named, which the bulk load's rows go to.</summary>
+    Public BulkTable As String = ""
+
+    ''' <summary>Inserts the rows of a bulk load into BulkTable; returns how many.</summary>
+    Public Function BulkInsert(ByVal Columns As List(Of String), ByVal Rows As List(Of Object())) As Long
+        Dim sql As String = "INSERT INTO " & BulkTable & " (" & String.Join(",", Columns.Select(Function(c) "[" & c & "]").ToArray) & ") VALUES (" &
+                            String.Join(",", Enumerable.Range(0, Columns.Count).Select(Function(i) "@p" & i).ToArray) & ")"
+        Try
+            Using tx As SqliteTransaction = m_connection.BeginTransaction()
+                For Each row As Object() In Rows
+                    Using cmd As New SqliteCommand(sql, m_connection, tx)
+                        For i As Integer = 0 To Columns.Count - 1
+                            cmd.Parameters.AddWithValue("@p" & i, row(i))
+                        Next
+                        cmd.ExecuteNonQuery()
+                    End Using
+                Next
+                tx.Commit()
+            End Using
+        Catch ex As SqliteException
+            Throw AsSqlError(ex.Message)
+        End Try
+        Return Rows.Count
+    End Function
+
     ''' <summary>SQLite's message as SQL Server's error for the same fault.</summary>
     Private Shared Function AsSqlError(ByVal Message As String) As SqlError
         Dim m As Match = Regex.Match(Message, "near ""([^""]*)"": syntax error")
@@ -100,14 +160,48 @@ Friend Class SqlEngine
         Return New SqlError(50000, Message)
     End Function
 
-    ''' <summary>What SQLite takes otherwise than SQL Server: TOP, N'' literals, the (MAX) types, GETDATE().</summary>
+    ''' <summary>What SQLite takes otherwise than SQL Server: TOP, N'' literals, the (MAX) types (as the longest length, which the catalog reports as -1), GETDATE(), NEWID() and ROWGUIDCOL, several columns in one ADD, ADD and DROP of a
+    ''' primary-key or unique constraint (as a unique index), qualified columns of an INSERT
+    ''' list and of an UPDATE's SET.</summary>
     Public Shared Function Translate(ByVal Sql As String) As String
         Dim m As Match = Regex.Match(Sql, "^(\s*SELECT\s+(?:DISTINCT\s+)?)TOP\s*\(?\s*(\d+)\s*\)?\s+", RegexOptions.IgnoreCase)
         If m.Success Then Sql = m.Groups(1).Value & Sql.Substring(m.Length).TrimEnd().TrimEnd(";"c) & " LIMIT " & m.Groups(2).Value
         Sql = Regex.Replace(Sql, "(?<![\w'])N'", "'")
-        Sql = Regex.Replace(Sql, "\bN?VARCHAR\s*\(\s*MAX\s*\)", "TEXT", RegexOptions.IgnoreCase)
+        Sql = Regex.Replace(Sql, "\b(N?VARCHAR|VARBINARY)\s*\(\s*MAX\s*\)", "$1(2147483647)", RegexOptions.IgnoreCase)
         Sql = Regex.Replace(Sql, "\bGETDATE\s*\(\s*\)", "CURRENT_TIMESTAMP", RegexOptions.IgnoreCase)
+        Sql = Regex.Replace(Sql, "\bNEWID\s*\(\s*\)", "(lower(hex(randomblob(4)))||'-'||lower(hex(randomblob(2)))||'-'||lower(hex(randomblob(2)))||'-'||lower(hex(randomblob(2)))||'-'||lower(hex(randomblob(6))))", RegexOptions.IgnoreCase)
+        Sql = Regex.Replace(Sql, "\s+ROWGUIDCOL\b", "", RegexOptions.IgnoreCase)
+        m = Regex.Match(Sql, "^\s*ALTER\s+TABLE\s+(\S+)\s+ADD\s+CONSTRAINT\s+(\S+)\s+(PRIMARY\s+KEY|UNIQUE)\s*(?:CLUSTERED|NONCLUSTERED)?\s*(\(.*\))\s*;?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        If m.Success Then Sql = "CREATE UNIQUE INDEX " & m.Groups(2).Value & " ON " & m.Groups(1).Value & " " & m.Groups(4).Value
+        m = Regex.Match(Sql, "^\s*ALTER\s+TABLE\s+\S+\s+DROP\s+CONSTRAINT\s+(\S+)\s*;?\s*$", RegexOptions.IgnoreCase)
+        If m.Success Then Sql = "DROP INDEX IF EXISTS " & m.Groups(1).Value
+        m = Regex.Match(Sql, "^(\s*UPDATE\s+\S+\s+SET\s+)(.*?)(\s+WHERE\s+.*)?$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        If m.Success Then Sql = m.Groups(1).Value & Regex.Replace(m.Groups(2).Value, "(?<=^|,)(\s*)(\[[^\]]*\]|\w+)\.(?=(\[[^\]]*\]|\w+)\s*=)", "$1") & m.Groups(3).Value
+        m = Regex.Match(Sql, "^(\s*INSERT\s+INTO\s+\S+\s*)(\([^)]*\))", RegexOptions.IgnoreCase)
+        If m.Success Then Sql = m.Groups(1).Value & Regex.Replace(m.Groups(2).Value, "(\[[^\]]*\]|\w+)\.", "") & Sql.Substring(m.Length)
+        m = Regex.Match(Sql, "^\s*ALTER\s+TABLE\s+(\S+)\s+ADD\s+(?!CONSTRAINT\b)(.*?);?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        If m.Success Then Sql = String.Join(";" & vbLf, SplitTopLevel(m.Groups(2).Value).Select(Function(c) "ALTER TABLE " & m.Groups(1).Value & " ADD COLUMN " & c).ToArray)
         Return Sql
+    End Function
+
+    ''' <summary>A list split at the commas outside parentheses and quotes.</summary>
+    Private Shared Function SplitTopLevel(ByVal List As String) As List(Of String)
+        Dim parts As New List(Of String)
+        Dim depth As Integer = 0, quoted As Boolean = False, start As Integer = 0
+        For i As Integer = 0 To List.Length - 1
+            Select Case List(i)
+                Case "'"c : quoted = Not quoted
+                Case "("c : If Not quoted Then depth += 1
+                Case ")"c : If Not quoted Then depth -= 1
+                Case ","c
+                    If Not quoted AndAlso depth = 0 Then
+                        parts.Add(List.Substring(start, i - start).Trim)
+                        start = i + 1
+                    End If
+            End Select
+        Next
+        parts.Add(List.Substring(start).Trim)
+        Return parts
     End Function
 
 End Class

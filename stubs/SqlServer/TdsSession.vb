@@ -234,10 +234,33 @@ Friend Class TdsSession
         Done(DONE_MORE Or DONE_COUNT, count)
     End Sub
 
-    ''' <summary>Bulk load: the rows SqlBulkCopy sends, inserted into the table its INSERT BULK named.</summary>
+    ''' <summary>Bulk load: the columns and rows SqlBulkCopy sends, inserted into the table its INSERT BULK named.</summary>
     Private Sub BulkLoad(ByVal p() As Byte)
-        ErrorToken(50000, "Bulk load is not supported.")
-        Done(DONE_ERROR, 0)
+        Dim r As New BinaryReader(New MemoryStream(p), Encoding.Unicode)
+        Dim columns As New List(Of String)
+        Dim types As New List(Of TdsValues.TypeInfo)
+        Dim rows As New List(Of Object())
+        Try
+            Do While r.BaseStream.Position < r.BaseStream.Length
+                Select Case r.ReadByte()
+                    Case &H81
+                        For i As Integer = 1 To r.ReadUInt16()
+                            r.ReadUInt32()
+                            r.ReadUInt16()
+                            types.Add(TdsValues.ReadTypeInfo(r))
+                            columns.Add(Encoding.Unicode.GetString(r.ReadBytes(r.ReadByte() * 2)))
+                        Next
+                    Case &HD1
+                        rows.Add(types.Select(Function(t) TdsValues.ReadData(r, t)).ToArray)
+                    Case Else
+                        Exit Do
+                End Select
+            Loop
+            Done(DONE_COUNT, m_engine.BulkInsert(columns, rows))
+        Catch ex As SqlEngine.SqlError
+            ErrorToken(ex.Number, ex.Message)
+            Done(DONE_ERROR, 0)
+        End Try
     End Sub
 
 #End Region

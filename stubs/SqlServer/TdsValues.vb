@@ -15,7 +15,7 @@ Friend Module TdsValues
     ''' <summary>The TDS type of a result column, from the type SQLite declares for it, else from its values' type.</summary>
     Public Function KindOf(ByVal Declared As String, ByVal FieldType As Type) As Kind
         Dim d As String = If(Declared, "").ToUpperInvariant
-        If d.Contains("BIGINT") Then Return Kind.BigInt
+        If d.Contains("BIGINT") OrElse d = "INT64" Then Return Kind.BigInt
         If d.Contains("INT") Then Return Kind.Int
         If d.Contains("BIT") OrElse d.Contains("BOOL") Then Return Kind.Bit
         If d.Contains("REAL") OrElse d.Contains("FLOA") OrElse d.Contains("DOUB") OrElse d.Contains("DEC") OrElse d.Contains("NUMERIC") OrElse d.Contains("MONEY") Then Return Kind.Float
@@ -69,13 +69,44 @@ Friend Module TdsValues
         End Select
     End Sub
 
+    ''' <summary>A TYPE_INFO: the type, and the length, maximum length or scale that it carries.</summary>
+    Public Class TypeInfo
+        Public Type As Byte
+        Public Length As Integer
+        Public Scale As Integer
+    End Class
+
     ''' <summary>A parameter's value from its TYPE_INFO and data, as SqlClient sends it.</summary>
     Public Function Read(ByVal r As BinaryReader) As Object
-        Dim type As Byte = r.ReadByte()
+        Return ReadData(r, ReadTypeInfo(r))
+    End Function
+
+    Public Function ReadTypeInfo(ByVal r As BinaryReader) As TypeInfo
+        Dim t As New TypeInfo With {.Type = r.ReadByte()}
+        Select Case t.Type
+            Case &H26, &H68, &H6D, &H6F, &H24, &H6E
+                t.Length = r.ReadByte()
+            Case &H6A, &H6C
+                t.Length = r.ReadByte() : r.ReadByte() : t.Scale = r.ReadByte()
+            Case &H2A, &H29
+                t.Scale = r.ReadByte()
+            Case &HE7, &HA7, &HEF, &HAF
+                t.Length = r.ReadUInt16() : r.ReadBytes(5)
+            Case &HA5, &HAD
+                t.Length = r.ReadUInt16()
+            Case &H28, &H7F, &H38, &H34, &H30, &H32, &H3E, &H3B, &H3D
+            Case Else
+                Throw New SqlEngine.SqlError(8009, "The parameter type 0x" & t.Type.ToString("X2") & " is not supported.")
+        End Select
+        Return t
+    End Function
+
+    ''' <summary>A value of a column or parameter of the given type.</summary>
+    Public Function ReadData(ByVal r As BinaryReader, ByVal t As TypeInfo) As Object
+        Dim type As Byte = t.Type
         Select Case type
             Case &H26, &H68, &H6D, &H6F, &H24, &H6E, &H7F, &H38, &H34, &H30, &H32, &H3E, &H3B, &H3D
                 Dim fixedLength As Integer = FixedSize(type)
-                If fixedLength < 0 Then r.ReadByte()
                 Dim length As Integer = If(fixedLength >= 0, fixedLength, r.ReadByte())
                 If length = 0 Then Return DBNull.Value
                 Dim data() As Byte = r.ReadBytes(length)
@@ -97,7 +128,6 @@ Friend Module TdsValues
                         Return value
                 End Select
             Case &H6A, &H6C
-                Dim scale As Integer = r.ReadBytes(3)(2)
                 Dim length As Integer = r.ReadByte()
                 If length = 0 Then Return DBNull.Value
                 Dim sign As Byte = r.ReadByte()
@@ -106,10 +136,9 @@ Friend Module TdsValues
                 For i As Integer = magnitude.Length - 1 To 0 Step -1
                     value = value * 256D + magnitude(i)
                 Next
-                value /= CDec(Math.Pow(10, scale))
+                value /= CDec(Math.Pow(10, t.Scale))
                 Return If(sign = 0, -value, value)
             Case &H2A, &H28, &H29
-                Dim scale As Integer = If(type = &H28, 0, r.ReadByte())
                 Dim length As Integer = r.ReadByte()
                 If length = 0 Then Return DBNull.Value
                 Dim data() As Byte = r.ReadBytes(length)
@@ -118,15 +147,13 @@ Friend Module TdsValues
                 For i As Integer = timeLength - 1 To 0 Step -1
                     ticks = (ticks << 8) Or data(i)
                 Next
-                ticks *= CLng(Math.Pow(10, 7 - scale))
+                ticks *= CLng(Math.Pow(10, 7 - t.Scale))
                 If type = &H29 Then Return New TimeSpan(ticks).ToString
                 Dim days As Integer = data(timeLength) Or (CInt(data(timeLength + 1)) << 8) Or (CInt(data(timeLength + 2)) << 16)
                 Return New Date(1, 1, 1).AddDays(days).AddTicks(ticks)
-            Case &HE7, &HA7, &HEF, &HAF, &HA5, &HAD
-                Dim maxLength As Integer = r.ReadUInt16()
-                If type <> &HA5 AndAlso type <> &HAD Then r.ReadBytes(5)
+            Case Else
                 Dim data() As Byte
-                If maxLength = &HFFFF Then
+                If t.Length = &HFFFF Then
                     If r.ReadInt64() = -1 Then Return DBNull.Value
                     Dim all As New MemoryStream
                     Do
@@ -142,8 +169,6 @@ Friend Module TdsValues
                 End If
                 If type = &HA5 OrElse type = &HAD Then Return data
                 Return If(type = &HE7 OrElse type = &HEF, Encoding.Unicode.GetString(data), Encoding.GetEncoding(1252).GetString(data))
-            Case Else
-                Throw New SqlEngine.SqlError(8009, "The parameter type 0x" & type.ToString("X2") & " is not supported.")
         End Select
     End Function
 
