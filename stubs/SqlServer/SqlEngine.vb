@@ -46,7 +46,11 @@ Partial Friend Class SqlEngine
         m_connection = Nothing
     End Sub
 
-    ''' <summary>Runs a batch; each result set goes to ResultSet. Returns the rows changed, -1 for a batch that changes no rows (DDL).</summary>
+    ''' <summary>
+    ''' Runs a batch; each result set goes to ResultSet. Returns the rows changed, -1 for a batch that
+    ''' changes no rows (DDL). Logins, users and their roles are taken and kept nowhere: any login may
+    ''' connect.
+    ''' </summary>
     Public Function Execute(ByVal Sql As String, ByVal Parameters As List(Of KeyValuePair(Of String, Object)), ByVal ResultSet As Action(Of IDataReader)) As Long
         PreviousDatabase = Database
         Dim m As Match = Regex.Match(Sql, "^\s*(CREATE|DROP)\s+DATABASE\s+(\S+)\s*;?\s*$", RegexOptions.IgnoreCase)
@@ -98,13 +102,20 @@ Partial Friend Class SqlEngine
             BulkTable = m.Groups(1).Value
             Return -1
         End If
+        If Regex.IsMatch(Sql, "^\s*((CREATE|DROP)\s+(LOGIN|USER)\b|EXEC\s+sp_(add|drop)(srv)?rolemember\b)", RegexOptions.IgnoreCase) Then Return -1
+        m = Regex.Match(Sql, "^\s*ALTER\s+TABLE\s+(\S+)\s+ALTER\s+COLUMN\s+(\S+)\s+(.*?);?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        If m.Success Then
+            AlterColumn(m.Groups(1).Value.Trim("["c, "]"c), m.Groups(2).Value.Trim("["c, "]"c), m.Groups(3).Value)
+            Return -1
+        End If
         Dim catalog As DataTable = CatalogQuery(Sql, Parameters)
         If catalog IsNot Nothing Then
             ResultSet(catalog.CreateDataReader())
             Return catalog.Rows.Count
         End If
         Try
-            Using cmd As New SqliteCommand(Translate(Sql), m_connection)
+            Sql = Translate(Sql)
+            Using cmd As New SqliteCommand(Sql, m_connection)
                 For Each p As KeyValuePair(Of String, Object) In Parameters
                     cmd.Parameters.AddWithValue(p.Key, p.Value)
                 Next
@@ -146,6 +157,27 @@ Partial Friend Class SqlEngine
         Return Rows.Count
     End Function
 
+    ''' <summary>
+    ''' ALTER COLUMN, which SQLite lacks: the column's declaration in the table's stored CREATE
+    ''' statement is replaced (SQLite keeps the values whatever the declared type).
+    ''' </summary>
+    Private Sub AlterColumn(ByVal Table As String, ByVal Column As String, ByVal Declaration As String)
+        Dim rows As List(Of Object()) = Query("SELECT sql FROM sqlite_master WHERE type = 'table' AND name = '" & Table.Replace("'", "''") & "'")
+        If rows.Count = 0 Then Throw New SqlError(4902, "Cannot find the object """ & Table & """ because it does not exist or you do not have permissions.")
+        Dim create As String = rows(0)(0).ToString
+        Dim open As Integer = create.IndexOf("("c)
+        Dim items As List(Of String) = SplitTopLevel(create.Substring(open + 1, create.LastIndexOf(")"c) - open - 1))
+        Dim index As Integer = items.FindIndex(Function(i) Regex.IsMatch(i, "^[\[""]?" & Regex.Escape(Column) & "[\]""]?\s", RegexOptions.IgnoreCase))
+        If index < 0 Then Throw New SqlError(4924, "ALTER TABLE ALTER COLUMN failed because column '" & Column & "' does not exist in table '" & Table & "'.")
+        items(index) = "[" & Column & "] " & Translate(Declaration)
+        Dim version As Long = CLng(Query("PRAGMA schema_version")(0)(0))
+        Using cmd As New SqliteCommand("PRAGMA writable_schema = ON; UPDATE sqlite_master SET sql = @sql WHERE type = 'table' AND name = @name; PRAGMA schema_version = " & (version + 1) & "; PRAGMA writable_schema = OFF;", m_connection)
+            cmd.Parameters.AddWithValue("@sql", create.Substring(0, open + 1) & String.Join(", ", items.ToArray) & ")")
+            cmd.Parameters.AddWithValue("@name", Table)
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
     ''' <summary>SQLite's message as SQL Server's error for the same fault.</summary>
     Private Shared Function AsSqlError(ByVal Message As String) As SqlError
         Dim m As Match = Regex.Match(Message, "near ""([^""]*)"": syntax error")
@@ -162,7 +194,7 @@ Partial Friend Class SqlEngine
 
     ''' <summary>What SQLite takes otherwise than SQL Server: TOP, N'' literals, the (MAX) types (as the longest length, which the catalog reports as -1), GETDATE(), NEWID() and ROWGUIDCOL, several columns in one ADD, ADD and DROP of a
     ''' primary-key or unique constraint (as a unique index), qualified columns of an INSERT
-    ''' list and of an UPDATE's SET.</summary>
+    ''' list and of an UPDATE's SET, UPDATE … FROM … INNER JOIN, SELECT … INTO, sp_rename.</summary>
     Public Shared Function Translate(ByVal Sql As String) As String
         Dim m As Match = Regex.Match(Sql, "^(\s*SELECT\s+(?:DISTINCT\s+)?)TOP\s*\(?\s*(\d+)\s*\)?\s+", RegexOptions.IgnoreCase)
         If m.Success Then Sql = m.Groups(1).Value & Sql.Substring(m.Length).TrimEnd().TrimEnd(";"c) & " LIMIT " & m.Groups(2).Value
@@ -175,7 +207,18 @@ Partial Friend Class SqlEngine
         If m.Success Then Sql = "CREATE UNIQUE INDEX " & m.Groups(2).Value & " ON " & m.Groups(1).Value & " " & m.Groups(4).Value
         m = Regex.Match(Sql, "^\s*ALTER\s+TABLE\s+\S+\s+DROP\s+CONSTRAINT\s+(\S+)\s*;?\s*$", RegexOptions.IgnoreCase)
         If m.Success Then Sql = "DROP INDEX IF EXISTS " & m.Groups(1).Value
-        m = Regex.Match(Sql, "^(\s*UPDATE\s+\S+\s+SET\s+)(.*?)(\s+WHERE\s+.*)?$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        m = Regex.Match(Sql, "^(\s*UPDATE\s+(\S+)\s+SET\s+.*?)\s+FROM\s+\2\s+INNER\s+JOIN\s+(\S+)\s+ON\s+(.*?)(?:\s+WHERE\s+(.*))?$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        If m.Success Then Sql = m.Groups(1).Value & " FROM " & m.Groups(3).Value & " WHERE (" & m.Groups(4).Value & ")" & If(m.Groups(5).Success, " AND (" & m.Groups(5).Value & ")", "")
+        m = Regex.Match(Sql, "^\s*SELECT\s+(.*?)\s+INTO\s+(\S+)\s+(FROM\s+.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        If m.Success Then Sql = "CREATE TABLE " & m.Groups(2).Value & " AS SELECT " & m.Groups(1).Value & " " & m.Groups(3).Value
+        m = Regex.Match(Sql, "^\s*EXEC\s+sp_rename\s+'([^']*)'\s*,\s*'([^']*)'\s*(,\s*'COLUMN')?\s*$", RegexOptions.IgnoreCase)
+        If m.Success AndAlso m.Groups(3).Success Then
+            Dim dot As Integer = m.Groups(1).Value.LastIndexOf("."c)
+            Sql = "ALTER TABLE " & m.Groups(1).Value.Substring(0, dot) & " RENAME COLUMN " & m.Groups(1).Value.Substring(dot + 1) & " TO [" & m.Groups(2).Value.Trim("["c, "]"c) & "]"
+        ElseIf m.Success Then
+            Sql = "ALTER TABLE " & m.Groups(1).Value & " RENAME TO [" & m.Groups(2).Value.Trim("["c, "]"c) & "]"
+        End If
+        m = Regex.Match(Sql, "^(\s*UPDATE\s+\S+\s+SET\s+)(.*?)(\s+(?:FROM|WHERE)\s+.*)?$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         If m.Success Then Sql = m.Groups(1).Value & Regex.Replace(m.Groups(2).Value, "(?<=^|,)(\s*)(\[[^\]]*\]|\w+)\.(?=(\[[^\]]*\]|\w+)\s*=)", "$1") & m.Groups(3).Value
         m = Regex.Match(Sql, "^(\s*INSERT\s+INTO\s+\S+\s*)(\([^)]*\))", RegexOptions.IgnoreCase)
         If m.Success Then Sql = m.Groups(1).Value & Regex.Replace(m.Groups(2).Value, "(\[[^\]]*\]|\w+)\.", "") & Sql.Substring(m.Length)
