@@ -73,8 +73,13 @@ Partial Friend Class SqlEngine
         If Sql.Contains("INFORMATION_SCHEMA.TABLE_CONSTRAINTS") AndAlso Sql.Contains("FOREIGN KEY") Then
             Dim dt As DataTable = NewTable("CONSTRAINT_CATALOG", "CONSTRAINT_SCHEMA", "CONSTRAINT_NAME", "TABLE_CATALOG", "TABLE_SCHEMA", "TABLE_NAME", "CONSTRAINT_TYPE", "IS_DEFERRABLE", "INITIALLY_DEFERRED")
             For Each t As String() In Tables().Where(Function(x) table = "" OrElse x(0) = table)
-                For Each f As Object() In Pragma("foreign_key_list", t(0)).Where(Function(x) CInt(x(1)) = 0)
-                    Dim constraint As String = "FK_" & t(0) & "_" & f(2).ToString & "_" & f(0).ToString
+                Dim names As New List(Of String)
+                For Each item As String In Definition(t(0))
+                    Dim named As Match = Regex.Match(item, "^CONSTRAINT\s+(\S+)\s+FOREIGN\s+KEY", RegexOptions.IgnoreCase)
+                    If named.Success Then names.Add(named.Groups(1).Value.Trim("["c, "]"c))
+                Next
+                If names.Count = 0 Then names = Pragma("foreign_key_list", t(0)).Where(Function(x) CInt(x(1)) = 0).Select(Function(f) "FK_" & t(0) & "_" & f(2).ToString & "_" & f(0).ToString).ToList
+                For Each constraint As String In names
                     If restriction("@Name") = "" OrElse constraint = restriction("@Name") Then dt.Rows.Add(Database, "dbo", constraint, Database, "dbo", t(0), "FOREIGN KEY", "NO", "NO")
                 Next
             Next
@@ -96,7 +101,7 @@ Partial Friend Class SqlEngine
     ''' <summary>The database's tables and views: name, and BASE TABLE or VIEW.</summary>
     Private Function Tables() As List(Of String())
         Dim list As New List(Of String())
-        For Each row As Object() In Query("SELECT name, type FROM sqlite_master WHERE type IN ('table', 'view') AND name NOT LIKE 'sqlite%' ORDER BY name")
+        For Each row As Object() In Query("SELECT name, type FROM sqlite_master WHERE type IN ('table', 'view') AND name NOT LIKE 'sqlite%' AND name <> '" & ProcedureTable & "' ORDER BY name")
             list.Add(New String() {row(0).ToString, If(row(1).ToString = "view", "VIEW", "BASE TABLE")})
         Next
         Return list

@@ -37,6 +37,7 @@ Partial Friend Class SqlEngine
         Close()
         m_connection = New SqliteConnection("Data Source=" & FileOf(Name))
         m_connection.Open()
+        Query("PRAGMA foreign_keys = ON")
         Database = Name
         Return ""
     End Function
@@ -103,6 +104,50 @@ Partial Friend Class SqlEngine
             Return -1
         End If
         If Regex.IsMatch(Sql, "^\s*((CREATE|DROP)\s+(LOGIN|USER)\b|EXEC\s+sp_(add|drop)(srv)?rolemember\b)", RegexOptions.IgnoreCase) Then Return -1
+        m = Regex.Match(Sql, "^\s*ALTER\s+TABLE\s+(\S+)\s+ADD\s+(CONSTRAINT\s+\S+\s+FOREIGN\s+KEY\s*\(.*?)\s*;?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        If m.Success Then
+            Dim table As String = m.Groups(1).Value.Trim("["c, "]"c)
+            Dim items As List(Of String) = Definition(table)
+            items.Add(Regex.Replace(m.Groups(2).Value, "SET\s+DEFAULT\s+\S+", "SET DEFAULT", RegexOptions.IgnoreCase))
+            StoreDefinition(table, items)
+            Return -1
+        End If
+        m = Regex.Match(Sql, "^\s*ALTER\s+TABLE\s+(\S+)\s+DROP\s+CONSTRAINT\s+(\S+)\s*;?\s*$", RegexOptions.IgnoreCase)
+        If m.Success Then
+            Dim table As String = m.Groups(1).Value.Trim("["c, "]"c)
+            Dim items As List(Of String) = Definition(table)
+            If items.RemoveAll(Function(i) Regex.IsMatch(i, "^CONSTRAINT\s+" & Regex.Escape(m.Groups(2).Value) & "\s", RegexOptions.IgnoreCase)) > 0 Then
+                StoreDefinition(table, items)
+                Return -1
+            End If
+        End If
+        m = Regex.Match(Sql, "^\s*CREATE\s+PROC(?:EDURE)?\s+(\S+)\s*(.*?)\s+AS\s+(.*?);?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        If m.Success Then
+            Query("CREATE TABLE IF NOT EXISTS [" & ProcedureTable & "] (name TEXT PRIMARY KEY, parameters TEXT, body TEXT)")
+            Using cmd As New SqliteCommand("INSERT INTO [" & ProcedureTable & "] VALUES (@name, @parameters, @body)", m_connection)
+                cmd.Parameters.AddWithValue("@name", m.Groups(1).Value.Trim("["c, "]"c).ToLowerInvariant)
+                cmd.Parameters.AddWithValue("@parameters", m.Groups(2).Value)
+                cmd.Parameters.AddWithValue("@body", m.Groups(3).Value)
+                Try
+                    cmd.ExecuteNonQuery()
+                Catch ex As SqliteException
+                    Throw New SqlError(2714, "There is already an object named '" & m.Groups(1).Value & "' in the database.")
+                End Try
+            End Using
+            Return -1
+        End If
+        m = Regex.Match(Sql, "^\s*DROP\s+PROC(?:EDURE)?\s+(\S+)\s*;?\s*$", RegexOptions.IgnoreCase)
+        If m.Success Then
+            Procedure(m.Groups(1).Value)
+            Query("DELETE FROM [" & ProcedureTable & "] WHERE name = '" & m.Groups(1).Value.Trim("["c, "]"c).ToLowerInvariant.Replace("'", "''") & "'")
+            Return -1
+        End If
+        m = Regex.Match(Sql, "^\s*EXEC(?:UTE)?\s+(?!(?:sys\.)?sp_)(\S+?)\s*(\s.*?)?;?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        If m.Success Then
+            Dim arguments As List(Of String) = If(m.Groups(2).Success AndAlso m.Groups(2).Value.Trim <> "", SplitTopLevel(m.Groups(2).Value), New List(Of String))
+            Dim values As List(Of Object) = arguments.Select(Function(a) CObj(Regex.Replace(a.Trim, "^N?'(.*)'$|^\[(.*)\]$", "$1$2", RegexOptions.Singleline).Replace("''", "'"))).ToList
+            Return CallProcedure(m.Groups(1).Value, values.Select(Function(v, i) New KeyValuePair(Of String, Object)("", v)).ToList, ResultSet)
+        End If
         m = Regex.Match(Sql, "^\s*ALTER\s+TABLE\s+(\S+)\s+ALTER\s+COLUMN\s+(\S+)\s+(.*?);?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         If m.Success Then
             AlterColumn(m.Groups(1).Value.Trim("["c, "]"c), m.Groups(2).Value.Trim("["c, "]"c), m.Groups(3).Value)
@@ -157,26 +202,61 @@ Partial Friend Class SqlEngine
         Return Rows.Count
     End Function
 
-    ''' <summary>
-    ''' ALTER COLUMN, which SQLite lacks: the column's declaration in the table's stored CREATE
-    ''' statement is replaced (SQLite keeps the values whatever the declared type).
-    ''' </summary>
-    Private Sub AlterColumn(ByVal Table As String, ByVal Column As String, ByVal Declaration As String)
+    ''' <summary>The items (columns and table constraints) of a table's stored CREATE statement.</summary>
+    Private Function Definition(ByVal Table As String) As List(Of String)
         Dim rows As List(Of Object()) = Query("SELECT sql FROM sqlite_master WHERE type = 'table' AND name = '" & Table.Replace("'", "''") & "'")
         If rows.Count = 0 Then Throw New SqlError(4902, "Cannot find the object """ & Table & """ because it does not exist or you do not have permissions.")
         Dim create As String = rows(0)(0).ToString
         Dim open As Integer = create.IndexOf("("c)
-        Dim items As List(Of String) = SplitTopLevel(create.Substring(open + 1, create.LastIndexOf(")"c) - open - 1))
-        Dim index As Integer = items.FindIndex(Function(i) Regex.IsMatch(i, "^[\[""]?" & Regex.Escape(Column) & "[\]""]?\s", RegexOptions.IgnoreCase))
-        If index < 0 Then Throw New SqlError(4924, "ALTER TABLE ALTER COLUMN failed because column '" & Column & "' does not exist in table '" & Table & "'.")
-        items(index) = "[" & Column & "] " & Translate(Declaration)
+        Return SplitTopLevel(create.Substring(open + 1, create.LastIndexOf(")"c) - open - 1))
+    End Function
+
+    ''' <summary>
+    ''' Stores a table's CREATE statement with new items, for what SQLite's ALTER TABLE lacks (ALTER
+    ''' COLUMN, ADD and DROP of a foreign key): SQLite keeps the rows as they are.
+    ''' </summary>
+    Private Sub StoreDefinition(ByVal Table As String, ByVal Items As List(Of String))
         Dim version As Long = CLng(Query("PRAGMA schema_version")(0)(0))
         Using cmd As New SqliteCommand("PRAGMA writable_schema = ON; UPDATE sqlite_master SET sql = @sql WHERE type = 'table' AND name = @name; PRAGMA schema_version = " & (version + 1) & "; PRAGMA writable_schema = OFF;", m_connection)
-            cmd.Parameters.AddWithValue("@sql", create.Substring(0, open + 1) & String.Join(", ", items.ToArray) & ")")
+            cmd.Parameters.AddWithValue("@sql", "CREATE TABLE [" & Table & "] (" & String.Join(", ", Items.ToArray) & ")")
             cmd.Parameters.AddWithValue("@name", Table)
             cmd.ExecuteNonQuery()
         End Using
     End Sub
+
+    Private Sub AlterColumn(ByVal Table As String, ByVal Column As String, ByVal Declaration As String)
+        Dim items As List(Of String) = Definition(Table)
+        Dim index As Integer = items.FindIndex(Function(i) Regex.IsMatch(i, "^[\[""]?" & Regex.Escape(Column) & "[\]""]?\s", RegexOptions.IgnoreCase))
+        If index < 0 Then Throw New SqlError(4924, "ALTER TABLE ALTER COLUMN failed because column '" & Column & "' does not exist in table '" & Table & "'.")
+        items(index) = "[" & Column & "] " & Translate(Declaration)
+        StoreDefinition(Table, items)
+    End Sub
+
+    ''' <summary>The table that keeps the procedures CREATE PROCEDURE makes: name, parameter list, body.</summary>
+    Private Const ProcedureTable As String = "_StandIn_Procedures"
+
+    ''' <summary>A stored procedure's parameter list and body; error 2812 where there is none.</summary>
+    Private Function Procedure(ByVal Name As String) As String()
+        Dim rows As List(Of Object()) = Nothing
+        Try
+            rows = Query("SELECT parameters, body FROM [" & ProcedureTable & "] WHERE name = '" & Name.Trim("["c, "]"c).ToLowerInvariant.Replace("'", "''") & "'")
+        Catch ex As SqliteException
+        End Try
+        If rows Is Nothing OrElse rows.Count = 0 Then Throw New SqlError(2812, "Could not find stored procedure '" & Name.Trim("["c, "]"c) & "'.")
+        Return New String() {rows(0)(0).ToString, rows(0)(1).ToString}
+    End Function
+
+    ''' <summary>Runs a stored procedure's body with its parameters: by name, or by position where the name is empty.</summary>
+    Public Function CallProcedure(ByVal Name As String, ByVal Arguments As List(Of KeyValuePair(Of String, Object)), ByVal ResultSet As Action(Of IDataReader)) As Long
+        Dim p() As String = Procedure(Name)
+        Dim names As List(Of String) = Regex.Matches(p(0), "@\w+").Cast(Of Match).Select(Function(x) x.Value).ToList
+        Dim bound As New List(Of KeyValuePair(Of String, Object))
+        For i As Integer = 0 To Arguments.Count - 1
+            Dim key As String = If(Arguments(i).Key <> "", Arguments(i).Key, If(i < names.Count, names(i), "@p" & i))
+            bound.Add(New KeyValuePair(Of String, Object)(key, Arguments(i).Value))
+        Next
+        Return Execute(p(1), bound, ResultSet)
+    End Function
 
     ''' <summary>SQLite's message as SQL Server's error for the same fault.</summary>
     Private Shared Function AsSqlError(ByVal Message As String) As SqlError
@@ -188,6 +268,7 @@ Partial Friend Class SqlEngine
         If m.Success Then Return New SqlError(207, "Invalid column name '" & m.Groups(1).Value & "'.")
         m = Regex.Match(Message, "table (\S+) already exists")
         If m.Success Then Return New SqlError(2714, "There is already an object named '" & m.Groups(1).Value & "' in the database.")
+        If Message.Contains("FOREIGN KEY constraint failed") Then Return New SqlError(547, "The statement conflicted with a FOREIGN KEY constraint.")
         If Message.Contains("UNIQUE constraint failed") Then Return New SqlError(2627, "Violation of UNIQUE KEY constraint. Cannot insert duplicate key.")
         Return New SqlError(50000, Message)
     End Function

@@ -179,7 +179,7 @@ Friend Class TdsSession
     ''' <summary>The text of a batch follows its headers.</summary>
     Private Sub Batch(ByVal p() As Byte)
         Dim headers As Integer = BitConverter.ToInt32(p, 0)
-        Execute(Encoding.Unicode.GetString(p, headers, p.Length - headers), New List(Of KeyValuePair(Of String, Object)))
+        Execute(Function(resultSet) m_engine.Execute(Encoding.Unicode.GetString(p, headers, p.Length - headers), New List(Of KeyValuePair(Of String, Object)), resultSet))
     End Sub
 
     ''' <summary>An RPC call of sp_executesql: the statement, its parameter list, the parameters.</summary>
@@ -195,18 +195,17 @@ Friend Class TdsSession
             r.ReadByte()
             values.Add(New KeyValuePair(Of String, Object)(name, TdsValues.Read(r)))
         Loop
-        If proc <> "#10" AndAlso Not proc.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase) Then
-            ErrorToken(2812, "Could not find stored procedure '" & proc & "'.")
-            Done(DONE_ERROR, 0)
-            Exit Sub
+        If proc = "#10" OrElse proc.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase) Then
+            Execute(Function(resultSet) m_engine.Execute(values(0).Value.ToString, values.Skip(2).ToList, resultSet))
+        Else
+            Execute(Function(resultSet) m_engine.CallProcedure(proc, values, resultSet))
         End If
-        Execute(values(0).Value.ToString, values.Skip(2).ToList)
     End Sub
 
     ''' <summary>Runs SQL and sends its result sets, then a DONE with the rows changed (none for DDL), or the error.</summary>
-    Private Sub Execute(ByVal Sql As String, ByVal Parameters As List(Of KeyValuePair(Of String, Object)))
+    Private Sub Execute(ByVal Run As Func(Of Action(Of IDataReader), Long))
         Try
-            Dim rows As Long = m_engine.Execute(Sql, Parameters, AddressOf SendResultSet)
+            Dim rows As Long = Run(AddressOf SendResultSet)
             If m_engine.Database <> m_engine.PreviousDatabase Then EnvChange(1, m_engine.Database, m_engine.PreviousDatabase)
             Done(If(rows < 0, 0, DONE_COUNT), Math.Max(rows, 0))
         Catch ex As SqlEngine.SqlError
