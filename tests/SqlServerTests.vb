@@ -69,6 +69,24 @@ Public Class SqlServerTests
     End Sub
 
     <Fact>
+    Public Sub StatementsSQLiteLacksAreCarriedOut()
+        Dim db As New CDbCom
+        Assert.True(db.CreateDatabaseSimple(5, SqlClient, m_server.ConnectionString("master"), New ArrayList From {"Shapes"}))
+        Dim constr As String = m_server.ConnectionString("Shapes")
+        db.DirectCommand(SqlClient, constr, "CREATE TABLE [Old] ([ID] INT, [Text] NVARCHAR(50))")
+        db.DirectCommand(SqlClient, constr, "INSERT INTO [Old] VALUES (1, N'One')")
+        Assert.True(db.RenameTable(5, SqlClient, constr, New ArrayList From {"Old"}, New ArrayList From {"Parts"}))
+        Assert.True(db.RenameColumn(5, SqlClient, constr, New ArrayList From {"Parts"}, New ArrayList From {"Parts", "Text"}, New ArrayList From {"Parts", "Name"}))
+        db.AlterColumn(5, SqlClient, constr, New ArrayList From {"Parts"}, New ArrayList From {"Parts", "Name", "nvarchar(300)", ""})
+        Assert.Equal("300", db.GetMaxLength(5, SqlClient, constr, "Parts", "Name"))
+        db.SelectInto(5, SqlClient, constr, New ArrayList From {"Parts"}, New ArrayList From {"Copy"}, New ArrayList From {"Parts", "ID", "Parts", "Name"})
+        Assert.Equal("One", db.OneResult(SqlClient, constr, "SELECT [Name] FROM [Copy] WHERE [ID] = 1"))
+        db.CreateProcedure(5, SqlClient, constr, New ArrayList From {"AddPart"}, New ArrayList From {"INSERT INTO [Parts] ([ID]) VALUES (@id)"}, New ArrayList From {"@id int"})
+        db.ExecuteProcedureNonQuery(5, SqlClient, constr, New ArrayList From {"AddPart"}, New ArrayList From {"7"})
+        Assert.Equal("2", db.OneResult(SqlClient, constr, "SELECT COUNT(*) FROM [Parts]"))
+    End Sub
+
+    <Fact>
     Public Sub StatementWithASyntaxErrorComesBackAsAnError()
         Assert.Equal("error", New CDbCom().OneResult(SqlClient, m_server.ConnectionString("master"), "SELEC 1"))
     End Sub
