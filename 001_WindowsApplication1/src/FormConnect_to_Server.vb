@@ -332,7 +332,7 @@ Public Class FormConnect_to_Server
             'Select only CADSTAR-DB'
             For Each rowIn In objDataTable.Rows
                 Dim strTempDB As String = rowIn(0).ToString
-                If strTempDB.StartsWith("CSK_MRPLINK_10_") Then
+                If strTempDB.StartsWith("SYNORIX_MRPLINK_10_") Then
                     cboDatabase.Items.Add(rowIn(0))
                 End If
 
