@@ -31,6 +31,7 @@ Partial Friend Class SqlEngine
     ''' <summary>Opens a database: "" when done, else the message of SQL Server's error 4060.</summary>
     Public Function Use(ByVal Name As String) As String
         Name = Name.Trim("["c, "]"c)
+        If Name.Equals("master", StringComparison.OrdinalIgnoreCase) Then Name = "master"
         If Not Name.Equals("master", StringComparison.OrdinalIgnoreCase) AndAlso Not File.Exists(FileOf(Name)) Then
             Return "Cannot open database """ & Name & """ requested by the login. The login failed."
         End If

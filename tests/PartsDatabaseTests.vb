@@ -1,0 +1,27 @@
+Imports WindowsApplication1
+
+''' <summary>The parts database from where FormMaster_Load goes on after its licence check: the connect dialog.</summary>
+Public Class PartsDatabaseTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Private ReadOnly m_server As SqlServerFixture
+
+    Public Sub New(ByVal Server As SqlServerFixture)
+        m_server = Server
+    End Sub
+
+    <Fact>
+    Public Sub LogOnListsADatabaseTheProgramCreated()
+        Assert.True(New CDbCom().CreateDatabaseSimple(5, "System.Data.SqlClient", m_server.ConnectionString("master"), New ArrayList From {"SYNORIX_MRPLINK_10_Test"}))
+        Dim connect As New FormConnect_to_Server
+        TestProgram.AnswerDialogs(Sub() connect.Show())
+        connect.cboDatabaseSystem.SelectedItem = "MS SQL Server 2005"
+        connect.cboServerName.Text = "127.0.0.1," & m_server.Port
+        connect.txtLoginName.Text = "sa"
+        connect.txtPassword.Text = "secret"
+        Assert.Equal(0, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(connect, "cmdServerLogon_Click", EventArgs.Empty)))
+        Assert.Contains("SYNORIX_MRPLINK_10_Test", connect.cboDatabase.Items.Cast(Of Object).Select(Function(i) i.ToString))
+        connect.Close()
+    End Sub
+
+End Class
