@@ -11,7 +11,7 @@ Public Class PartsDatabaseTests
     End Sub
 
     <Fact>
-    Public Sub LogOnListsADatabaseTheProgramCreated()
+    Public Sub LogOnListsADatabaseTheProgramCreatedAndConnectRefusesItWhileEmpty()
         Assert.True(New CDbCom().CreateDatabaseSimple(5, "System.Data.SqlClient", m_server.ConnectionString("master"), New ArrayList From {"SYNORIX_MRPLINK_10_Test"}))
         Dim connect As New FormConnect_to_Server
         TestProgram.AnswerDialogs(Sub() connect.Show())
@@ -21,6 +21,10 @@ Public Class PartsDatabaseTests
         connect.txtPassword.Text = "secret"
         Assert.Equal(0, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(connect, "cmdServerLogon_Click", EventArgs.Empty)))
         Assert.Contains("SYNORIX_MRPLINK_10_Test", connect.cboDatabase.Items.Cast(Of Object).Select(Function(i) i.ToString))
+        ' The database has no tables yet: Connect refuses it.
+        connect.cboDatabase.SelectedItem = "SYNORIX_MRPLINK_10_Test"
+        Assert.Equal(1, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(connect, "cmdConnect_Click", EventArgs.Empty)))
+        Assert.False(CMyApp.g_frmMain.Visible)
         connect.Close()
     End Sub
 
