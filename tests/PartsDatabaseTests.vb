@@ -29,3 +29,33 @@ Public Class PartsDatabaseTests
     End Sub
 
 End Class
+
+Public Class StandardTablesTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Private ReadOnly m_server As SqlServerFixture
+
+    Public Sub New(ByVal Server As SqlServerFixture)
+        m_server = Server
+    End Sub
+
+    <Fact>
+    Public Sub CreatingADatabaseMakesItsStandardTables()
+        CDbCom.g_Providernummer = 5
+        WindowsApplication1.My.MyProject.Forms.FormConnect_to_Server.cboServerName.Text = "127.0.0.1," & m_server.Port
+        WindowsApplication1.My.MyProject.Forms.FormConnect_to_Server.txtLoginName.Text = "sa"
+        WindowsApplication1.My.MyProject.Forms.FormConnect_to_Server.txtPassword.Text = "secret"
+        CDbCom.g_Current_User = "sa"
+        Dim options As New FormOption
+        options.txtDatabaseName.Text = "Std"
+        TestProgram.AnswerDialogs(Sub() TestProgram.Raise(options, "cmdCreateNewDB_Click", EventArgs.Empty))
+        Dim constr As String = m_server.ConnectionString("SYNORIX_MRPLINK_10_Std")
+        For Each table As String In {"MySysTableDef", "MySysColumnDef"}
+            Assert.True(New CDbCom().TableExist(5, "System.Data.SqlClient", constr, New ArrayList From {table}), table)
+        Next
+        For Each table As String In {CMyApp.g_MainMenuTable, CMyApp.g_UserTable, CMyApp.g_GroupTable, CMyApp.g_SettingsTable}
+            Assert.True(New CDbCom_L1().TableExist(5, "System.Data.SqlClient", constr, New ArrayList From {table}), table)
+        Next
+    End Sub
+
+End Class

@@ -305,7 +305,16 @@ Partial Friend Class SqlEngine
         m = Regex.Match(Sql, "^(\s*INSERT\s+INTO\s+\S+\s*)(\([^)]*\))", RegexOptions.IgnoreCase)
         If m.Success Then Sql = m.Groups(1).Value & Regex.Replace(m.Groups(2).Value, "(\[[^\]]*\]|\w+)\.", "") & Sql.Substring(m.Length)
         m = Regex.Match(Sql, "^\s*ALTER\s+TABLE\s+(\S+)\s+ADD\s+(?!CONSTRAINT\b)(.*?);?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
-        If m.Success Then Sql = String.Join(";" & vbLf, SplitTopLevel(m.Groups(2).Value).Select(Function(c) "ALTER TABLE " & m.Groups(1).Value & " ADD COLUMN " & c).ToArray)
+        If m.Success Then
+            Dim table As String = m.Groups(1).Value
+            Sql = String.Join(";" & vbLf, SplitTopLevel(m.Groups(2).Value).Select(Function(c)
+                                                                                     ' SQLite adds no UNIQUE column: a unique index follows it.
+                                                                                     If Not Regex.IsMatch(c, "\sUNIQUE\b", RegexOptions.IgnoreCase) Then Return "ALTER TABLE " & table & " ADD COLUMN " & c
+                                                                                     Dim column As String = c.Split(" "c)(0)
+                                                                                     Return "ALTER TABLE " & table & " ADD COLUMN " & Regex.Replace(c, "\s+UNIQUE\b", "", RegexOptions.IgnoreCase) & ";" & vbLf &
+                                                                                            "CREATE UNIQUE INDEX [UQ_" & table.Trim("["c, "]"c) & "_" & column.Trim("["c, "]"c) & "] ON " & table & " (" & column & ")"
+                                                                                 End Function).ToArray)
+        End If
         Return Sql
     End Function
 

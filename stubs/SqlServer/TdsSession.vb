@@ -15,6 +15,7 @@ Friend Class TdsSession
 
     Public Sub New(ByVal Client As TcpClient, ByVal Folder As String)
         m_client = Client
+        m_client.NoDelay = True
         m_stream = Client.GetStream
         m_engine = New SqlEngine(Folder)
     End Sub
@@ -77,8 +78,10 @@ Friend Class TdsSession
             Dim size As Integer = Math.Min(m_packetSize - 8, data.Length - pos)
             Dim last As Boolean = (pos + size >= data.Length)
             Dim header() As Byte = {4, CByte(If(last, 1, 0)), CByte((size + 8) >> 8), CByte((size + 8) And 255), 0, 0, packet, 0}
-            m_stream.Write(header, 0, 8)
-            m_stream.Write(data, pos, size)
+            Dim packetBytes(size + 7) As Byte
+            header.CopyTo(packetBytes, 0)
+            Array.Copy(data, pos, packetBytes, 8, size)
+            m_stream.Write(packetBytes, 0, packetBytes.Length)
             pos += size
             packet = CByte((packet + 1) And 255)
             If last Then Exit Do
