@@ -40,7 +40,7 @@ Public Class StandardTablesTests
     End Sub
 
     <Fact>
-    Public Sub CreatingADatabaseMakesItsStandardTables()
+    Public Sub CreatingADatabaseMakesItsStandardTablesAndConnectOpensIt()
         CDbCom.g_Providernummer = 5
         WindowsApplication1.My.MyProject.Forms.FormConnect_to_Server.cboServerName.Text = "127.0.0.1," & m_server.Port
         WindowsApplication1.My.MyProject.Forms.FormConnect_to_Server.txtLoginName.Text = "sa"
@@ -56,6 +56,19 @@ Public Class StandardTablesTests
         For Each table As String In {CMyApp.g_MainMenuTable, CMyApp.g_UserTable, CMyApp.g_GroupTable, CMyApp.g_SettingsTable}
             Assert.True(New CDbCom_L1().TableExist(5, "System.Data.SqlClient", constr, New ArrayList From {table}), table)
         Next
+        Dim connect As New FormConnect_to_Server
+        TestProgram.AnswerDialogs(Sub() connect.Show())
+        connect.cboDatabaseSystem.SelectedItem = "MS SQL Server 2005"
+        connect.cboServerName.Text = "127.0.0.1," & m_server.Port
+        connect.txtLoginName.Text = "sa"
+        connect.txtPassword.Text = "secret"
+        TestProgram.AnswerDialogs(Sub() TestProgram.Raise(connect, "cmdServerLogon_Click", EventArgs.Empty))
+        connect.cboDatabase.SelectedItem = "SYNORIX_MRPLINK_10_Std"
+        ' Connect: the dialog closes on the new database, and the part search has the CAD part properties.
+        TestProgram.AnswerDialogs(Sub() TestProgram.Raise(connect, "cmdConnect_Click", EventArgs.Empty))
+        Assert.True(connect.IsDisposed)
+        Assert.Equal("SYNORIX_MRPLINK_10_Std", CDbCom.g_Database)
+        Assert.NotEmpty(CMyApp.g_frmMain.AllColumns)
     End Sub
 
 End Class
