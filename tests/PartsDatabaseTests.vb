@@ -10,15 +10,21 @@ Public Class PartsDatabaseTests
         m_server = Server
     End Sub
 
-    <Fact>
-    Public Sub LogOnListsADatabaseTheProgramCreatedAndConnectRefusesItWhileEmpty()
-        Assert.True(New CDbCom().CreateDatabaseSimple(5, "System.Data.SqlClient", m_server.ConnectionString("master"), New ArrayList From {"SYNORIX_MRPLINK_10_Test"}))
+    ''' <summary>The connect dialog, shown and filled in for SQL Server 2005 on the stand-in.</summary>
+    Private Function ConnectDialog() As FormConnect_to_Server
         Dim connect As New FormConnect_to_Server
         TestProgram.AnswerDialogs(Sub() connect.Show())
         connect.cboDatabaseSystem.SelectedItem = "MS SQL Server 2005"
         connect.cboServerName.Text = "127.0.0.1," & m_server.Port
         connect.txtLoginName.Text = "sa"
         connect.txtPassword.Text = "secret"
+        Return connect
+    End Function
+
+    <Fact>
+    Public Sub LogOnListsADatabaseTheProgramCreatedAndConnectRefusesItWhileEmpty()
+        Assert.True(New CDbCom().CreateDatabaseSimple(5, "System.Data.SqlClient", m_server.ConnectionString("master"), New ArrayList From {"SYNORIX_MRPLINK_10_Test"}))
+        Dim connect As FormConnect_to_Server = ConnectDialog()
         Assert.Equal(0, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(connect, "cmdServerLogon_Click", EventArgs.Empty)))
         Assert.Contains("SYNORIX_MRPLINK_10_Test", connect.cboDatabase.Items.Cast(Of Object).Select(Function(i) i.ToString))
         ' The database has no tables yet: Connect refuses it.
@@ -26,17 +32,6 @@ Public Class PartsDatabaseTests
         Assert.Equal(1, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(connect, "cmdConnect_Click", EventArgs.Empty)))
         Assert.False(CMyApp.g_frmMain.Visible)
         connect.Close()
-    End Sub
-
-End Class
-
-Public Class StandardTablesTests
-    Implements IClassFixture(Of SqlServerFixture)
-
-    Private ReadOnly m_server As SqlServerFixture
-
-    Public Sub New(ByVal Server As SqlServerFixture)
-        m_server = Server
     End Sub
 
     <Fact>
@@ -56,12 +51,7 @@ Public Class StandardTablesTests
         For Each table As String In {CMyApp.g_MainMenuTable, CMyApp.g_UserTable, CMyApp.g_GroupTable, CMyApp.g_SettingsTable}
             Assert.True(New CDbCom_L1().TableExist(5, "System.Data.SqlClient", constr, New ArrayList From {table}), table)
         Next
-        Dim connect As New FormConnect_to_Server
-        TestProgram.AnswerDialogs(Sub() connect.Show())
-        connect.cboDatabaseSystem.SelectedItem = "MS SQL Server 2005"
-        connect.cboServerName.Text = "127.0.0.1," & m_server.Port
-        connect.txtLoginName.Text = "sa"
-        connect.txtPassword.Text = "secret"
+        Dim connect As FormConnect_to_Server = ConnectDialog()
         TestProgram.AnswerDialogs(Sub() TestProgram.Raise(connect, "cmdServerLogon_Click", EventArgs.Empty))
         connect.cboDatabase.SelectedItem = "SYNORIX_MRPLINK_10_Std"
         ' Connect: the dialog closes on the new database, and the part search has the CAD part properties.

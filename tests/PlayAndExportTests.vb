@@ -3,19 +3,9 @@ Imports WindowsApplication1
 
 Public Class PlayAndExportTests
 
-    ''' <summary>The music view with the playlist C, A.</summary>
-    Private Shared Function ViewWithPlaylist() As FormDataChooser
-        Dim view As FormDataChooser = TestProgram.MusicView()
-        For Each i As Integer In {2, 0}
-            TestProgram.SelectRow(view.dgvAll, i)
-            TestProgram.Raise(view, "cmdAdd_Click", EventArgs.Empty)
-        Next
-        Return view
-    End Function
-
     <Fact>
     Public Sub PlayAllHandsThePlaylistAsM3UToTheOpenerAndThePlayer()
-        Dim view As FormDataChooser = ViewWithPlaylist()
+        Dim view As FormDataChooser = TestProgram.MusicView(2, 0)
         Dim m3u As String = CMyApp.g_DralatixFolderInPersonal & "\Playlist.m3u"
         Assert.Equal({m3u, vbTab & "/music/C.mp3", vbTab & "/music/A.mp3"}, TestProgram.Opened(Sub() view.PlayAllToolStripMenuItem1.PerformClick(), 3))
         Assert.Equal({m3u, vbTab & "/music/C.mp3", vbTab & "/music/A.mp3"}, TestProgram.Opened(Sub() view.WinampToolStripMenuItem1.PerformClick(), 3))
@@ -23,7 +13,7 @@ Public Class PlayAndExportTests
 
     <Fact>
     Public Sub ExportWritesThePlaylistsRows()
-        Dim view As FormDataChooser = ViewWithPlaylist()
+        Dim view As FormDataChooser = TestProgram.MusicView(2, 0)
         Dim m3u As String = Path.Combine(TestProgram.DataFolder, "export.m3u")
         TestProgram.AnswerDialogs(Sub() view.ExternalPlayerToolStripMenuItem1.PerformClick(), view.SaveFileDialog2, m3u)
         Assert.Equal({"#EXTM3U", "/music/C.mp3", "/music/A.mp3"}, File.ReadAllLines(m3u))

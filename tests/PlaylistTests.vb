@@ -5,11 +5,7 @@ Public Class PlaylistTests
 
     <Fact>
     Public Sub PlaylistIsBuiltSavedAndOpenedAgain()
-        Dim view As FormDataChooser = TestProgram.MusicView()
-        For i As Integer = 0 To 2
-            TestProgram.SelectRow(view.dgvAll, i)
-            TestProgram.Raise(view, "cmdAdd_Click", EventArgs.Empty)
-        Next
+        Dim view As FormDataChooser = TestProgram.MusicView(0, 1, 2)
         Assert.Equal({"A", "B", "C"}, TestProgram.Titles(view))
         TestProgram.SelectRow(view.dgvSelected, 2)
         TestProgram.Raise(view, "Button1_Click", EventArgs.Empty)
@@ -34,9 +30,7 @@ Public Class PlaylistTests
 
     <Fact>
     Public Sub CancelledSaveAsKeepsThePlaylistUnnamed()
-        Dim view As FormDataChooser = TestProgram.MusicView()
-        TestProgram.SelectRow(view.dgvAll, 3)
-        TestProgram.Raise(view, "cmdAdd_Click", EventArgs.Empty)
+        Dim view As FormDataChooser = TestProgram.MusicView(3)
         Assert.Equal(1, TestProgram.AnswerDialogs(Sub() view.SaveToolStripMenuItem1.PerformClick(), view.SaveFileDialog1, Nothing))
         Assert.Equal("Playlist", view.dcwSelected.HeaderText)
     End Sub

@@ -91,18 +91,6 @@ Public Class SqlServerTests
         Assert.Equal("error", New CDbCom().OneResult(SqlClient, m_server.ConnectionString("master"), "SELEC 1"))
     End Sub
 
-End Class
-
-Public Class AliasLayerTests
-    Implements IClassFixture(Of SqlServerFixture)
-
-    Private Const SqlClient As String = "System.Data.SqlClient"
-    Private ReadOnly m_server As SqlServerFixture
-
-    Public Sub New(ByVal Server As SqlServerFixture)
-        m_server = Server
-    End Sub
-
     <Fact>
     Public Sub AliasTablesAndRowsThroughTheAliasLayer()
         Assert.True(New CDbCom().CreateDatabaseSimple(5, SqlClient, m_server.ConnectionString("master"), New ArrayList From {"Alias"}))

@@ -40,8 +40,8 @@ Public Module TestProgram
         Grid.Rows(Index).Selected = True
     End Sub
 
-    ''' <summary>The music view over a library of songs A, B, C, D (sorted by title).</summary>
-    Friend Function MusicView() As FormDataChooser
+    ''' <summary>The music view over a library of songs A, B, C, D (sorted by title), with the rows PlaylistRows in a new playlist.</summary>
+    Friend Function MusicView(ByVal ParamArray PlaylistRows() As Integer) As FormDataChooser
         Dim view As FormDataChooser = TestProgram.OpenView(CMyApp.g_frmDataChooserMusic, FormDataChooser.eShowFormat.Music)
         Dim library As DataTable = view.GetEmptyDT()
         For Each t As String In {"A", "B", "C", "D"}
@@ -57,6 +57,10 @@ Public Module TestProgram
         Loop Until view.dgvAll.Rows(0).Cells("Title").Value.ToString = "A"
         view.ClearListToolStripMenuItem.PerformClick()
         TestProgram.AnswerDialogs(Sub() view.NewToolStripMenuItem.PerformClick(), view.SaveFileDialog1)
+        For Each i As Integer In PlaylistRows
+            SelectRow(view.dgvAll, i)
+            Raise(view, "cmdAdd_Click", EventArgs.Empty)
+        Next
         Return view
     End Function
 

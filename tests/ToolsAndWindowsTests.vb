@@ -40,9 +40,7 @@ Public Class ToolsAndWindowsTests
 
     <Fact>
     Public Sub ReportWritesXmlAndStyleSheetWithThePlaylistsRows()
-        Dim view As FormDataChooser = TestProgram.MusicView()
-        TestProgram.SelectRow(view.dgvAll, 2)
-        TestProgram.Raise(view, "cmdAdd_Click", EventArgs.Empty)
+        Dim view As FormDataChooser = TestProgram.MusicView(2)
         view.ReportDesignToolStripMenuItem.PerformClick()
         Dim report As FormDataReportDialog = Application.OpenForms.OfType(Of FormDataReportDialog).Last
         report.cmdSendToBrowser.PerformClick()

@@ -941,13 +941,9 @@ Partial Public Class FormDataChooser
         ResetWindowLayout()
     End Sub
 
-    ''' <summary>"My Tools": the user's own programs, as FormDataOptions opens them.</summary>
+    ''' <summary>"My Tools": the user's own programs.</summary>
     Private Sub ExternalToolsToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExternalToolsToolStripMenuItem1.Click
-        Dim frmExternalTools As New FormDataExterneTools
-        frmExternalTools.BackgroundImage = CMyApp.g_bmpBackImageV
-        frmExternalTools.BackgroundImageLayout = ImageLayout.Stretch
-        frmExternalTools.TextColor = CMyApp.g_colFontBackColor
-        frmExternalTools.Show()
+        FormDataExterneTools.ShowTools()
     End Sub
 
     ''' <summary>"Filename...": the filename template, as FormDataOptions opens it.</summary>

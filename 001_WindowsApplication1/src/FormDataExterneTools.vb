@@ -13,6 +13,15 @@ Public Class FormDataExterneTools
         End Set
     End Property
 
+    ''' <summary>Opens the window, in the program's background and text colour.</summary>
+    Public Shared Sub ShowTools()
+        Dim frmExternalTools As New FormDataExterneTools
+        frmExternalTools.BackgroundImage = CMyApp.g_bmpBackImageV
+        frmExternalTools.BackgroundImageLayout = ImageLayout.Stretch
+        frmExternalTools.TextColor = CMyApp.g_colFontBackColor
+        frmExternalTools.Show()
+    End Sub
+
     ''' <summary>The tools as (name, program file) pairs.</summary>
     Public Shared Function ReadTools() As ArrayList
         Dim reg As New CRegistry

@@ -24,11 +24,7 @@ Public Class FormDataOptions
 
 #Region "External Tools"
     Private Sub cmdOpenExternalTools_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOpenExternalTools.Click
-        Dim frmExternalTools As New FormDataExterneTools
-        frmExternalTools.BackgroundImage = CMyApp.g_bmpBackImageV
-        frmExternalTools.BackgroundImageLayout = ImageLayout.Stretch
-        frmExternalTools.TextColor = CMyApp.g_colFontBackColor
-        frmExternalTools.Show()
+        FormDataExterneTools.ShowTools()
     End Sub
 #End Region
 
