@@ -24,6 +24,24 @@ Public Class PartsDatabaseTests
         Return connect
     End Function
 
+    ''' <summary>Log on, and "&lt;Create New Database&gt;" opens the options, where a database is named and created.</summary>
+    Private Sub CreateThroughOptions(ByVal Connect As FormConnect_to_Server, ByVal Name As String)
+        Dim created As Boolean = False
+        TestProgram.AnswerDialogs(Sub()
+                                      TestProgram.Raise(Connect, "cmdServerLogon_Click", EventArgs.Empty)
+                                      Connect.cboDatabase.SelectedIndex = 0
+                                  End Sub, Answer:=Sub(f)
+                                                       Dim options As FormOption = TryCast(f, FormOption)
+                                                       If options Is Nothing Then Return
+                                                       If Not created Then
+                                                           created = True
+                                                           options.txtDatabaseName.Text = Name
+                                                           TestProgram.Raise(options, "cmdCreateNewDB_Click", EventArgs.Empty)
+                                                       End If
+                                                       options.Close()
+                                                   End Sub)
+    End Sub
+
     <Fact>
     Public Sub LogOnListsADatabaseTheProgramCreatedAndConnectRefusesItWhileEmpty()
         Assert.True(New CDbCom().CreateDatabaseSimple(5, "System.Data.SqlClient", m_server.ConnectionString("master"), New ArrayList From {"SYNORIX_MRPLINK_10_Test"}))
@@ -34,25 +52,17 @@ Public Class PartsDatabaseTests
         connect.cboDatabase.SelectedItem = "SYNORIX_MRPLINK_10_Test"
         Assert.Equal(1, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(connect, "cmdConnect_Click", EventArgs.Empty)))
         Assert.False(CMyApp.g_frmMain.Visible)
+        ' "<Browse for more...>" opens the server browse (Mono lists no network servers in it).
+        connect.cboServerName.SelectedIndex = 0
+        Assert.True(WindowsApplication1.My.MyProject.Forms.FormBrowse.Visible)
+        WindowsApplication1.My.MyProject.Forms.FormBrowse.Close()
         connect.Close()
     End Sub
 
     <Fact>
     Public Sub CreatingADatabaseMakesItsStandardTablesAndConnectOpensIt()
         Dim connect As FormConnect_to_Server = ConnectDialog()
-        ' Log on, and "<Create New Database>" opens the options, where the new database is named and created.
-        TestProgram.AnswerDialogs(Sub()
-                                      TestProgram.Raise(connect, "cmdServerLogon_Click", EventArgs.Empty)
-                                      connect.cboDatabase.SelectedIndex = 0
-                                  End Sub, Answer:=Sub(f)
-                                                       Dim options As FormOption = TryCast(f, FormOption)
-                                                       If options Is Nothing Then Return
-                                                       If options.txtDatabaseName.Text = "" Then
-                                                           options.txtDatabaseName.Text = "Std"
-                                                           TestProgram.Raise(options, "cmdCreateNewDB_Click", EventArgs.Empty)
-                                                       End If
-                                                       options.Close()
-                                                   End Sub)
+        CreateThroughOptions(connect, "Std")
         Dim constr As String = m_server.ConnectionString("SYNORIX_MRPLINK_10_Std")
         For Each table As String In {"MySysTableDef", "MySysColumnDef"}
             Assert.True(New CDbCom().TableExist(5, "System.Data.SqlClient", constr, New ArrayList From {table}), table)
@@ -94,6 +104,89 @@ Public Class PartsDatabaseTests
         Dim rights As ArrayList = New CDbCom_L1().GetAllColumnAliasFromTable(5, "System.Data.SqlClient", constr, New ArrayList From {CMyApp.g_GroupTable}, False, False)
         Assert.Contains("Parts", rights.Cast(Of String))
         Assert.DoesNotContain("Operation locks", rights.Cast(Of String))
+    End Sub
+
+    ''' <summary>
+    ''' A new database with the standard tables and three parts, inserted through the program's own
+    ''' calls, connected through the connect dialog: the part search (CMyApp.g_frmMain) is ready.
+    ''' </summary>
+    Private Function ConnectedWithParts(ByVal Database As String) As String
+        Dim constr As String = m_server.ConnectionString("SYNORIX_MRPLINK_10_" & Database)
+        Dim connect As FormConnect_to_Server = ConnectDialog()
+        CreateThroughOptions(connect, Database)
+        For Each part As String() In {New String() {"R1", "100", "Resistor 1k"}, New String() {"R2", "101", "Resistor 2k"}, New String() {"C1", "200", "Capacitor"}}
+            Call New CDbCom_L1().InsertInto(5, "System.Data.SqlClient", constr, New ArrayList From {"Parts"}, _
+                New ArrayList From {"Parts", "Partname", "'" & part(0) & "'", "Parts", "Partnumber", "'" & part(1) & "'", "Parts", "Description", "'" & part(2) & "'"})
+        Next
+        TestProgram.AnswerDialogs(Sub() TestProgram.Raise(connect, "cmdServerLogon_Click", EventArgs.Empty))
+        connect.cboDatabase.SelectedItem = "SYNORIX_MRPLINK_10_" & Database
+        TestProgram.AnswerDialogs(Sub() TestProgram.Raise(connect, "cmdConnect_Click", EventArgs.Empty))
+        Assert.Equal("SYNORIX_MRPLINK_10_" & Database, CDbCom.g_Database)
+        CMyApp.g_frmMain.Show()
+        Return constr
+    End Function
+
+    ''' <summary>The search with one filter row: its value and comparator, in the grid as the user sets it.</summary>
+    Private Sub SetFilter(ByVal Search As FormMain, ByVal PropertyName As String, ByVal Value As String)
+        Search.dgvFilter.CurrentCell = Nothing
+        Search.dgvFilter.Rows.Clear()
+        Search.dgvFilter.Rows.Add()
+        Search.dgvFilter.Rows(0).Cells("Property").Value = PropertyName
+        Search.dgvFilter.Rows(0).Cells("Value").Value = Value
+    End Sub
+
+    Private Function Found(ByVal Search As FormMain) As String()
+        Return Search.m_dtData.Rows.Cast(Of DataRow).Select(Function(r) r("Partname").ToString.Trim).OrderBy(Function(n) n).ToArray
+    End Function
+
+    <Fact>
+    Public Sub SearchShowsAndCountsTheMatchingPartsAndACheckedNodeRestrictsIt()
+        ConnectedWithParts("Search")
+        Dim search As FormMain = CMyApp.g_frmMain
+        SetFilter(search, "Parts.Description", "Resistor*")
+        TestProgram.Raise(search, "Search_Click", EventArgs.Empty)
+        Assert.Equal({"R1", "R2"}, Found(search))
+        Assert.Contains("Partnumber", search.dgvData.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name))
+        TestProgram.WaitFor(Function() search.tslRecCount.Text = "2 found", 5)
+        Assert.Equal("2 found", search.tslRecCount.Text)
+        ' The library tree (here from a navigation CSV): a checked part node keeps the search to that part.
+        Dim csv As String = IO.Path.Combine(TestProgram.DataFolder, "tree.csv")
+        IO.File.WriteAllText(csv, "ID;ParentID;Name;Action" & vbCrLf & "1;0;Lib;" & vbCrLf & "2;1;R1;" & vbCrLf & "3;1;C1;" & vbCrLf)
+        CMyApp.g_insLibTree.ImportNavigationCSV(TestProgram.DataFolder, "tree.csv")
+        search.FillTree()
+        search.trvLibTree.Nodes(0).Nodes(0).Checked = True
+        TestProgram.Raise(search, "Search_Click", EventArgs.Empty)
+        Assert.Equal({"R1"}, Found(search))
+        ' A search that finds nothing says so.
+        SetFilter(search, "Parts.Description", "Inductor*")
+        Assert.Equal(1, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(search, "Search_Click", EventArgs.Empty)))
+        Assert.Empty(Found(search))
+    End Sub
+
+    <Fact>
+    Public Sub QuerySavedUnderANameIsLoadedAgainAndANamelessOneIsRefused()
+        Dim constr As String = ConnectedWithParts("Queries")
+        Dim search As FormMain = CMyApp.g_frmMain
+        SetFilter(search, "Parts.Partnumber", "200")
+        search.dgvFilter.Rows(0).Cells("Comparator").Value = "="
+        Dim chooser As FormFilterChooser = Nothing
+        Dim saveAs = Sub(name As String)
+                         TestProgram.Raise(search, "SaveQuery_Click", EventArgs.Empty)
+                         chooser = Application.OpenForms.OfType(Of FormFilterChooser).Single
+                         chooser.txtNewName.Text = name
+                         TestProgram.Raise(chooser, "cmdOk_Click", EventArgs.Empty)
+                     End Sub
+        ' Without a name the query is not kept, and the user is asked for one.
+        Assert.Equal(1, TestProgram.AnswerDialogs(Sub() saveAs("")))
+        saveAs("Capacitors")
+        Dim saved As DataTable = New CDbCom_L1().SelectWhere(5, "System.Data.SqlClient", constr, New ArrayList From {CMyApp.g_FilterMemoryTable}, New ArrayList From {CMyApp.g_FilterMemoryTable, "Name"}, Nothing, Nothing, Nothing)
+        Assert.Equal({"Capacitors"}, saved.Rows.Cast(Of DataRow).Select(Function(r) r("Name").ToString.Trim))
+        ' Cleared, then opened again: the filter row comes back and the search runs on it.
+        TestProgram.Raise(search, "ClearFilterToolStripMenuItem_Click", EventArgs.Empty)
+        TestProgram.Raise(search, "OpenQuery_Click", EventArgs.Empty)
+        TestProgram.Raise(chooser, "cmdOk_Click", EventArgs.Empty)
+        Assert.Equal("200", search.dgvFilter.Rows(0).Cells("Value").Value)
+        Assert.Equal({"C1"}, Found(search))
     End Sub
 
 End Class

@@ -2152,7 +2152,11 @@ Class CDbCom
             Case 2, 5
                 Dim instance As System.Data.Sql.SqlDataSourceEnumerator = _
                     System.Data.Sql.SqlDataSourceEnumerator.Instance
-                dtDatasources = instance.GetDataSources()
+                ' Mono has no enumeration of the SQL Servers on the network: the list stays empty there.
+                Try
+                    dtDatasources = instance.GetDataSources()
+                Catch ex As NotImplementedException
+                End Try
             Case Else
                 MessageBox.Show("No SqlServerSearchCommand found for this provider.", CMyApp.g_MyApplicationName, MessageBoxButtons.OK)
         End Select

@@ -240,6 +240,8 @@ Public Class FormFilterChooser
         IntNumberOfOptions = CInt(IntCount / 5)
 
         Try
+            ' Mono's grid fails to leave a current cell whose row is being removed, so none is current.
+            Dgv.CurrentCell = Nothing
             Dgv.Rows.Clear()
 
             ' With CheckFilter, a condition is kept only if its property appears in column 0 of

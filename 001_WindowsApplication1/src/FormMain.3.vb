@@ -7,6 +7,8 @@ Partial Public Class FormMain
     Public Sub LoadFilterDgv()
 
         ' Clearing first lets this be called again without piling up duplicate columns.
+        ' Mono's grid fails to leave a current cell whose columns are being removed, so none is current.
+        Me.dgvFilter.CurrentCell = Nothing
         Me.dgvFilter.Columns.Clear()
 
         Dim bSource As New System.Windows.Forms.BindingSource
