@@ -1,4 +1,5 @@
 Imports WindowsApplication1
+Imports ControlLibrary
 
 ''' <summary>The parts database from where FormMaster_Load goes on after its licence check: the connect dialog.</summary>
 Public Class PartsDatabaseTests
@@ -187,6 +188,55 @@ Public Class PartsDatabaseTests
         TestProgram.Raise(chooser, "cmdOk_Click", EventArgs.Empty)
         Assert.Equal("200", search.dgvFilter.Rows(0).Cells("Value").Value)
         Assert.Equal({"C1"}, Found(search))
+    End Sub
+
+    ''' <summary>A CSV file (";" and '"') in a folder of its own, with the schema.ini section the CSV wizard writes for it.</summary>
+    Private Function CsvFolder(ByVal ParamArray Lines() As String) As String
+        Dim folder As String = IO.Path.Combine(TestProgram.DataFolder, "csv-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        IO.File.WriteAllText(IO.Path.Combine(folder, "stock.csv"), String.Join(vbCrLf, Lines) & vbCrLf)
+        Assert.True(New CSchemaIni().WriteSchemaIni(5, "System.Data.SqlClient", CDbCom.g_ConnectionString, _
+            New ArrayList From {"[stock.csv]", "Format=Delimited(;)", "ColNameHeader=True", "CharacterSet=ANSI", "TextDelimiter="""}, New ArrayList From {folder}))
+        Return folder
+    End Function
+
+    Private Function StockRows(ByVal constr As String, ByVal Table As String) As String()
+        Dim dt As DataTable = New CDbCom_L1().SelectWhere(5, "System.Data.SqlClient", constr, New ArrayList From {Table}, _
+            New ArrayList From {Table, "Name", Table, "Number", Table, "Note"}, Nothing, New ArrayList From {Table, "Name", "ASC"}, Nothing)
+        Return dt.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString.Trim))).ToArray
+    End Function
+
+    <Fact>
+    Public Sub CsvIsImportedUpdatedExportedAndItsTableCopied()
+        Dim constr As String = ConnectedWithParts("Csv")
+        Dim db As New CDbCom_L1
+        ' Imported into a new table, as the CSV wizard does: the rows come through the Jet text stand-in and SqlBulkCopy.
+        Dim folder As String = CsvFolder("Name;Number;Note", "A;1;first", "B;2;""second; with delimiter""", "C;3;third")
+        Dim import = Function(table As String) db.CheckedCSVFileImport(5, "System.Data.SqlClient", constr, New ArrayList From {folder}, New ArrayList From {"stock.csv"}, _
+                                                                      New ArrayList From {table}, ";"c, """"c, Nothing, Nothing, CString.eCharacterFormat.ANSI, 8000, False)
+        Assert.True(import("Stock"))
+        Assert.Equal({"A|1|first", "B|2|second; with delimiter", "C|3|third"}, StockRows(constr, "Stock"))
+        ' A new table of a name that is taken is refused, and the table stays as it was.
+        Assert.False(import("Stock"))
+        Assert.Equal(3, StockRows(constr, "Stock").Length)
+        ' Imported again with one row changed, through a temporary table that updates the existing one by its key column.
+        folder = CsvFolder("Name;Number;Note", "A;1;first", "B;2;changed", "C;3;third")
+        Dim temp As String = "_TempTableForCsvUpdate_sa_1"
+        Assert.True(import(temp))
+        db.TableUpdateFromSourceTable(5, "System.Data.SqlClient", constr, New ArrayList From {temp}, New ArrayList From {"Stock"}, New ArrayList From {temp, "Name"}, Nothing, Nothing, False)
+        db.DropTable(5, "System.Data.SqlClient", constr, New ArrayList From {temp})
+        Assert.Equal({"A|1|first", "B|2|changed", "C|3|third"}, StockRows(constr, "Stock"))
+        ' Exported to CSV, the rows come back.
+        Dim csv As String = IO.Path.Combine(folder, "export.csv")
+        Assert.True(New CString().DataReaderToCSV(5, "System.Data.SqlClient", constr, New ArrayList From {"Stock"}, New ArrayList From {"Stock", "Name", "Stock", "Number", "Stock", "Note"}, _
+                                                  Nothing, New ArrayList From {"Stock", "Name", "ASC"}, False, csv, ";"c))
+        Assert.Equal({"A;1;first", "B;2;changed", "C;3;third"}, IO.File.ReadAllLines(csv).Skip(1).Select(Function(l) l.Replace("""", "")))
+        ' Copied in the copy-table window, the new table holds the same rows.
+        Dim copy As New FormCopyTable
+        copy.txtTabName.Text = db.GetRealName(5, "System.Data.SqlClient", constr, "Stock")
+        copy.txtNewTabName.Text = "StockCopy"
+        TestProgram.AnswerDialogs(Sub() TestProgram.Raise(copy, "cmdCopy_Click", EventArgs.Empty))
+        Assert.Equal(3, New CDbCom().FillDataTable("System.Data.SqlClient", constr, "SELECT * FROM [StockCopy]").Rows.Count)
     End Sub
 
 End Class

@@ -129,6 +129,9 @@ Class CDbCom
                 GetProviderSystemname = ""
             Case 7
                 GetProviderSystemname = "System.Data.OleDb"
+                ' Mono keeps this name for its own OleDb, which has no Jet: the Jet text driver's
+                ' stand-in (stubs/JetText) stands under its own name there.
+                If Type.GetType("Mono.Runtime") IsNot Nothing Then GetProviderSystemname = "JetText"
             Case Else
                 MessageBox.Show("Provider ungültig!", CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 GetProviderSystemname = ""
