@@ -239,4 +239,29 @@ Public Class PartsDatabaseTests
         Assert.Equal(3, New CDbCom().FillDataTable("System.Data.SqlClient", constr, "SELECT * FROM [StockCopy]").Rows.Count)
     End Sub
 
+    <Fact>
+    Public Sub LockSetIsSeenWithItsUserAndReleasedIsFree()
+        ConnectedWithParts("Locks")
+        Dim locks As New FormLockTest
+        Dim click = Function(button As String) As String
+                        TestProgram.Raise(locks, button & "_Click", EventArgs.Empty)
+                        Return locks.lblResult.Text
+                    End Function
+        Dim asUser = Sub(user As String)
+                         CDbCom.g_Current_User = user
+                         CDbCom.g_ConnectionString = New CDbCom().Build_ConnString("SQLNCLI", "127.0.0.1," & m_server.Port, user, "secret", "SYNORIX_MRPLINK_10_Locks")
+                     End Sub
+        Assert.Equal("True", click("Button1"))
+        ' Another user sees it locked, by the first one, and can't take it.
+        asUser("bob")
+        Assert.Equal("True", click("Button2"))
+        Assert.EndsWith("_sa", click("Button3").Trim)
+        Assert.Equal("False", click("Button1"))
+        ' Released by its user, it is free for the other.
+        asUser("sa")
+        Assert.Equal("True", click("Button4"))
+        asUser("bob")
+        Assert.Equal("False", click("Button2"))
+    End Sub
+
 End Class

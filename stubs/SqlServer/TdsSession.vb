@@ -71,6 +71,15 @@ Friend Class TdsSession
     End Function
 
     ''' <summary>Sends the response built so far as a tabular-result message.</summary>
+    ''' <summary>A bit column's value as SQLite keeps it, which may be a string such as 'TRUE'.</summary>
+    Private Function RawText(ByVal Reader As IDataReader, ByVal Index As Integer) As Object
+        Try
+            Return Reader.GetString(Index)
+        Catch ex As InvalidCastException
+            Return Reader.GetValue(Index)
+        End Try
+    End Function
+
     Private Sub Flush()
         Dim data() As Byte = m_out.ToArray
         Dim pos As Integer = 0, packet As Byte = 1
@@ -229,7 +238,7 @@ Friend Class TdsSession
         Do While Reader.Read
             m_writer.Write(CByte(&HD1))
             For i As Integer = 0 To Reader.FieldCount - 1
-                TdsValues.WriteValue(m_writer, types(i), Reader.GetValue(i))
+                TdsValues.WriteValue(m_writer, types(i), If(types(i) = TdsValues.Kind.Bit AndAlso Not Reader.IsDBNull(i), RawText(Reader, i), Reader.GetValue(i)))
             Next
             count += 1
         Loop

@@ -55,7 +55,9 @@ Friend Module TdsValues
             Case Kind.BigInt
                 w.Write(CByte(8)) : w.Write(Convert.ToInt64(Value))
             Case Kind.Bit
-                w.Write(CByte(1)) : w.Write(CByte(If(Convert.ToBoolean(Value), 1, 0)))
+                ' SQLite keeps a string such as 'TRUE' as it came; SQL Server would have stored it as 1.
+                Dim text As String = Value.ToString.Trim
+                w.Write(CByte(1)) : w.Write(CByte(If(text = "1" OrElse text.Equals("TRUE", StringComparison.OrdinalIgnoreCase), 1, 0)))
             Case Kind.Float
                 w.Write(CByte(8)) : w.Write(Convert.ToDouble(Value))
             Case Kind.DateTime
