@@ -264,4 +264,24 @@ Public Class PartsDatabaseTests
         Assert.Equal("False", click("Button2"))
     End Sub
 
+
+    <Fact>
+    Public Sub UserAddedToAGroupIsListedAsMemberAndRemovedIsGone()
+        ConnectedWithParts("Users")
+        Dim admin As New Form_UserGroup_Administration
+        TestProgram.AnswerDialogs(Sub() admin.Show())
+        Dim rowOf = Function(grid As DataGridView, text As String) grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) c.OwningColumn.Visible AndAlso If(c.Value, "").ToString.Trim = text))
+        Dim memberships = Function() admin.dgvMyGroups.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells(r.Cells.Count - 1).Value.ToString.Trim).ToArray
+        ' The administrator, added to the group Guest, is listed as its member.
+        admin.dgvUser.CurrentCell = rowOf(admin.dgvUser, "sa").Cells(0)
+        Assert.Equal({"Administrator"}, memberships())
+        admin.dgvAllGroups.CurrentCell = rowOf(admin.dgvAllGroups, "Guest").Cells(0)
+        TestProgram.AnswerDialogs(Sub() TestProgram.Raise(admin, "cmdAddGroup_Click", EventArgs.Empty))
+        Assert.Equal({"Administrator", "Guest"}, memberships())
+        ' Removed from it, that membership is gone.
+        admin.dgvMyGroups.CurrentCell = rowOf(admin.dgvMyGroups, "Guest").Cells(0)
+        TestProgram.AnswerDialogs(Sub() TestProgram.Raise(admin, "cmdRemoveGroup_Click", EventArgs.Empty))
+        Assert.Equal({"Administrator"}, memberships())
+    End Sub
+
 End Class

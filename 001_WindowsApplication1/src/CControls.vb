@@ -346,18 +346,19 @@ Namespace Global.ControlLibrary.CControls
                         ByVal Tables As ArrayList, ByVal Columns As ArrayList, ByVal Constraints As ArrayList, ByVal Orderby As ArrayList, _
                         ByVal SelectProperty As ArrayList, ByVal StartRow As Integer, ByVal MaxRows As Integer, ByVal AutoSizeColumns As Boolean)
             Dim dt As DataTable = New CDbCom_L1().SelectWhere(ProviderNr, ProviderSystemname, constr, Tables, Columns, Constraints, Orderby, SelectProperty)
+            Dgv.CurrentCell = Nothing
             Dgv.DataSource = Nothing
-            Dgv.Rows.Clear()
             Dgv.Columns.Clear()
             If dt Is Nothing Then Exit Sub
-            For Each col As DataColumn In dt.Columns
-                Dgv.Columns.Add(col.ColumnName, col.ColumnName)
-            Next
+            ' Bound, not added row by row: Mono raises CellValueChanged for each added value, and the
+            ' grids' CellValueChanged handlers fill them again.
+            Dim shown As DataTable = dt.Clone
             Dim lastRow As Integer = dt.Rows.Count - 1
             If MaxRows > 0 Then lastRow = Math.Min(lastRow, StartRow + MaxRows - 1)
             For i As Integer = StartRow To lastRow
-                Dgv.Rows.Add(dt.Rows(i).ItemArray)
+                shown.ImportRow(dt.Rows(i))
             Next
+            Dgv.DataSource = shown
             If AutoSizeColumns Then Dgv.AutoResizeColumns()
         End Sub
 

@@ -335,7 +335,8 @@ Partial Friend Class CDbCom_L1
                         aryAliasPair.Clear()
                         aryAliasPair.Add(strTableAlias)
                         aryAliasPair.Add(strColumnAlias)
-                        DT = m_instanz.RenameColumn(ProviderNr, DT, aryTablesReal, aryColumnPair, aryAliasPair)
+                        ' A column of another table of the select has no alias in this one and keeps its name.
+                        If strColumnAlias <> "" Then DT = m_instanz.RenameColumn(ProviderNr, DT, aryTablesReal, aryColumnPair, aryAliasPair)
                     Next
                 End If
             Next i
