@@ -68,7 +68,7 @@ Public Class PartsDatabaseTests
         For Each table As String In {"MySysTableDef", "MySysColumnDef"}
             Assert.True(New CDbCom().TableExist(5, "System.Data.SqlClient", constr, New ArrayList From {table}), table)
         Next
-        For Each table As String In {CMyApp.g_MainMenuTable, CMyApp.g_UserTable, CMyApp.g_GroupTable, CMyApp.g_SettingsTable}
+        For Each table As String In {CMyApp.g_MainMenuTable, CMyApp.g_UserTable, CMyApp.g_GroupTable, CMyApp.g_SettingsTable, CMyApp.g_UserRegistration}
             Assert.True(New CDbCom_L1().TableExist(5, "System.Data.SqlClient", constr, New ArrayList From {table}), table)
         Next
         TestProgram.AnswerDialogs(Sub() TestProgram.Raise(connect, "cmdServerLogon_Click", EventArgs.Empty))
@@ -83,11 +83,9 @@ Public Class PartsDatabaseTests
         CDbCom.g_ConnectionString = ""
         Assert.True(New CMyApp().AnalyseCMDLine(New CMyApp().BuildAutoconnectString()))
         Assert.Equal(constr, CDbCom.g_ConnectionString)
-        ' FormMaster's menu has the entries of the shipped menu CSV, and an entry opens its window.
-        Dim tables As ToolStripMenuItem = CMyApp.g_frmMaster.MenuStrip1.Items.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = "Administration")
-        Dim locks As ToolStripItem = tables.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Operation locks")
-        locks.PerformClick()
-        Assert.Contains(CMyApp.g_frmMaster.MdiChildren, Function(f) TypeOf f Is FormLockTest)
+        ' FormMaster's menu has the entries of the shipped menu CSV.
+        Dim administration As ToolStripMenuItem = CMyApp.g_frmMaster.MenuStrip1.Items.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = "Administration")
+        Assert.Equal({"Users and groups", "Operation locks"}, administration.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text))
         ' What FormMaster_Load does after the connect dialog: the last section's two part-search windows show.
         ' FormMaster stays hidden behind its licence check, so Mono keeps their showing pending and only says so.
         Dim shown As New List(Of Object)
@@ -282,6 +280,23 @@ Public Class PartsDatabaseTests
         admin.dgvMyGroups.CurrentCell = rowOf(admin.dgvMyGroups, "Guest").Cells(0)
         TestProgram.AnswerDialogs(Sub() TestProgram.Raise(admin, "cmdRemoveGroup_Click", EventArgs.Empty))
         Assert.Equal({"Administrator"}, memberships())
+    End Sub
+
+
+    <Fact>
+    Public Sub EveryEntryOfTheShippedMenuOpensItsWindow()
+        ConnectedWithParts("Menu")
+        Dim opened As New List(Of String), entries As New List(Of String)
+        For Each top As ToolStripMenuItem In CMyApp.g_frmMaster.MenuStrip1.Items.OfType(Of ToolStripMenuItem).Where(Function(i) TypeOf i.Tag Is Integer).ToList
+            For Each item As ToolStripMenuItem In top.DropDownItems.OfType(Of ToolStripMenuItem).ToList
+                entries.Add(item.Text)
+                Dim before As Integer = CMyApp.g_frmMaster.MdiChildren.Length
+                TestProgram.AnswerDialogs(Sub() item.PerformClick())
+                If CMyApp.g_frmMaster.MdiChildren.Length > before Then opened.Add(item.Text)
+            Next
+        Next
+        Assert.Equal(21, entries.Count)
+        Assert.Equal(entries, opened)
     End Sub
 
 End Class
