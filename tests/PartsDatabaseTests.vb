@@ -204,25 +204,41 @@ Public Class PartsDatabaseTests
         Return dt.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString.Trim))).ToArray
     End Function
 
+    ''' <summary>
+    ''' The CSV wizard (FormCSVImport, as Form2 opens it) on a folder's stock.csv, with ";" as the
+    ''' delimiter: forward to the table step, where TableStep chooses the table, then Import now.
+    ''' </summary>
+    Private Sub ImportThroughWizard(ByVal Folder As String, ByVal TableStep As Action(Of FormCSVImport))
+        Dim wizard As New FormCSVImport With {.ShowFormat = FormCSVImport.eShowFormat.Partslist}
+        TestProgram.AnswerDialogs(Sub() wizard.Show(), Dialog:=wizard.OpenFileDialog1, FileName:=IO.Path.Combine(Folder, "stock.csv"))
+        wizard.rbtSemicolon.Checked = True
+        For i As Integer = 1 To 4
+            TestProgram.AnswerDialogs(Sub() TestProgram.Raise(wizard, "cmdForward_Click", EventArgs.Empty))
+        Next
+        TableStep(wizard)
+        TestProgram.AnswerDialogs(Sub() TestProgram.Raise(wizard, "cmdForward_Click", EventArgs.Empty))
+        wizard.Close()
+    End Sub
+
     <Fact>
     Public Sub CsvIsImportedUpdatedExportedAndItsTableCopied()
         Dim constr As String = ConnectedWithParts("Csv")
         Dim db As New CDbCom_L1
-        ' Imported into a new table, as the CSV wizard does: the rows come through the Jet text stand-in and SqlBulkCopy.
+        ' Imported through the CSV wizard into a new table: the rows come through the Jet text stand-in and SqlBulkCopy.
         Dim folder As String = CsvFolder("Name;Number;Note", "A;1;first", "B;2;""second; with delimiter""", "C;3;third")
-        Dim import = Function(table As String) db.CheckedCSVFileImport(5, "System.Data.SqlClient", constr, New ArrayList From {folder}, New ArrayList From {"stock.csv"}, _
-                                                                      New ArrayList From {table}, ";"c, """"c, Nothing, Nothing, CString.eCharacterFormat.ANSI, 8000, False)
-        Assert.True(import("Stock"))
+        ImportThroughWizard(folder, Sub(wizard) wizard.txtTableName.Text = "Stock")
         Assert.Equal({"A|1|first", "B|2|second; with delimiter", "C|3|third"}, StockRows(constr, "Stock"))
         ' A new table of a name that is taken is refused, and the table stays as it was.
-        Assert.False(import("Stock"))
+        Assert.False(db.CheckedCSVFileImport(5, "System.Data.SqlClient", constr, New ArrayList From {folder}, New ArrayList From {"stock.csv"}, _
+                                             New ArrayList From {"Stock"}, ";"c, """"c, Nothing, Nothing, CString.eCharacterFormat.ANSI, 8000, False))
         Assert.Equal(3, StockRows(constr, "Stock").Length)
-        ' Imported again with one row changed, through a temporary table that updates the existing one by its key column.
+        ' Imported again with one row changed into the existing table, with Name as its reference field: that row is updated.
         folder = CsvFolder("Name;Number;Note", "A;1;first", "B;2;changed", "C;3;third")
-        Dim temp As String = "_TempTableForCsvUpdate_sa_1"
-        Assert.True(import(temp))
-        db.TableUpdateFromSourceTable(5, "System.Data.SqlClient", constr, New ArrayList From {temp}, New ArrayList From {"Stock"}, New ArrayList From {temp, "Name"}, Nothing, Nothing, False)
-        db.DropTable(5, "System.Data.SqlClient", constr, New ArrayList From {temp})
+        ImportThroughWizard(folder, Sub(wizard)
+                                        wizard.rbtTableExistingTable.Checked = True
+                                        wizard.cboExistingTables.SelectedItem = "Stock"
+                                        wizard.clbTableColumns.SetItemChecked(wizard.clbTableColumns.Items.IndexOf("Name"), True)
+                                    End Sub)
         Assert.Equal({"A|1|first", "B|2|changed", "C|3|third"}, StockRows(constr, "Stock"))
         ' Exported to CSV, the rows come back.
         Dim csv As String = IO.Path.Combine(folder, "export.csv")
