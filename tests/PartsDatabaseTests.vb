@@ -315,4 +315,25 @@ Public Class PartsDatabaseTests
         Assert.Equal(entries, opened)
     End Sub
 
+
+    <Fact>
+    Public Sub PartsStockTreeIsBuiltFromTheChosenReferenceColumn()
+        Dim constr As String = ConnectedWithParts("StockTree")
+        Dim db As New CDbCom_L1
+        Dim stock As New ArrayList From {"PartsStock"}
+        Call db.AddColumns(5, "System.Data.SqlClient", constr, stock, New ArrayList From {"PartsStock", "Article", "varchar(100)", "Default ''", "PartsStock", "Shelf", "varchar(100)", "Default ''"})
+        For Each row As String() In {New String() {"R1", "North"}, New String() {"R2", "North"}, New String() {"C1", "South"}}
+            Call db.InsertInto(5, "System.Data.SqlClient", constr, stock, New ArrayList From {"PartsStock", "Article", "'" & row(0) & "'", "PartsStock", "Shelf", "'" & row(1) & "'"})
+        Next
+        Dim build As New FormBuildPartsStockTree
+        TestProgram.AnswerDialogs(Sub() build.Show())
+        build.cbxCols.SelectedItem = "Shelf"
+        build.rbtBuildCsv.Checked = True
+        TestProgram.AnswerDialogs(Sub() TestProgram.Raise(build, "cmdOK_Click", EventArgs.Empty))
+        ' The parts-stock view's tree has one node for each value of the column. (Mono lists no window of the
+        ' hidden FormMaster among the open forms, so the view is filled here as the window would.)
+        CMyApp.g_frmPartsStock.FillTree()
+        Assert.Equal({"North", "South"}, CMyApp.g_frmPartsStock.trvLibTree.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+    End Sub
+
 End Class

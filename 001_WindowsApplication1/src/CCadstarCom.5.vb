@@ -326,7 +326,7 @@ Partial Public Class CCadstarCom
             Next
         End If
         If Not Folder.EndsWith("\") Then Folder &= "\"
-        cs.StringToTextFile(String.Join(vbCrLf, lines.ToArray(GetType(String))) & vbCrLf, Folder & FileName, CString.eCharacterFormat.ANSI, CString.eIfCsvExist.Replace)
+        cs.StringToTextFile(String.Join(vbCrLf, CType(lines.ToArray(GetType(String)), String())) & vbCrLf, Folder & FileName, CString.eCharacterFormat.ANSI, CString.eIfCsvExist.Replace)
     End Sub
 
 #End Region

@@ -64,7 +64,7 @@ Public Class CPartsStock
             End If
             Path = _TempFolder
             FileName = "partsStockTree.csv"
-            cs.StringToTextFile(String.Join(vbCrLf, lines.ToArray(GetType(String))) & vbCrLf, IO.Path.Combine(Path, FileName), CString.eCharacterFormat.ANSI, CString.eIfCsvExist.Replace)
+            cs.StringToTextFile(String.Join(vbCrLf, CType(lines.ToArray(GetType(String)), String())) & vbCrLf, IO.Path.Combine(Path, FileName), CString.eCharacterFormat.ANSI, CString.eIfCsvExist.Replace)
             Dim reg As New CRegistry
             reg.SetKeyValue("Software", m_strRegFolder, "TreeReferenceColumn", RefColumn(1).ToString, CRegistry.eRegFolder.CurrentUser)
         End If
