@@ -814,10 +814,10 @@ ByVal ProviderSystemname As String, _
 
 
                 ' File.Delete does not throw when the .bak is missing. The rename below sits in a
-                ' swallowed Try because there may be no .lib to back up.
+                ' swallowed Try because there may be no .LIB to back up.
                 System.IO.File.Delete(Path & strLibName & ".bak")
                 Try
-                    System.IO.File.Move(Path & strLibName & ".lib", Path & strLibName & ".bak")
+                    System.IO.File.Move(Path & strLibName & ".LIB", Path & strLibName & ".bak")
                     ' DoEvents lets the form process pending window messages between the file
                     ' operations.
                     My.Application.DoEvents()
@@ -825,15 +825,14 @@ ByVal ProviderSystemname As String, _
                 End Try
 
                 Try
-                    ' File.Move fails when the destination exists, so the old .lib has to be
-                    ' renamed first. A failure here skips the list update. Windows names are
-                    ' case-insensitive, so ".lib" here and ".LIB" in the lock check name the same
-                    ' file.
-                    System.IO.File.Move(_TempFolder & strLibName & ".csk", Path & strLibName & ".lib")
+                    ' File.Move fails when the destination exists, so the old .LIB has to be
+                    ' renamed first. A failure here skips the list update. The names are spelled
+                    ' as the import reads them (NAME.LIB, Partlibs.lst), as case counts on Linux.
+                    System.IO.File.Move(_TempFolder & strLibName & ".csk", Path & strLibName & ".LIB")
                     My.Application.DoEvents()
 
                     ' PartsLibs.lst lesen und ergänzen
-                    sPartLibsFileName = "partlibs.lst"
+                    sPartLibsFileName = "Partlibs.lst"
                     lstArray = New ArrayList
                     bExists = False
                     If System.IO.File.Exists(Path & sPartLibsFileName) = True Then
