@@ -45,7 +45,7 @@ Public Class PartsDatabaseTests
 
     <Fact>
     Public Sub LogOnListsADatabaseTheProgramCreatedAndConnectRefusesItWhileEmpty()
-        Assert.True(New CDbCom().CreateDatabaseSimple(5, "System.Data.SqlClient", m_server.ConnectionString("master"), New ArrayList From {"SYNORIX_MRPLINK_10_Test"}))
+        m_server.NewDatabase("SYNORIX_MRPLINK_10_Test")
         Dim connect As FormConnect_to_Server = ConnectDialog()
         Assert.Equal(0, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(connect, "cmdServerLogon_Click", EventArgs.Empty)))
         Assert.Contains("SYNORIX_MRPLINK_10_Test", connect.cboDatabase.Items.Cast(Of Object).Select(Function(i) i.ToString))
@@ -98,8 +98,7 @@ Public Class PartsDatabaseTests
         IO.Directory.CreateDirectory("C:")
         IO.File.WriteAllText("C:/myTree1.csv", "ID;ParentID;Name;Action" & vbCrLf & "1;0;Parts;FormReadParts" & vbCrLf)
         TestProgram.Raise(CMyApp.g_frmMaster, "MenuCSVimportToolStripMenuItem_Click", EventArgs.Empty)
-        Dim menu As DataTable = New CDbCom_L1().SelectWhere(5, "System.Data.SqlClient", constr, New ArrayList From {CMyApp.g_MainMenuTable}, New ArrayList From {CMyApp.g_MainMenuTable, "Name"}, Nothing, Nothing, Nothing)
-        Assert.Equal({"Parts"}, menu.Rows.Cast(Of DataRow).Select(Function(r) r("Name").ToString.Trim))
+        Assert.Equal({"Parts"}, Names(constr, CMyApp.g_MainMenuTable))
         Dim rights As ArrayList = New CDbCom_L1().GetAllColumnAliasFromTable(5, "System.Data.SqlClient", constr, New ArrayList From {CMyApp.g_GroupTable}, False, False)
         Assert.Contains("Parts", rights.Cast(Of String))
         Assert.DoesNotContain("Operation locks", rights.Cast(Of String))
@@ -178,8 +177,7 @@ Public Class PartsDatabaseTests
         ' Without a name the query is not kept, and the user is asked for one.
         Assert.Equal(1, TestProgram.AnswerDialogs(Sub() saveAs("")))
         saveAs("Capacitors")
-        Dim saved As DataTable = New CDbCom_L1().SelectWhere(5, "System.Data.SqlClient", constr, New ArrayList From {CMyApp.g_FilterMemoryTable}, New ArrayList From {CMyApp.g_FilterMemoryTable, "Name"}, Nothing, Nothing, Nothing)
-        Assert.Equal({"Capacitors"}, saved.Rows.Cast(Of DataRow).Select(Function(r) r("Name").ToString.Trim))
+        Assert.Equal({"Capacitors"}, Names(constr, CMyApp.g_FilterMemoryTable))
         ' Cleared, then opened again: the filter row comes back and the search runs on it.
         TestProgram.Raise(search, "ClearFilterToolStripMenuItem_Click", EventArgs.Empty)
         TestProgram.Raise(search, "OpenQuery_Click", EventArgs.Empty)
@@ -196,6 +194,12 @@ Public Class PartsDatabaseTests
         Assert.True(New CSchemaIni().WriteSchemaIni(5, "System.Data.SqlClient", CDbCom.g_ConnectionString, _
             New ArrayList From {"[stock.csv]", "Format=Delimited(;)", "ColNameHeader=True", "CharacterSet=ANSI", "TextDelimiter="""}, New ArrayList From {folder}))
         Return folder
+    End Function
+
+    ''' <summary>The Name column of a table, read through the alias layer.</summary>
+    Private Function Names(ByVal constr As String, ByVal Table As String) As String()
+        Dim dt As DataTable = New CDbCom_L1().SelectWhere(5, "System.Data.SqlClient", constr, New ArrayList From {Table}, New ArrayList From {Table, "Name"}, Nothing, Nothing, Nothing)
+        Return dt.Rows.Cast(Of DataRow).Select(Function(r) r("Name").ToString.Trim).ToArray
     End Function
 
     Private Function StockRows(ByVal constr As String, ByVal Table As String) As String()
@@ -263,7 +267,7 @@ Public Class PartsDatabaseTests
                     End Function
         Dim asUser = Sub(user As String)
                          CDbCom.g_Current_User = user
-                         CDbCom.g_ConnectionString = New CDbCom().Build_ConnString("SQLNCLI", "127.0.0.1," & m_server.Port, user, "secret", "SYNORIX_MRPLINK_10_Locks")
+                         CDbCom.g_ConnectionString = m_server.ConnectionString("SYNORIX_MRPLINK_10_Locks", user)
                      End Sub
         Assert.Equal("True", click("Button1"))
         ' Another user sees it locked, by the first one, and can't take it.

@@ -16,8 +16,14 @@ Public Class SqlServerFixture
     End Sub
 
     ''' <summary>A connection string as CDbCom builds it for SQL Server, on the stand-in.</summary>
-    Public Function ConnectionString(ByVal Database As String) As String
-        Return New CDbCom().Build_ConnString("SQLNCLI", "127.0.0.1," & Port, "sa", "secret", Database)
+    Public Function ConnectionString(ByVal Database As String, Optional ByVal User As String = "sa") As String
+        Return New CDbCom().Build_ConnString("SQLNCLI", "127.0.0.1," & Port, User, "secret", Database)
+    End Function
+
+    ''' <summary>A new database, made by CDbCom on the stand-in: its connection string.</summary>
+    Public Function NewDatabase(ByVal Database As String) As String
+        Assert.True(New CDbCom().CreateDatabaseSimple(5, "System.Data.SqlClient", ConnectionString("master"), New ArrayList From {Database}))
+        Return ConnectionString(Database)
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -57,8 +63,7 @@ Public Class SqlServerTests
     <Fact>
     Public Sub BulkCopyPutsTheRowsIntoTheTargetTable()
         Dim db As New CDbCom
-        Assert.True(db.CreateDatabaseSimple(5, SqlClient, m_server.ConnectionString("master"), New ArrayList From {"Bulk"}))
-        Dim constr As String = m_server.ConnectionString("Bulk")
+        Dim constr As String = m_server.NewDatabase("Bulk")
         db.DirectCommand(SqlClient, constr, "CREATE TABLE [Source] ([ID] INT, [Name] NVARCHAR(MAX))")
         db.DirectCommand(SqlClient, constr, "CREATE TABLE [Target] ([ID] INT, [Name] NVARCHAR(MAX))")
         db.DirectCommand(SqlClient, constr, "INSERT INTO [Source] VALUES (1, N'Diode'), (2, NULL)")
@@ -71,8 +76,7 @@ Public Class SqlServerTests
     <Fact>
     Public Sub StatementsSQLiteLacksAreCarriedOut()
         Dim db As New CDbCom
-        Assert.True(db.CreateDatabaseSimple(5, SqlClient, m_server.ConnectionString("master"), New ArrayList From {"Shapes"}))
-        Dim constr As String = m_server.ConnectionString("Shapes")
+        Dim constr As String = m_server.NewDatabase("Shapes")
         db.DirectCommand(SqlClient, constr, "CREATE TABLE [Old] ([ID] INT, [Text] NVARCHAR(50))")
         db.DirectCommand(SqlClient, constr, "INSERT INTO [Old] VALUES (1, N'One')")
         Assert.True(db.RenameTable(5, SqlClient, constr, New ArrayList From {"Old"}, New ArrayList From {"Parts"}))
@@ -93,8 +97,7 @@ Public Class SqlServerTests
 
     <Fact>
     Public Sub AliasTablesAndRowsThroughTheAliasLayer()
-        Assert.True(New CDbCom().CreateDatabaseSimple(5, SqlClient, m_server.ConnectionString("master"), New ArrayList From {"Alias"}))
-        Dim constr As String = m_server.ConnectionString("Alias")
+        Dim constr As String = m_server.NewDatabase("Alias")
         Dim l1 As New CDbCom_L1
         l1.CreateMySysDefTables(5, SqlClient, constr)
         Assert.True(l1.CreateMySysDefTables(5, SqlClient, constr))

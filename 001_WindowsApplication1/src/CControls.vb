@@ -247,17 +247,18 @@ Namespace Global.ControlLibrary.CControls
 
         ''' <summary>The Tags of the checked nodes of a tree, at every level.</summary>
         Public Function GetCheckedNodeIDs(ByVal Tree As TreeView) As ArrayList
-            Dim ids As New ArrayList
-            AddCheckedTags(Tree.Nodes, ids)
-            Return ids
+            Return New ArrayList(CheckedNodes(Tree.Nodes).Select(Function(node) node.Tag).ToArray)
         End Function
 
-        Private Sub AddCheckedTags(ByVal Nodes As TreeNodeCollection, ByVal IDs As ArrayList)
+        ''' <summary>The checked nodes among Nodes and below them, at every level.</summary>
+        Public Function CheckedNodes(ByVal Nodes As TreeNodeCollection) As List(Of TreeNode)
+            Dim result As New List(Of TreeNode)
             For Each node As TreeNode In Nodes
-                If node.Checked Then IDs.Add(node.Tag)
-                AddCheckedTags(node.Nodes, IDs)
+                If node.Checked Then result.Add(node)
+                result.AddRange(CheckedNodes(node.Nodes))
             Next
-        End Sub
+            Return result
+        End Function
 
     End Class
 

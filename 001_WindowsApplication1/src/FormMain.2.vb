@@ -101,8 +101,7 @@ Partial Public Class FormMain
         Next
 
         ' Checked tree nodes: the parts of those names, or the parts-stock rows of those reference values.
-        Dim checkedNames As New List(Of String)
-        AddCheckedNames(trvLibTree.Nodes, checkedNames)
+        Dim checkedNames As List(Of String) = CMyApp.g_insLibTree.CheckedNodes(trvLibTree.Nodes).Select(Function(n) n.Text).ToList
         Dim strTreeColumn As String = If(_ShowFormat = FormColumnMapping.MyShowFormat.Partstock, New CPartsStock().GetTreeReferenceColumns(nr, psn, constr), m_strColPartName)
         If checkedNames.Count > 0 AndAlso strTreeColumn <> "" Then
             If where <> "" Then where = "(" & where & ") AND "
@@ -138,13 +137,6 @@ Partial Public Class FormMain
         End If
         Return strSql
     End Function
-
-    Private Sub AddCheckedNames(ByVal Nodes As TreeNodeCollection, ByVal Names As List(Of String))
-        For Each node As TreeNode In Nodes
-            If node.Checked Then Names.Add(node.Text)
-            AddCheckedNames(node.Nodes, Names)
-        Next
-    End Sub
 
     ''' <summary>Runs a query of the search ({SQL, values of @p0 ...}) on the current connection.</summary>
     Private Function RunQuery(ByVal Query As Object()) As DataTable
@@ -252,10 +244,8 @@ Partial Public Class FormMain
         dcwData.BringToFront()
     End Sub
 #Region "Event Methods"
-    ''' <summary>The wiring the designer leaves out: the dialogs' parent, the context menus and the tree's check boxes.</summary>
+    ''' <summary>The wiring the designer leaves out: the context menus and the tree's check boxes (the dialogs get their parent where they open).</summary>
     Private Sub FormMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-        m_frmFilterChooser.MyParentForm = Me
-        g_frmColumnChooser.MyParentForm = Me
         dgvData.ContextMenuStrip = cmsRightButData
         trvLibTree.ContextMenuStrip = cmsRightButTree
         dgvFilter.ContextMenuStrip = cmsRightButFilter
