@@ -196,10 +196,10 @@ Public Class PartsDatabaseTests
         Return folder
     End Function
 
-    ''' <summary>The Name column of a table, read through the alias layer.</summary>
-    Private Function Names(ByVal constr As String, ByVal Table As String) As String()
-        Dim dt As DataTable = New CDbCom_L1().SelectWhere(5, "System.Data.SqlClient", constr, New ArrayList From {Table}, New ArrayList From {Table, "Name"}, Nothing, Nothing, Nothing)
-        Return dt.Rows.Cast(Of DataRow).Select(Function(r) r("Name").ToString.Trim).ToArray
+    ''' <summary>A column of a table (its Name column unless another is named), sorted, read through the alias layer.</summary>
+    Private Function Names(ByVal constr As String, ByVal Table As String, Optional ByVal Column As String = "Name") As String()
+        Dim dt As DataTable = New CDbCom_L1().SelectWhere(5, "System.Data.SqlClient", constr, New ArrayList From {Table}, New ArrayList From {Table, Column}, Nothing, New ArrayList From {Table, Column, "ASC"}, Nothing)
+        Return dt.Rows.Cast(Of DataRow).Select(Function(r) r(Column).ToString.Trim).ToArray
     End Function
 
     Private Function StockRows(ByVal constr As String, ByVal Table As String) As String()
@@ -338,6 +338,57 @@ Public Class PartsDatabaseTests
         ' hidden FormMaster among the open forms, so the view is filled here as the window would.)
         CMyApp.g_frmPartsStock.FillTree()
         Assert.Equal({"North", "South"}, CMyApp.g_frmPartsStock.trvLibTree.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+    End Sub
+
+    ''' <summary>
+    ''' A library folder of the CAD stand-in, named in its settings, whose Partlibs.lst lists the
+    ''' parts library Parts.LIB: its tree, and two parts with old (*) and new ($) attributes.
+    ''' </summary>
+    Private Function CadLibraryFolder() As String
+        Dim folder As String = IO.Path.Combine(TestProgram.DataFolder, "library-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        IO.File.WriteAllLines(IO.Path.Combine(folder, "Parts.LIB"), { _
+            "+N0 Parts", "+N1 Resistors", "R_0805", "+N1 Capacitors", "C_0805", _
+            ".R_0805 (R-100) :1 ;Resistor 0805", "R0805 (SMD)", "*VAL 10K", "$Tolerance (5%)", "RES (A)", "1 2", "/GND 1", _
+            ".C_0805 (C-200) ;Capacitor 0805", "C0805", "*VAL 100N", "$Tolerance (10%)", "CAP", "1 2", ".END"})
+        IO.File.WriteAllText(IO.Path.Combine(folder, "Partlibs.lst"), "; parts libraries" & vbCrLf & "Parts" & vbCrLf)
+        IO.File.WriteAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CadApplication.settings"), "LibraryPaths=" & folder & vbCrLf)
+        Return folder
+    End Function
+
+    ''' <summary>The nodes of a tree, each as its path of texts.</summary>
+    Private Function TreePaths(ByVal Nodes As TreeNodeCollection) As String()
+        Return Nodes.Cast(Of TreeNode).SelectMany(Function(n) {n.FullPath}.Concat(TreePaths(n.Nodes))).ToArray
+    End Function
+
+    <Fact>
+    Public Sub PartsLibraryIsImportedExportedAndRemovedThroughThePartsWindow()
+        Dim constr As String = ConnectedWithParts("CadParts")
+        Dim folder As String = CadLibraryFolder()
+        Dim library As String = IO.Path.Combine(folder, "Parts.LIB")
+        Dim parts As New FormReadParts
+        TestProgram.AnswerDialogs(Sub() parts.Show())
+        ' Locked by another user, the library is left out, and the window says so.
+        IO.File.WriteAllText(IO.Path.Combine(folder, "~Parts.LIB"), "anna")
+        Assert.Equal(1, TestProgram.AnswerDialogs(Sub() parts.ImportToolStripMenuItem.PerformClick()))
+        Assert.Equal({"C1", "R1", "R2"}, Names(constr, "Parts", "Partname"))
+        IO.File.Delete(IO.Path.Combine(folder, "~Parts.LIB"))
+        ' Imported: its parts with their attributes, and the library's tree.
+        Assert.Equal(0, TestProgram.AnswerDialogs(Sub() parts.ImportToolStripMenuItem.PerformClick()))
+        Assert.Equal({".C_0805", ".R_0805", "C1", "R1", "R2"}, Names(constr, "Parts", "Partname"))
+        Assert.Equal({"100N", "10K"}, Names(constr, "Parts_Stern", "*VAL"))
+        Assert.Equal({"10%", "5%"}, Names(constr, "Parts_Att", "Tolerance"))
+        Assert.Equal({"Parts", "Parts\Resistors", "Parts\Resistors\.R_0805", "Parts\Capacitors", "Parts\Capacitors\.C_0805"}, TreePaths(parts.trvLibTree.Nodes))
+        ' Exported from a part's node: the library file again, after the export's header comments and with blank lines between the parts.
+        Dim original As String() = IO.File.ReadAllLines(library)
+        parts.trvLibTree.SelectedNode = parts.trvLibTree.Nodes(0).Nodes(0).Nodes(0)
+        Assert.Equal(0, TestProgram.AnswerDialogs(Sub() parts.ExportToolStripMenuItem.PerformClick()))
+        Assert.Equal(original, IO.File.ReadAllLines(library).Where(Function(l) l <> "" AndAlso Not l.StartsWith("#")))
+        ' Removed: its rows and its tree are gone.
+        Assert.Equal(0, TestProgram.AnswerDialogs(Sub() parts.RemoveToolStripMenuItem.PerformClick()))
+        Assert.Equal({"C1", "R1", "R2"}, Names(constr, "Parts", "Partname"))
+        Assert.Empty(Names(constr, "Parts_Att", "Tolerance"))
+        Assert.Empty(parts.trvLibTree.Nodes)
     End Sub
 
 End Class

@@ -499,9 +499,9 @@ Partial Public Class CCadstarCom
                                             strMapAlter = strMom1
                                     End Select
                                 Case eTableType.PartsCon
-                                    ' Con rows write one "column value" line per filled column,
-                                    ' for example column "PIN" with value "3" gives "PIN 3".
-                                    strRet = strRet & strMom2 & " " & strMom1 & vbNewLine
+                                    ' A Con row keeps the whole signal line ("/GND 1") as its
+                                    ' value, which is written back as it is.
+                                    strRet = strRet & strMom1 & vbNewLine
                                 Case eTableType.PartsStern
                                     strRet = strRet & strMom2 & " " & strMom1 & vbNewLine
                             End Select

@@ -175,18 +175,21 @@ Partial Public Class CCadstarCom
     ''' <summary>Creates the library table Lib_Infos and the parts tables where they are missing; the attribute columns come with the import.</summary>
     Public Sub CreateCadstarPartsTables(ByVal ProviderNr As Integer, ByVal ProviderSystemname As String, ByVal constr As String)
         Dim keys() As String = {m_strColSubIndex & "|int|Default 0", m_strColPartName, m_strFKColFile_Infos}
+        ' The rows of a part in the other tables point to it by FK_Parts, which the import copies from Parts
+        ' where it is still NULL.
+        Dim partKeys() As String = keys.Concat({m_strColFK & "|varchar(1024)|"}).ToArray
         CreateTable(ProviderNr, ProviderSystemname, constr, m_strTabFile_Infos, m_strColFileType, m_strColPathAlias, m_strColLibName, m_strColPath, _
                     m_strColActive, m_strColPathOrderNr & "|int|Default 0", m_strColLastImportName, m_strColLastImportDate, m_strColLastExportName, _
                     m_strColLastExportDate, m_strColLastChangeName, m_strColLastChangeDate, m_strColFileCreatedName, m_strColFileCreatedDate, _
                     m_strColFileChangedName, m_strColFileChangedDate)
         CreateTable(ProviderNr, ProviderSystemname, constr, m_strTabParts, keys(0), keys(1), keys(2), m_strColPartNumber, m_strColDescription, _
                     m_strColComponent, m_strColAlterComponent, m_strColVersionControl)
-        CreateTable(ProviderNr, ProviderSystemname, constr, m_strTabParts_Stern, keys)
-        CreateTable(ProviderNr, ProviderSystemname, constr, m_strTabParts_SternSym, keys(0), keys(1), keys(2), m_strColSym, m_strColExt, m_strColInt)
-        CreateTable(ProviderNr, ProviderSystemname, constr, m_strTabParts_Att, keys)
-        CreateTable(ProviderNr, ProviderSystemname, constr, m_strTabParts_Att_Props, keys)
-        CreateTable(ProviderNr, ProviderSystemname, constr, m_strTabParts_Con, keys(0), keys(1), keys(2), m_strColConValue)
-        CreateTable(ProviderNr, ProviderSystemname, constr, m_strTabParts_Map, keys(0), keys(1), keys(2), m_strColSymbole, m_strColAlterSymbole, m_strColPinnumPos)
+        CreateTable(ProviderNr, ProviderSystemname, constr, m_strTabParts_Stern, partKeys)
+        CreateTable(ProviderNr, ProviderSystemname, constr, m_strTabParts_SternSym, partKeys.Concat({m_strColSym, m_strColExt, m_strColInt}).ToArray)
+        CreateTable(ProviderNr, ProviderSystemname, constr, m_strTabParts_Att, partKeys)
+        CreateTable(ProviderNr, ProviderSystemname, constr, m_strTabParts_Att_Props, partKeys)
+        CreateTable(ProviderNr, ProviderSystemname, constr, m_strTabParts_Con, partKeys.Concat({m_strColConValue}).ToArray)
+        CreateTable(ProviderNr, ProviderSystemname, constr, m_strTabParts_Map, partKeys.Concat({m_strColSymbole, m_strColAlterSymbole, m_strColPinnumPos}).ToArray)
         CreateTable(ProviderNr, ProviderSystemname, constr, m_strTabParts_Root, keys(0), keys(2), m_strColRootValue, m_strColRootNode, keys(1))
     End Sub
 
@@ -202,7 +205,7 @@ Partial Public Class CCadstarCom
     Public Function GetAllCadstarPartProperties(ByVal ProviderNr As Integer, ByVal ProviderSystemname As String, ByVal constr As String) As ArrayList
         Dim result As New ArrayList
         Dim db As New CDbCom_L1
-        Dim keys() As String = {m_strColSubIndex, m_strColPartName, m_strFKColFile_Infos}
+        Dim keys() As String = {m_strColSubIndex, m_strColPartName, m_strFKColFile_Infos, m_strColFK}
         For Each col As String In New String() {m_strColPartName, m_strColPartNumber, m_strColDescription, m_strColComponent, m_strColAlterComponent, m_strColVersionControl}
             result.Add(m_strTabParts)
             result.Add(col)

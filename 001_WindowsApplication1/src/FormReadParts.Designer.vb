@@ -19,7 +19,13 @@ Partial Class FormReadParts
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
         Me.trvLibTree = New System.Windows.Forms.TreeView
+        Me.cmsLibTree = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.ImportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ExportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.RemoveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.cmsLibTree.SuspendLayout()
         Me.SuspendLayout()
         '
         'trvLibTree
@@ -29,6 +35,18 @@ Partial Class FormReadParts
         Me.trvLibTree.Size = New System.Drawing.Size(600, 450)
         Me.trvLibTree.TabIndex = 0
         Me.trvLibTree.Name = "trvLibTree"
+        Me.trvLibTree.ContextMenuStrip = Me.cmsLibTree
+        '
+        'cmsLibTree
+        '
+        Me.cmsLibTree.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ImportToolStripMenuItem, Me.ExportToolStripMenuItem, Me.RemoveToolStripMenuItem})
+        Me.cmsLibTree.Name = "cmsLibTree"
+        Me.ImportToolStripMenuItem.Name = "ImportToolStripMenuItem"
+        Me.ImportToolStripMenuItem.Text = "Import libraries"
+        Me.ExportToolStripMenuItem.Name = "ExportToolStripMenuItem"
+        Me.ExportToolStripMenuItem.Text = "Export library"
+        Me.RemoveToolStripMenuItem.Name = "RemoveToolStripMenuItem"
+        Me.RemoveToolStripMenuItem.Text = "Remove library"
         '
         'FormReadParts
         '
@@ -38,9 +56,14 @@ Partial Class FormReadParts
         Me.Controls.Add(Me.trvLibTree)
         Me.Name = "FormReadParts"
         Me.Text = "Parts"
+        Me.cmsLibTree.ResumeLayout(False)
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
     End Sub
     Friend WithEvents trvLibTree As System.Windows.Forms.TreeView
+    Friend WithEvents cmsLibTree As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ImportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RemoveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -1,6 +1,7 @@
 ''' <summary>
 ''' The parts window of the CAD libraries. In its DbTree format it shows the library tree kept in
-''' the database (CMyApp.g_LibTreeTable).
+''' the database (CMyApp.g_LibTreeTable); its menu imports the parts libraries of the CAD
+''' application's library folders, and exports or removes the library of the selected node.
 ''' </summary>
 Public Class FormReadParts
 
@@ -9,6 +10,7 @@ Public Class FormReadParts
     End Enum
 
     Private _ShowFormat As eShowFormat = eShowFormat.DbTree
+    Private m_tree As New ControlLibrary.CControls.CadstarTree
 
     Public Property ShowFormat() As eShowFormat
         Get
@@ -21,14 +23,53 @@ Public Class FormReadParts
 
     Private Sub FormReadParts_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If _ShowFormat = eShowFormat.DbTree Then
-            Dim tree As New ControlLibrary.CControls.CadstarTree
-            tree.Providernumber = CDbCom.g_Providernummer
-            tree.ProviderSystemname = CDbCom.g_ProviderSystemName
-            tree.ConnectionString = CDbCom.g_ConnectionString
-            tree.SourceTable = CMyApp.g_LibTreeTable
-            tree.Initialize(trvLibTree, Nothing, "", "")
-            tree.FillTree()
+            m_tree.Providernumber = CDbCom.g_Providernummer
+            m_tree.ProviderSystemname = CDbCom.g_ProviderSystemName
+            m_tree.ConnectionString = CDbCom.g_ConnectionString
+            m_tree.SourceTable = CMyApp.g_LibTreeTable
+            m_tree.Initialize(trvLibTree, Nothing, "", "")
+            m_tree.FillTree()
         End If
+    End Sub
+
+    ''' <summary>Imports the parts libraries that the Partlibs.lst of each library folder of the CAD application lists.</summary>
+    Private Sub ImportToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImportToolStripMenuItem.Click
+        Dim cad As New CCadstarCom
+        cad.TempFolder = CMyApp.g_TempFolder
+        Dim app As New CCSvb_CadstarApp_L1
+        For Each libPath As String In app.Get_Cadstar_LibrariePaths(app.Get_Cadstar_Version)
+            cad.CadstarParts_Import(CDbCom.g_Providernummer, CDbCom.g_ProviderSystemName, CDbCom.g_ConnectionString, libPath, cad.Read_Partlibs_lst(libPath), False, True)
+        Next
+        ShowResult(cad)
+    End Sub
+
+    ''' <summary>Exports the library of the selected node into, or removes it from the database for, each library folder of the CAD application the database has it from.</summary>
+    Private Sub ExportToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExportToolStripMenuItem.Click, RemoveToolStripMenuItem.Click
+        Dim node As TreeNode = trvLibTree.SelectedNode
+        If node Is Nothing Then Exit Sub
+        Do Until node.Parent Is Nothing
+            node = node.Parent
+        Loop
+        Dim cad As New CCadstarCom
+        cad.TempFolder = CMyApp.g_TempFolder
+        Dim app As New CCSvb_CadstarApp_L1
+        Dim strVersion As String = app.Get_Cadstar_Version
+        For Each libPath As String In app.Get_Cadstar_LibrariePaths(strVersion)
+            Dim strAlias As String = New CCSvb_Libraries_L1().Get_Cadstar_LibraryDisplayName(strVersion, libPath)
+            If cad.GetPathInfos(CDbCom.g_Providernummer, CDbCom.g_ProviderSystemName, CDbCom.g_ConnectionString, "Cadstar", strAlias, node.Text, libPath, CCadstarCom.ePathInfoSelection.PathID) = "" Then Continue For
+            If sender Is ExportToolStripMenuItem Then
+                cad.CadstarParts_Export(CDbCom.g_Providernummer, CDbCom.g_ProviderSystemName, CDbCom.g_ConnectionString, libPath, New ArrayList From {node.Text})
+            Else
+                cad.DeleteLibsAndFiles(CDbCom.g_Providernummer, CDbCom.g_ProviderSystemName, CDbCom.g_ConnectionString, strAlias, New ArrayList From {node.Text})
+            End If
+        Next
+        ShowResult(cad)
+    End Sub
+
+    ''' <summary>Shows the notes of the libraries that were locked or empty, and the tree as it is now.</summary>
+    Private Sub ShowResult(ByVal Cad As CCadstarCom)
+        If Cad.MessageString <> "" Then MessageBox.Show(Cad.MessageString.Replace(";", vbCrLf), CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        m_tree.FillTree()
     End Sub
 
 End Class
