@@ -391,4 +391,35 @@ Public Class PartsDatabaseTests
         Assert.Empty(parts.trvLibTree.Nodes)
     End Sub
 
+    ''' <summary>The symbols window as the parts window's menu item opens it, with the first library ticked, started and waited for.</summary>
+    Private Sub RunSymbolsWindow(ByVal Parts As FormReadParts, ByVal Item As ToolStripMenuItem)
+        Item.PerformClick()
+        Dim pics As FormReadPics = Application.OpenForms.OfType(Of FormReadPics).Last
+        pics.cbxScm.Checked = True
+        pics.dgvLibs.Rows(0).Cells(0).Value = True
+        Assert.Equal(0, TestProgram.AnswerDialogs(Sub()
+                                                       pics.cmdPicsImport.PerformClick()
+                                                       TestProgram.WaitFor(Function() pics.IsDisposed)
+                                                   End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub SymbolsAreImportedIntoTheirTableAndExportedBackIntoTheLibrary()
+        Dim constr As String = ConnectedWithParts("CadPics")
+        Dim symbols As String = IO.Path.Combine(CadLibraryFolder(), "SCM")
+        IO.Directory.CreateDirectory(symbols)
+        IO.File.WriteAllText(IO.Path.Combine(symbols, "RES (A).csa"), "symbol RES" & vbCrLf)
+        IO.File.WriteAllText(IO.Path.Combine(symbols, "CAP (B).csa"), "symbol CAP" & vbCrLf)
+        Dim parts As New FormReadParts
+        TestProgram.AnswerDialogs(Sub() parts.Show())
+        RunSymbolsWindow(parts, parts.ImportPicsToolStripMenuItem)
+        Assert.Equal({"CAP", "RES"}, Names(constr, "ScmSymbolTable", "Symbol"))
+        Assert.Equal({"A", "B"}, Names(constr, "ScmSymbolTable", "Alternate-Symbol"))
+        ' Exported, the library has its symbols again, with their text.
+        IO.Directory.Delete(symbols, True)
+        RunSymbolsWindow(parts, parts.ExportPicsToolStripMenuItem)
+        Assert.Equal({"CAP (B).csa", "RES (A).csa"}, IO.Directory.GetFiles(symbols).Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(f) f))
+        Assert.Contains("symbol RES", IO.File.ReadAllText(IO.Path.Combine(symbols, "RES (A).csa")))
+    End Sub
+
 End Class

@@ -25,6 +25,8 @@ Partial Class FormReadParts
         Me.ImportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ExportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.RemoveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ImportPicsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ExportPicsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.cmsLibTree.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -39,7 +41,7 @@ Partial Class FormReadParts
         '
         'cmsLibTree
         '
-        Me.cmsLibTree.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ImportToolStripMenuItem, Me.ExportToolStripMenuItem, Me.RemoveToolStripMenuItem})
+        Me.cmsLibTree.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ImportToolStripMenuItem, Me.ExportToolStripMenuItem, Me.RemoveToolStripMenuItem, Me.ImportPicsToolStripMenuItem, Me.ExportPicsToolStripMenuItem})
         Me.cmsLibTree.Name = "cmsLibTree"
         Me.ImportToolStripMenuItem.Name = "ImportToolStripMenuItem"
         Me.ImportToolStripMenuItem.Text = "Import libraries"
@@ -47,6 +49,10 @@ Partial Class FormReadParts
         Me.ExportToolStripMenuItem.Text = "Export library"
         Me.RemoveToolStripMenuItem.Name = "RemoveToolStripMenuItem"
         Me.RemoveToolStripMenuItem.Text = "Remove library"
+        Me.ImportPicsToolStripMenuItem.Name = "ImportPicsToolStripMenuItem"
+        Me.ImportPicsToolStripMenuItem.Text = "Import symbols and components"
+        Me.ExportPicsToolStripMenuItem.Name = "ExportPicsToolStripMenuItem"
+        Me.ExportPicsToolStripMenuItem.Text = "Export symbols and components"
         '
         'FormReadParts
         '
@@ -66,4 +72,6 @@ Partial Class FormReadParts
     Friend WithEvents ImportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RemoveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportPicsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportPicsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

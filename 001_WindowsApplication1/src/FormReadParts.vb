@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The parts window of the CAD libraries. In its DbTree format it shows the library tree kept in
 ''' the database (CMyApp.g_LibTreeTable); its menu imports the parts libraries of the CAD
-''' application's library folders, and exports or removes the library of the selected node.
+''' application's library folders, exports or removes the library of the selected node, and opens
+''' the import and export of their symbols and components.
 ''' </summary>
 Public Class FormReadParts
 
@@ -64,6 +65,13 @@ Public Class FormReadParts
             End If
         Next
         ShowResult(cad)
+    End Sub
+
+    ''' <summary>Opens the window of the symbols and components (FormReadPics) to import or to export them.</summary>
+    Private Sub ImportPicsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImportPicsToolStripMenuItem.Click, ExportPicsToolStripMenuItem.Click
+        Dim frm As New FormReadPics
+        frm.ShowFormat = If(sender Is ImportPicsToolStripMenuItem, FormReadPics.eShowFormat.Import, FormReadPics.eShowFormat.Export)
+        frm.Show()
     End Sub
 
     ''' <summary>Shows the notes of the libraries that were locked or empty, and the tree as it is now.</summary>
