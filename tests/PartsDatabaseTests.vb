@@ -422,4 +422,43 @@ Public Class PartsDatabaseTests
         Assert.Contains("symbol RES", IO.File.ReadAllText(IO.Path.Combine(symbols, "RES (A).csa")))
     End Sub
 
+    <Fact>
+    Public Sub CadClassTestWindowsShowWhatTheCadApplicationAnswersAndTheLibraryEditorOpensOnAFolder()
+        ConnectDialog().Close()
+        Dim folder As String = CadLibraryFolder()
+        IO.File.AppendAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CadApplication.settings"), "DesignName=Board" & vbCrLf & "InitialDesignPath=/designs" & vbCrLf)
+        Dim forms As WindowsApplication1.My.MyProject.MyForms = WindowsApplication1.My.MyProject.Forms
+        TestProgram.Raise(CMyApp.g_frmMaster, "CadstarClassesToolStripMenuItem_Click", EventArgs.Empty)
+        Dim bench As CadstarClass_Check = Application.OpenForms.OfType(Of CadstarClass_Check).Last
+        bench.cmdCadstarApp.PerformClick()
+        forms.FormCadstarApp_ws.cmdConnect.PerformClick()
+        Assert.Equal("Connect was successful", forms.FormCadstarApp_ws.Label1.Text)
+        forms.FormCadstarApp_ws.cmdGetDesign.PerformClick()
+        Assert.Equal("Board", forms.FormCadstarApp_ws.Label1.Text)
+        forms.FormCadstarApp_ws.cmdGetInitialDesignPath.PerformClick()
+        forms.FormGetInitialDesignPath.cmdGetInitialDesignPath.PerformClick()
+        Assert.Equal("/designs", forms.FormGetInitialDesignPath.TextBox1.Text)
+        forms.FormCadstarApp_ws.cmdGetLibrariePaths.PerformClick()
+        forms.FormGetLibrariePaths.cmdGetLibrariePaths.PerformClick()
+        Assert.Equal(folder, forms.FormGetLibrariePaths.DataGridView1.Rows(0).Cells(0).Value)
+        bench.cmdLibraries.PerformClick()
+        forms.FormLibraries_ws.cmdGetLibraryDisplayName.PerformClick()
+        forms.FormGetLibraryDisplayName.TextBox1.Text = folder
+        forms.FormGetLibraryDisplayName.cmdGetLibraryDisplayName.PerformClick()
+        Assert.Equal(IO.Path.GetFileName(folder), forms.FormGetLibraryDisplayName.TextBox1.Text)
+        ' The symbol's picture shows; closing, the window always says it could not delete it.
+        forms.FormCadstarApp_ws.cmdGetImageForSymbol.PerformClick()
+        forms.FormGetImageSymbole.TextBox1.Text = "RES"
+        forms.FormGetImageSymbole.cmdGetImageSymbole_SCM.PerformClick()
+        Assert.NotNull(forms.FormGetImageSymbole.PictureBox1.Image)
+        Assert.Equal(1, TestProgram.AnswerDialogs(Sub() forms.FormGetImageSymbole.Close()))
+        ' The library editor opens on a library folder, and says so where there is none.
+        Dim editor As New FormLibEditor
+        editor.Show()
+        editor.TextBox2.Text = folder
+        Assert.Equal(0, TestProgram.AnswerDialogs(Sub() editor.Button1.PerformClick()))
+        editor.TextBox2.Text = IO.Path.Combine(folder, "missing")
+        Assert.Equal(1, TestProgram.AnswerDialogs(Sub() editor.Button1.PerformClick()))
+    End Sub
+
 End Class

@@ -124,14 +124,18 @@ Public Class CCSvb_CadstarApp_L1
         Return Setting("SimulationLibraries")
     End Function
 
-    ''' <summary>Writes the picture of a symbol to PictureFile (a blank image here) and returns its path.</summary>
+    ''' <summary>
+    ''' Writes the picture of a symbol to PictureFile (a blank image here) and returns its path, with
+    ''' this system's separators, as the image reader opens it by that name.
+    ''' </summary>
     Public Function Get_Cadstar_ImageSymbol(ByVal Version As String, ByVal SymbolName As String, ByVal LibraryType As eLibraryType, _
                                             ByVal PictureFile As String, ByVal AlternateName As String, ByVal LibPath As String) As String
-        Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(PictureFile)))
+        Dim file As String = Path.GetFullPath(PictureFile.Replace("\"c, Path.DirectorySeparatorChar))
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
         Using bmp As New System.Drawing.Bitmap(30, 30)
-            bmp.Save(PictureFile, System.Drawing.Imaging.ImageFormat.Bmp)
+            bmp.Save(file, System.Drawing.Imaging.ImageFormat.Bmp)
         End Using
-        Return PictureFile
+        Return file
     End Function
 
     ''' <summary>Opens the library editor on a parts library; reported as opened where the library folder is there.</summary>
