@@ -315,9 +315,10 @@ Partial Public Class FormMain
         txtAltSymbol.Text = cell("Alternate-Symbol")
         ' The pictures come from the CAD application, as in FormGetImageSymbole.
         Dim cad As New CCSvb_CadstarApp_L1
+        Dim strVersion As String = cad.Get_Cadstar_Version()
         Try
-            picSCM.Load(cad.Get_Cadstar_ImageSymbol(cad.Get_Cadstar_Version(), txtSymbol.Text, CCSvb_CadstarApp_L1.eLibraryType.SCM, CMyApp.g_strPicPathSCM, "", ""))
-            picPCB.Load(cad.Get_Cadstar_ImageSymbol(cad.Get_Cadstar_Version(), txtComponent.Text, CCSvb_CadstarApp_L1.eLibraryType.PCB, CMyApp.g_strPicPathPCB, "", ""))
+            picSCM.Load(cad.Get_Cadstar_ImageSymbol(strVersion, txtSymbol.Text, CCSvb_CadstarApp_L1.eLibraryType.SCM, CMyApp.g_strPicPathSCM, "", ""))
+            picPCB.Load(cad.Get_Cadstar_ImageSymbol(strVersion, txtComponent.Text, CCSvb_CadstarApp_L1.eLibraryType.PCB, CMyApp.g_strPicPathPCB, "", ""))
         Catch ex As Exception
         End Try
     End Sub

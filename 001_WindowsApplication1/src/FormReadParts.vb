@@ -54,9 +54,10 @@ Public Class FormReadParts
         Dim cad As New CCadstarCom
         cad.TempFolder = CMyApp.g_TempFolder
         Dim app As New CCSvb_CadstarApp_L1
+        Dim libraries As New CCSvb_Libraries_L1
         Dim strVersion As String = app.Get_Cadstar_Version
         For Each libPath As String In app.Get_Cadstar_LibrariePaths(strVersion)
-            Dim strAlias As String = New CCSvb_Libraries_L1().Get_Cadstar_LibraryDisplayName(strVersion, libPath)
+            Dim strAlias As String = libraries.Get_Cadstar_LibraryDisplayName(strVersion, libPath)
             If cad.GetPathInfos(CDbCom.g_Providernummer, CDbCom.g_ProviderSystemName, CDbCom.g_ConnectionString, "Cadstar", strAlias, node.Text, libPath, CCadstarCom.ePathInfoSelection.PathID) = "" Then Continue For
             If sender Is ExportToolStripMenuItem Then
                 cad.CadstarParts_Export(CDbCom.g_Providernummer, CDbCom.g_ProviderSystemName, CDbCom.g_ConnectionString, libPath, New ArrayList From {node.Text})
