@@ -49,16 +49,26 @@ Public Class CompanionTests
     End Sub
 
     <Fact>
-    Public Sub FavoritesOpenAndClose()
+    Public Sub FavoriteIsAddedAndOpensThroughTheDesktop()
         Dim view As FormPicView = Avatar()
+        view.FavoritesLocation = FormPicView.eFavoritesLocation.Right
         view.FavoritesToolStripMenuItem.PerformClick()
-        Assert.True(Application.OpenForms.OfType(Of FormFavorites).Single.Visible)
+        Dim favorites As FormFavorites = Application.OpenForms.OfType(Of FormFavorites).Single
+        Assert.True(favorites.Visible)
+        ' It opens beside the avatar, right of its picture.
+        Assert.Equal(New Point(view.Left + view.picMain.Right, view.Top + view.picMain.Top), favorites.Location)
+        Dim document As String = Picture("favorite", Color.Green)
+        TestProgram.AnswerDialogs(Sub() favorites.tsbAdd.PerformClick(), favorites.OpenFileDialog1, document)
+        favorites.lbxFavorites.SelectedItem = document
+        Assert.Equal({document}, TestProgram.Opened(Sub() TestProgram.Raise(favorites, "lbxFavorites_DoubleClick", EventArgs.Empty)))
+        favorites.tsbRemove.PerformClick()
+        Assert.Empty(favorites.lbxFavorites.Items)
         view.FavoritesToolStripMenuItem.PerformClick()
-        Assert.False(Application.OpenForms.OfType(Of FormFavorites).Any(Function(f) f.Visible))
+        Assert.False(favorites.Visible)
     End Sub
 
     <Fact>
-    Public Sub AlarmIsKeptListedAndRingsWhenItsTimeComes()
+    Public Sub AlarmIsKeptListedRingsWhenItsTimeComesAndIsEditedAndDeletedInTheOverview()
         Dim view As FormPicView = Avatar()
         Dim ring As DateTime = DateTime.Now.AddMinutes(1)
         view.AlarmControlToolStripMenuItem.PerformClick()
@@ -81,6 +91,23 @@ Public Class CompanionTests
         Assert.Equal("Time is up", view.lblInfoText.Text)
         view.cmdQuitAlarm.PerformClick()
         Assert.False(view.cmdQuitAlarm.Visible)
+        ' The time overview edits and deletes the alarm where the avatar keeps it.
+        Dim name As String = ring.Hour & ":" & ring.ToString("mm")
+        view.AlarmControlToolStripMenuItem.PerformClick()
+        overview = Application.OpenForms.OfType(Of FormTimeOverview).Last
+        Dim row As Integer = overview.dgvMain.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value.ToString = name).Index
+        Dim edited As String = Nothing
+        TestProgram.AnswerDialogs(Sub() TestProgram.Raise(overview, "dgvMain_CellDoubleClick", New DataGridViewCellEventArgs(0, row)), Answer:=Sub(f)
+                                                                                                                                         Dim alarm As FormAlarm = TryCast(f, FormAlarm)
+                                                                                                                                         If alarm Is Nothing Then Exit Sub
+                                                                                                                                         edited = alarm.txtText.Text
+                                                                                                                                         alarm.cmdCancel.PerformClick()
+                                                                                                                                     End Sub)
+        Assert.Equal("Time is up", edited)
+        overview.dgvMain.CurrentCell = overview.dgvMain.Rows(row).Cells(0)
+        overview.DeleteToolStripMenuItem.PerformClick()
+        Assert.DoesNotContain(name, CMyApp.g_insPicControl.GetAlarmNames.Cast(Of String))
+        overview.Close()
     End Sub
 
     <Fact>

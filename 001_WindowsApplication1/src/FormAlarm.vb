@@ -9,8 +9,8 @@ Public Class FormAlarm
     Dim m_strAlarm As String = "Alarm"
     Dim m_strRegPathFavorites As String = ""
 
-    Dim m_strRegPathCurrentUser As String = "TorteTra\Avatar\1.0\CurrentUser"
-    Dim m_strRegPathAllUser As String = "TorteTra\Avatar\1.0\AllUser"
+    Dim m_strRegPathCurrentUser As String = "DralatixEngineering\Avatar\1.0\CurrentUser"
+    Dim m_strRegPathAllUser As String = "DralatixEngineering\Avatar\1.0\AllUser"
 
     Enum eShowFormat
         AlarmClock
@@ -162,7 +162,7 @@ Public Class FormAlarm
                 If IsDate(strValue) Then
                     dtmTime = CDate(strValue)
                     dtmTime = CDate(strValue)
-                    dtpTime.Text = strValue
+                    dtpTime.Value = Date.Parse(strValue)
                 End If
 
                 strKey = "Active"
@@ -483,7 +483,7 @@ Public Class FormAlarm
 
                 ' The file is opened with its associated program rather than played in-process.
                 ' Failures such as a missing file are ignored.
-                System.Diagnostics.Process.Start(txtSoundFullPath.Text)
+                CFile.OpenWithDesktop(txtSoundFullPath.Text)
 
             End If
         Catch ex As Exception

@@ -1109,7 +1109,7 @@ Public Class FormAvatarProperties
             If Me.txtWelcomeSound.Text.Trim <> "" Then
                 ' The shell opens the file with its associated program. An empty path is skipped
                 ' and start failures are ignored.
-                System.Diagnostics.Process.Start(Me.txtWelcomeSound.Text)
+                CFile.OpenWithDesktop(Me.txtWelcomeSound.Text)
             End If
         Catch ex As Exception
 
@@ -1119,7 +1119,7 @@ Public Class FormAvatarProperties
     Private Sub cmdPlayByeBye_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPlayByeBye.Click
         Try
             If Me.txtByeByeSound.Text.Trim <> "" Then
-                System.Diagnostics.Process.Start(Me.txtByeByeSound.Text)
+                CFile.OpenWithDesktop(Me.txtByeByeSound.Text)
             End If
         Catch ex As Exception
 

@@ -65,6 +65,7 @@ Partial Class FormFavorites
         Me.ClientSize = New System.Drawing.Size(200, 150)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.SizableToolWindow
         Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Controls.Add(Me.tspFavorites)
         Me.Controls.Add(Me.lbxFavorites)
         Me.Name = "FormFavorites"

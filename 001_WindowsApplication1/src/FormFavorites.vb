@@ -42,7 +42,7 @@ Public Class FormFavorites
     Private Sub lbxFavorites_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbxFavorites.DoubleClick
         If lbxFavorites.SelectedItem Is Nothing Then Exit Sub
         Try
-            Process.Start(lbxFavorites.SelectedItem.ToString)
+            CFile.OpenWithDesktop(lbxFavorites.SelectedItem.ToString)
         Catch ex As Exception
             MessageBox.Show(ex.Message, CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try

@@ -927,7 +927,7 @@ Public Class FormPicView
                             m_mySound.Load()
                             m_mySound.PlayLooping()
                         Else
-                            System.Diagnostics.Process.Start(strPicLoc)
+                            CFile.OpenWithDesktop(strPicLoc)
                         End If
 
                     Catch ex As Exception
@@ -1016,7 +1016,7 @@ Public Class FormPicView
         Dim strKeyLocation As String = "Location"
         Dim strKeyDockStyle As String = "DockStyle"
         Dim strKeySize As String = "Size"
-        Dim strSubKey As String = m_strRegPathAllUser & "\" & _CurrentUser & "\\Settings"
+        Dim strSubKey As String = m_strRegPathAllUser & "\" & _CurrentUser & "\Settings"
         Dim intX As Integer
         Dim intY As Integer
 

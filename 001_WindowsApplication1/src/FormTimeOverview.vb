@@ -6,8 +6,8 @@ Public Class FormTimeOverview
     Dim m_strRegPathAlarm As String = ""
     Dim m_strAlarm As String = "Alarm"
     Dim m_strRegPathFavorites As String = ""
-    Dim m_strRegPathCurrentUser As String = "TorteTra\Avatar\1.0\CurrentUser"
-    Dim m_strRegPathAllUser As String = "TorteTra\Avatar\1.0\AllUser"
+    Dim m_strRegPathCurrentUser As String = "DralatixEngineering\Avatar\1.0\CurrentUser"
+    Dim m_strRegPathAllUser As String = "DralatixEngineering\Avatar\1.0\AllUser"
 #End Region
 
     Private Sub cmdNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNew.Click
