@@ -147,6 +147,9 @@ Public Class PartsDatabaseTests
         Assert.Contains("Partnumber", search.dgvData.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name))
         TestProgram.WaitFor(Function() search.tslRecCount.Text = "2 found", 5)
         Assert.Equal("2 found", search.tslRecCount.Text)
+        ' Part details show the current part.
+        search.PartDetailsToolStripMenuItem.PerformClick()
+        Assert.Equal(search.dgvData.CurrentRow.Cells("Partname").Value.ToString, search.txtPartName.Text)
         ' The library tree (here from a navigation CSV): a checked part node keeps the search to that part.
         Dim csv As String = IO.Path.Combine(TestProgram.DataFolder, "tree.csv")
         IO.File.WriteAllText(csv, "ID;ParentID;Name;Action" & vbCrLf & "1;0;Lib;" & vbCrLf & "2;1;R1;" & vbCrLf & "3;1;C1;" & vbCrLf)
@@ -162,7 +165,7 @@ Public Class PartsDatabaseTests
     End Sub
 
     <Fact>
-    Public Sub QuerySavedUnderANameIsLoadedAgainAndANamelessOneIsRefused()
+    Public Sub QuerySavedUnderANameIsLoadedAgainAndKeptInTheFavoritesAndANamelessOneIsRefused()
         Dim constr As String = ConnectedWithParts("Queries")
         Dim search As FormMain = CMyApp.g_frmMain
         SetFilter(search, "Parts.Partnumber", "200")
@@ -181,6 +184,21 @@ Public Class PartsDatabaseTests
         ' Cleared, then opened again: the filter row comes back and the search runs on it.
         TestProgram.Raise(search, "ClearFilterToolStripMenuItem_Click", EventArgs.Empty)
         TestProgram.Raise(search, "OpenQuery_Click", EventArgs.Empty)
+        ' The opened query goes into the favourites, which the menu and Organize Favorites list.
+        Dim favorites = Function() chooser.MenuStrip1.Items.Cast(Of ToolStripMenuItem).Single.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToArray
+        Assert.Equal(0, TestProgram.AnswerDialogs(Sub() chooser.AddToFavoritesToolStripMenuItem1.PerformClick()))
+        Assert.Contains("Capacitors", favorites())
+        Dim organized As String() = Nothing
+        TestProgram.AnswerDialogs(Sub() chooser.OrganizeFavoritesToolStripMenuItem.PerformClick(), Answer:=Sub(f)
+                                                                                                        Dim organize As FormOrganizeFavorites = TryCast(f, FormOrganizeFavorites)
+                                                                                                        If organize Is Nothing Then Exit Sub
+                                                                                                        organized = organize.trvFilesAndFolders.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray
+                                                                                                        organize.trvFilesAndFolders.SelectedNode = organize.trvFilesAndFolders.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Capacitors")
+                                                                                                        organize.cmdDelete.PerformClick()
+                                                                                                        organize.cmdClose.PerformClick()
+                                                                                                    End Sub)
+        Assert.Contains("Capacitors", organized)
+        Assert.DoesNotContain("Capacitors", favorites())
         TestProgram.Raise(chooser, "cmdOk_Click", EventArgs.Empty)
         Assert.Equal("200", search.dgvFilter.Rows(0).Cells("Value").Value)
         Assert.Equal({"C1"}, Found(search))
@@ -315,7 +333,7 @@ Public Class PartsDatabaseTests
                 If CMyApp.g_frmMaster.MdiChildren.Length > before Then opened.Add(item.Text)
             Next
         Next
-        Assert.Equal(21, entries.Count)
+        Assert.Equal(19, entries.Count)
         Assert.Equal(entries, opened)
     End Sub
 
@@ -349,7 +367,7 @@ Public Class PartsDatabaseTests
         IO.Directory.CreateDirectory(folder)
         IO.File.WriteAllLines(IO.Path.Combine(folder, "Parts.LIB"), { _
             "+N0 Parts", "+N1 Resistors", "R_0805", "+N1 Capacitors", "C_0805", _
-            ".R_0805 (R-100) :1 ;Resistor 0805", "R0805 (SMD)", "*VAL 10K", "$Tolerance (5%)", "RES (A)", "1 2", "/GND 1", _
+            ".R_0805 (R-100) :1 ;Resistor 0805", "R0805 (SMD)", "*VAL 10K", "$Tolerance (5%)", "RES (A)", "1 2", "/GND 2 &", "/VCC 1", _
             ".C_0805 (C-200) ;Capacitor 0805", "C0805", "*VAL 100N", "$Tolerance (10%)", "CAP", "1 2", ".END"})
         IO.File.WriteAllText(IO.Path.Combine(folder, "Partlibs.lst"), "; parts libraries" & vbCrLf & "Parts" & vbCrLf)
         IO.File.WriteAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CadApplication.settings"), "LibraryPaths=" & folder & vbCrLf)
@@ -379,11 +397,18 @@ Public Class PartsDatabaseTests
         Assert.Equal({"100N", "10K"}, Names(constr, "Parts_Stern", "*VAL"))
         Assert.Equal({"10%", "5%"}, Names(constr, "Parts_Att", "Tolerance"))
         Assert.Equal({"Parts", "Parts\Resistors", "Parts\Resistors\.R_0805", "Parts\Capacitors", "Parts\Capacitors\.C_0805"}, TreePaths(parts.trvLibTree.Nodes))
+        ' A signal line continued by "&" is one row.
+        Assert.Equal({"/GND 2 &" & vbCrLf & "/VCC 1"}, Names(constr, "Parts_Con", "Value"))
+        Dim rows = Function() String.Join("|", Names(constr, "Parts", "Partname").Concat(Names(constr, "Parts_Map", "Symbol")).Concat(Names(constr, "Parts_Con", "Value")).Concat(TreePaths(parts.trvLibTree.Nodes)))
+        Dim imported As String = rows()
         ' Exported from a part's node: the library file again, after the export's header comments and with blank lines between the parts.
         Dim original As String() = IO.File.ReadAllLines(library)
         parts.trvLibTree.SelectedNode = parts.trvLibTree.Nodes(0).Nodes(0).Nodes(0)
         Assert.Equal(0, TestProgram.AnswerDialogs(Sub() parts.ExportToolStripMenuItem.PerformClick()))
         Assert.Equal(original, IO.File.ReadAllLines(library).Where(Function(l) l <> "" AndAlso Not l.StartsWith("#")))
+        ' Imported again, the exported library gives the same rows.
+        Assert.Equal(0, TestProgram.AnswerDialogs(Sub() parts.ImportToolStripMenuItem.PerformClick()))
+        Assert.Equal(imported, rows())
         ' Removed: its rows and its tree are gone.
         Assert.Equal(0, TestProgram.AnswerDialogs(Sub() parts.RemoveToolStripMenuItem.PerformClick()))
         Assert.Equal({"C1", "R1", "R2"}, Names(constr, "Parts", "Partname"))
@@ -415,6 +440,9 @@ Public Class PartsDatabaseTests
         RunSymbolsWindow(parts, parts.ImportPicsToolStripMenuItem)
         Assert.Equal({"CAP", "RES"}, Names(constr, "ScmSymbolTable", "Symbol"))
         Assert.Equal({"A", "B"}, Names(constr, "ScmSymbolTable", "Alternate-Symbol"))
+        ' Each symbol names the library it came from, and the library's symbol folder.
+        Assert.Equal({IO.Path.GetFileName(IO.Path.GetDirectoryName(symbols))}, Names(constr, "ScmSymbolTable", "LibName").Distinct)
+        Assert.Equal({symbols & IO.Path.DirectorySeparatorChar}, Names(constr, "ScmSymbolTable", "FilePath").Distinct)
         ' Exported, the library has its symbols again, with their text.
         IO.Directory.Delete(symbols, True)
         RunSymbolsWindow(parts, parts.ExportPicsToolStripMenuItem)

@@ -861,10 +861,10 @@ Partial Public Class CCadstarCom
                     '  ligne contient ---> str_JobFile="C:\...\libSch\MYLIB.csa",
                     CharPos1 = LineOfText.IndexOf("""") 'Return the First instr of "
                     CharPos2 = LineOfText.LastIndexOf("""")
-                    ' The length reduces to CharPos2 - CharPos1, so the text starts at the first
-                    ' double quote and stops before the last one. For str_JobFile="C:\L\A.csa",
-                    ' CharPos1 is 12 and CharPos2 is 23, giving 11 characters.
-                    ComReturnVal = LineOfText.Substring(CharPos1, LineOfText.Length - CharPos1 - (LineOfText.Length - CharPos2))
+                    ' The text between the first and the last double quote. For
+                    ' str_JobFile="C:\L\A.csa", CharPos1 is 12 and CharPos2 is 23, giving the 10
+                    ' characters C:\L\A.csa.
+                    ComReturnVal = LineOfText.Substring(CharPos1 + 1, CharPos2 - CharPos1 - 1)
                     GetLibFullPathFromPicFile = ComReturnVal
                 End If
 

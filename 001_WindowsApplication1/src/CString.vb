@@ -236,9 +236,9 @@ Namespace Global.ControlLibrary
             End Using
         End Function
 
-        ''' <summary>The lines of a text file, one entry a line.</summary>
+        ''' <summary>The lines of a text file that hold anything, one entry a line; blank lines carry nothing.</summary>
         Public Function TextFileToArraylist(ByVal FileName As String, ByVal CharacterFormat As eCharacterFormat) As ArrayList
-            Return New ArrayList(File.ReadAllLines(FileName, GetEncoding(CharacterFormat)))
+            Return New ArrayList(File.ReadAllLines(FileName, GetEncoding(CharacterFormat)).Where(Function(l) l.Trim <> "").ToArray)
         End Function
 #End Region
 

@@ -812,7 +812,7 @@ Public Class FormFilterChooser
             strFolder = strFolder & "\"
         End If
 
-        strFolder = strFolder & "MRPLINK\LibSearcher\Filter\Favorites\"
+        strFolder = New CMyApp().SetFolderInPersonal("CADSystemeNordanix\MRPLINK\LibSearcher\Filter\Favorites\", False)
 
         Select Case MyTag
             Case "Favorites"
@@ -894,7 +894,7 @@ Public Class FormFilterChooser
             strFolder = strFolder & "\"
         End If
 
-        strFolder = strFolder & "MRPLINK\LibSearcher\Filter\Favorites\"
+        strFolder = New CMyApp().SetFolderInPersonal("CADSystemeNordanix\MRPLINK\LibSearcher\Filter\Favorites\", False)
 
         al.Add("")
         Dim blnDo As Boolean = [cstr].ArrayListToCSV(al, strFolder & strSelectedName, 1, ControlChars.NullChar, ControlChars.NullChar, CString.eCharacterFormat.ANSI, CString.eIfCsvExist.Escape)

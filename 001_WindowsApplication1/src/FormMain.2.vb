@@ -300,11 +300,11 @@ Partial Public Class FormMain
         g_frmColumnChooser.ShowDialog()
     End Sub
 
-    ''' <summary>Shows or hides the details of the current part: its columns and the pictures of its symbols.</summary>
+    ''' <summary>Shows the details of the current part: its columns and the pictures of its symbols.</summary>
     Private Sub PartDetails_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PartDetailsToolStripMenuItem.Click, PartDetailsTreeToolStripMenuItem.Click, _
         PartDetailsPartDetailsToolStripMenuItem.Click, PartDetailsSCMToolStripMenuItem.Click, PartDetailsPCBToolStripMenuItem.Click
-        pnlAllDetails.Visible = Not pnlAllDetails.Visible
-        If Not pnlAllDetails.Visible OrElse dgvData.CurrentRow Is Nothing Then Exit Sub
+        pnlAllDetails.Visible = True
+        If dgvData.CurrentRow Is Nothing Then Exit Sub
         Dim cell = Function(name As String) If(dgvData.Columns.Contains(name), If(dgvData.CurrentRow.Cells(name).Value, "").ToString, "")
         txtPartName.Text = cell(m_strColPartName)
         txtPartNumber.Text = cell("Partnumber")

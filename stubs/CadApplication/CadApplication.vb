@@ -153,13 +153,13 @@ Public Class CCSvb_Libraries_L1
         Return Path.GetFileName(LibPath.TrimEnd("\"c, "/"c))
     End Function
 
-    ''' <summary>Copies one symbol file into the archive, with a JOBFILE line that names its library.</summary>
+    ''' <summary>Copies one symbol file into the archive, with a JOBFILE line that names its library's file of the type.</summary>
     Private Function ArchiveOne(ByVal SourceFile As String, ByVal LibraryType As CCSvb_CadstarApp_L1.eLibraryType, ByVal LibPath As String, _
                                 ByVal ArchiveFile As String) As Boolean
         If Not IO.File.Exists(SourceFile) Then Return False
         Dim lines As New List(Of String)(IO.File.ReadAllLines(SourceFile))
         If Not lines.Exists(Function(l) l.ToUpper.Contains("JOBFILE")) Then
-            lines.Insert(0, "str_JobFile=""" & Path.Combine(LibPath, LibraryType.ToString & ".lib") & """,")
+            lines.Insert(0, "str_JobFile=""" & Path.Combine(SymbolFolder(LibPath, LibraryType), Get_Cadstar_LibraryDisplayName("", LibPath) & SymbolExtension(LibraryType)) & """,")
         End If
         IO.File.WriteAllLines(ArchiveFile, lines.ToArray)
         Return True

@@ -108,9 +108,13 @@ Public Class TextConnection
         Dim encoding As Encoding = If(setting("CharacterSet", "ANSI").ToUpperInvariant = "ANSI", Encoding.GetEncoding(1252), Encoding.UTF8)
 
         Dim rows As New List(Of String())
+        Dim record As String = Nothing
         For Each line As String In IO.File.ReadAllLines(file, encoding)
-            If line.Trim = "" Then Continue For
-            rows.Add(SplitLine(line, delimiter, qualifier))
+            record = If(record Is Nothing, line, record & vbCrLf & line)
+            ' A value inside qualifiers may hold line breaks: the record goes on while one is open.
+            If qualifier <> "" AndAlso (record.Length - record.Replace(qualifier, "").Length) Mod 2 = 1 Then Continue For
+            If record.Trim <> "" Then rows.Add(SplitLine(record, delimiter, qualifier))
+            record = Nothing
         Next
         Dim names As New List(Of String)
         If setting("ColNameHeader", "True").ToUpperInvariant = "TRUE" AndAlso rows.Count > 0 Then
