@@ -3,12 +3,12 @@ Imports WindowsApplication1
 
 Public Class FileOperationsTests
 
-    ''' <summary>The music view over a library of the given files, the first one selected.</summary>
+    ''' <summary>The music view over a library of the given files, with the Artist and Title the scan gives a file without tags; the first one selected.</summary>
     Private Shared Function ViewOver(ByVal ParamArray Files() As String) As FormDataChooser
         Dim view As FormDataChooser = TestProgram.OpenView(CMyApp.g_frmDataChooserMusic, FormDataChooser.eShowFormat.Music)
         Dim library As DataTable = view.GetEmptyDT()
         For Each f As String In Files
-            library.Rows.Add(f, Path.GetDirectoryName(f) & "/", Path.GetFileNameWithoutExtension(f), ".mp3", "Artist", "Title")
+            library.Rows.Add(f, Path.GetDirectoryName(f) & "/", Path.GetFileNameWithoutExtension(f), ".mp3", "Unknown", Path.GetFileNameWithoutExtension(f))
         Next
         view.SaveXML(library, CMyApp.g_DralatixFolderInPersonal & "\AllFiles.xml")
         view.ClearFilter()
@@ -21,19 +21,19 @@ Public Class FileOperationsTests
         Return View.dgvAll.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("FullPath").Value.ToString).ToList
     End Function
 
-    ''' <summary>A new folder with the tagged file old.mp3 (Band, Song), and the template "Artist - Title".</summary>
+    ''' <summary>A new folder with old.mp3, a music file without tags, and the template "Artist - Title".</summary>
     Private Shared Function FolderWithSong() As String
         Dim folder As String = Path.Combine(TestProgram.DataFolder, Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(folder)
-        TestProgram.WriteMp3(Path.Combine(folder, "old.mp3"), "Song", "Band", 1)
+        File.WriteAllBytes(Path.Combine(folder, "old.mp3"), New Byte(999) {})
         Call New CRegistry().SetKeyValue("Software", "DralatixEngineering\PlaylistManager\1.0\FilenameTemplates", "Default", """Artist"";"" - "";""Title""", CRegistry.eRegFolder.CurrentUser)
         Return folder
     End Function
 
     <Fact>
-    Public Sub RenameBuildsTheNameFromTheTagsAndTheRowsFollow()
+    Public Sub RenameBuildsTheNameFromTheRowOfAFileWithoutTagsAndTheRowsFollow()
         Dim folder As String = FolderWithSong()
-        Dim oldFile As String = Path.Combine(folder, "old.mp3"), newFile As String = Path.Combine(folder, "Band - Song.mp3")
+        Dim oldFile As String = Path.Combine(folder, "old.mp3"), newFile As String = Path.Combine(folder, "Unknown - old.mp3")
         Dim view As FormDataChooser = ViewOver(oldFile)
         Dim playlist As DataTable = view.GetEmptyDT()
         playlist.Rows.Add(oldFile, folder & "/", "old", ".mp3")
@@ -53,7 +53,7 @@ Public Class FileOperationsTests
     Public Sub RenameOntoAnExistingFileLeavesFileAndRowAndSaysSo()
         Dim folder As String = FolderWithSong()
         Dim oldFile As String = Path.Combine(folder, "old.mp3")
-        File.WriteAllText(Path.Combine(folder, "Band - Song.mp3"), "")
+        File.WriteAllText(Path.Combine(folder, "Unknown - old.mp3"), "")
         Dim view As FormDataChooser = ViewOver(oldFile)
         Dim answered As Integer = TestProgram.AnswerDialogs(Sub()
                                                                 view.RenameToolStripMenuItem.PerformClick()

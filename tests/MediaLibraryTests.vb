@@ -65,17 +65,19 @@ Public Class MediaLibraryTests
     Public Sub NextAndLastPageMoveThePage()
         Dim view As FormDataChooser = TestProgram.OpenView(CMyApp.g_frmDataChooserVideo, FormDataChooser.eShowFormat.Video)
         Dim library As DataTable = view.GetEmptyDT()
-        For i As Integer = 1 To 250
+        For i As Integer = 1 To 262
             library.Rows.Add("/v/" & i & ".avi", "/v/", i.ToString, ".avi", "A", "T" & i.ToString("000"))
         Next
         view.SaveXML(library, CMyApp.g_DralatixFolderInPersonal & "\AllFiles.xml")
         view.RefreshSub(True)
         Assert.Equal("Page 1", view.txtPagin.Text)
+        Assert.Equal("of {3}", view.lblPaging.Text)
         view.ToolStripButton2.PerformClick()
         Assert.Equal("Page 2", view.txtPagin.Text)
+        ' The last page holds the last rows.
         view.ToolStripButton8.PerformClick()
         Assert.Equal("Page 3", view.txtPagin.Text)
-        Assert.Equal(50, view.dgvAll.Rows.Count)
+        Assert.Equal(62, view.dgvAll.Rows.Count)
         ' Past the last page "next" stays on it.
         view.ToolStripButton2.PerformClick()
         Assert.Equal("Page 3", view.txtPagin.Text)

@@ -53,7 +53,7 @@ Public Class ToolsAndWindowsTests
     End Sub
 
     <Fact>
-    Public Sub RssViewShowsTheItemsOfTheFeedFile()
+    Public Sub RssViewShowsTheItemsOfTheFeedFileToTheLast()
         ' The program reads its feed from the fixed name D:\Programmieren\Avatar\dradio.txt. Under
         ' Mono, File.Exists looks for a file of that very name in the working folder, and the
         ' reader opens D:/Programmieren/Avatar/dradio.txt there: the feed is put at both.
@@ -77,6 +77,17 @@ Public Class ToolsAndWindowsTests
         Dim titles As List(Of String) = CMyApp.g_frmDataChooserRss.dgvAll.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Title").Value.ToString).ToList
         Assert.Contains("First", titles)
         Assert.Contains("Second", titles)
+        ' The last item, which no item follows, too.
+        Assert.Contains("Third", titles)
+    End Sub
+
+    <Fact>
+    Public Sub HelpPageBesideTheProgramAndAboutsLinksGoToTheDesktop()
+        Dim view As FormDataChooser = TestProgram.OpenView(CMyApp.g_frmDataChooserMusic, FormDataChooser.eShowFormat.Music)
+        ' The program runs in its own folder, where the help page lies.
+        Assert.Equal({"PlaylistManager_OnlineHelp.html"}, TestProgram.Opened(Sub() TestProgram.Raise(view, "cmdHelp_Click", EventArgs.Empty)))
+        Dim about As New FormDataAbout
+        Assert.Equal({"mailto: contact@mail.example"}, TestProgram.Opened(Sub() TestProgram.Raise(about, "LinkLabelEmail_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))))
     End Sub
 
     <Fact>

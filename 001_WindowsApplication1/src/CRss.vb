@@ -38,8 +38,9 @@ Public Class CRss
 
     ''' <summary>
     ''' Builds rows from the flat name/value list of ReadDocument. A row is added when an ITEM
-    ''' or ITEMS marker is reached and the title and description collected since the last row
-    ''' are both non-empty; the link may be empty. The collected values are then cleared.
+    ''' or ITEMS marker is reached, and at the end of the list for the last item, where the title
+    ''' and description collected since the last row are both non-empty; the link may be empty.
+    ''' The collected values are then cleared.
     ''' </summary>
     Private Function GetItemTable(ByVal FullPath As String) As DataTable
         'Returns table with parsed "Items" of rss
@@ -96,6 +97,7 @@ Public Class CRss
             End Select
 
         Next j
+        If Not tempstring1 = "" And Not tempstring2 = "" Then ResTable.Rows.Add(tempstring1, tempstring3, tempstring2)
 
         Return ResTable
 

@@ -304,7 +304,7 @@ Public Class Form2Textboxes
         Try
             ' A relative file name resolves against the current working directory. Any failure to
             ' open it is ignored.
-            System.Diagnostics.Process.Start("PlaylistManager_OnlineHelp.html")
+            CFile.OpenWithDesktop("PlaylistManager_OnlineHelp.html")
         Catch ex As Exception
 
         End Try

@@ -341,7 +341,7 @@ Public Class FormApplicationSelect
         Try
             ' The relative file name resolves against the working directory and opens through its
             ' shell association. Failures are ignored.
-            System.Diagnostics.Process.Start("PlaylistManager_OnlineHelp.html")
+            CFile.OpenWithDesktop("PlaylistManager_OnlineHelp.html")
         Catch ex As Exception
         End Try
 

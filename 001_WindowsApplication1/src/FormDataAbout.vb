@@ -48,7 +48,7 @@ Public Class FormDataAbout
         Try
             ' Opens the address in the default program; any failure is shown to the user as the
             ' full exception text.
-            System.Diagnostics.Process.Start("http://www.media-site.example")
+            CFile.OpenWithDesktop("http://www.media-site.example")
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
         End Try
@@ -56,7 +56,7 @@ Public Class FormDataAbout
 
     Private Sub LinkLabelEmail_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelEmail.LinkClicked
         Try
-            System.Diagnostics.Process.Start("mailto: contact@mail.example")
+            CFile.OpenWithDesktop("mailto: contact@mail.example")
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
         End Try
@@ -64,7 +64,7 @@ Public Class FormDataAbout
 
     Private Sub LinkLabelHotline_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         Try
-            System.Diagnostics.Process.Start("mailto: contact@mail.example")
+            CFile.OpenWithDesktop("mailto: contact@mail.example")
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
         End Try

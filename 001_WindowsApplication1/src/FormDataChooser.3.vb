@@ -459,10 +459,9 @@ Partial Public Class FormDataChooser
             If ShowFormat = eShowFormat.Picture Then intPagingstep = 20 Else intPagingstep = 100
 
 
-            ' CInt rounds to nearest, with halves to even, so the page count is not a ceiling. At
-            ' 100 per page: 250 rows gives 2 (label "of {3}"), 260 gives 3 (label "of {4}"), 200
-            ' gives 2 (label "of {3}").
-            m_intPagingStepMax = CInt(dt1.Rows.Count() / intPagingstep)
+            ' The index of the last page that holds rows. At 100 per page: 250 rows gives 2
+            ' (label "of {3}"), 200 gives 1 (label "of {2}"), no rows gives 0 (label "of {1}").
+            m_intPagingStepMax = (dt1.Rows.Count() - 1) \ intPagingstep
 
             'set count number
             If ExecuteInBgw = False Then

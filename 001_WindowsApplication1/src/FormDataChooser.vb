@@ -319,6 +319,11 @@ Partial Public Class FormDataChooser
         If e.KeyChar = ControlChars.Cr Then AddSelectedToPlaylist()
     End Sub
 
+    ''' <summary>Enter opens the selected playlist files.</summary>
+    Private Sub dgvSelected_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dgvSelected.KeyPress
+        If e.KeyChar = ControlChars.Cr Then OpenFiles(SelectedFullPaths(dgvSelected))
+    End Sub
+
     Private Sub cmsAll_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsAll.Opening
         SearchSameToolStripMenuItem.Enabled = (dgvAll.CurrentCell IsNot Nothing)
         FilterToolStripMenuItem.Enabled = (m_strDgvAllFilter <> "")
@@ -781,21 +786,22 @@ Partial Public Class FormDataChooser
         RefreshSub(False)
     End Sub
 
-    ''' <summary>"Rename...": each selected file gets the name the filename template builds from its tags.</summary>
+    ''' <summary>"Rename...": each selected file gets the name the filename template builds from its row's columns.</summary>
     Private Sub RenameToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RenameToolStripMenuItem.Click
         If bgwRename.IsBusy Then Exit Sub
         Dim cs As New CString
         Dim pieces As ArrayList = cs.CSVLineToArraylist(New FormDataFormulaEditor().GetSchemaRegistryEntries("Default"), ";"c, """"c, 0)
         Dim renames As New List(Of String())
-        For Each strFile As String In SelectedFullPaths(dgvAll)
+        For Each row As DataGridViewRow In dgvAll.Rows
+            If Not row.Selected OrElse row.IsNewRow Then Continue For
+            Dim strFile As String = row.Cells("FullPath").Value.ToString
             Dim strPath As String = "", strName As String = "", strExt As String = ""
             cs.FileSplit(strFile, strPath, strName, strExt)
-            Dim tags As New CFile.GetTags With {.Filename = strFile}
             Dim strNewName As String = ""
             For Each piece As String In pieces
                 Select Case piece
                     Case "Artist", "Title", "Album", "TrackNr", "Year", "Genre", "Comment"
-                        strNewName &= CallByName(tags, piece, CallType.Get).ToString.Trim
+                        strNewName &= If(row.Cells(piece).Value, "").ToString.Trim
                     Case "File"
                         strNewName &= strName
                     Case Else
@@ -987,9 +993,10 @@ Partial Public Class FormDataChooser
         If Me.WindowState <> FormWindowState.Minimized Then ResetWindowLayout()
     End Sub
 
-    ''' <summary>The developer's "test" item, the address box's text and the docking windows' own events: nothing to do.</summary>
+    ''' <summary>The developer's "test" item, the address box's text, the details' cell clicks, a separator's click and the docking windows' own events: nothing to do.</summary>
     Private Sub NothingToDo(ByVal sender As Object, ByVal e As System.EventArgs) Handles TestToolStripMenuItem.Click, txtUrl.TextChanged, dcwLibrary.Load, _
-            dcwSelected.Enter, dcwSelected.Load, dcwSelected.MouseEnter, dcwSelected.MouseHover, dcwSelected.MouseMove, dcwSelected.Move
+            dcwSelected.Enter, dcwSelected.Load, dcwSelected.MouseEnter, dcwSelected.MouseHover, dcwSelected.MouseMove, dcwSelected.Move, _
+            dgvDetails.CellContentClick, ToolStripMenuItem1.Click
     End Sub
 
     ''' <summary>"Report Designer": FormDataReportDialog with the playlist's rows, or the library's where the playlist is empty.</summary>
@@ -1029,7 +1036,7 @@ Partial Public Class FormDataChooser
     Private Sub cmdHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
         Try
             ' The help page lies beside the program; where it can't be opened, nothing happens.
-            System.Diagnostics.Process.Start("PlaylistManager_OnlineHelp.html")
+            CFile.OpenWithDesktop("PlaylistManager_OnlineHelp.html")
         Catch ex As Exception
         End Try
     End Sub

@@ -203,7 +203,7 @@ Public Class FormDataOptions
         Try
             ' A relative name is resolved against the working directory; if it fails, help simply
             ' does not open.
-            System.Diagnostics.Process.Start("PlaylistManager_OnlineHelp.html")
+            CFile.OpenWithDesktop("PlaylistManager_OnlineHelp.html")
         Catch exp As Exception
 
         End Try

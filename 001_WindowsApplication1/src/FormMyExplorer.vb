@@ -791,7 +791,7 @@ Public Class FormMyExplorer
     End Sub
     Private Sub cmdHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
         Try
-            System.Diagnostics.Process.Start("PlaylistManager_OnlineHelp.html")
+            CFile.OpenWithDesktop("PlaylistManager_OnlineHelp.html")
         Catch ex As Exception
         End Try
     End Sub
