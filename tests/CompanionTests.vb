@@ -81,7 +81,9 @@ Public Class CompanionTests
                                                                                     alarm.dtpTime.Value = ring
                                                                                     alarm.cmdOk.PerformClick()
                                                                                 End Sub)
-        Assert.Contains(ring.Hour & ":" & ring.ToString("mm"), overview.dgvMain.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value.ToString))
+        ' The overview lists the alarm under its time.
+        Dim name As String = ring.Hour & ":" & ring.ToString("mm")
+        Assert.Contains(name, overview.dgvMain.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value.ToString))
         overview.Close()
         ' The avatar's clock steps ring it once its minute has come.
         TestProgram.WaitFor(Function()
@@ -92,7 +94,6 @@ Public Class CompanionTests
         view.cmdQuitAlarm.PerformClick()
         Assert.False(view.cmdQuitAlarm.Visible)
         ' The time overview edits and deletes the alarm where the avatar keeps it.
-        Dim name As String = ring.Hour & ":" & ring.ToString("mm")
         view.AlarmControlToolStripMenuItem.PerformClick()
         overview = Application.OpenForms.OfType(Of FormTimeOverview).Last
         Dim row As Integer = overview.dgvMain.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value.ToString = name).Index

@@ -603,13 +603,14 @@ Partial Public Class FormDataChooser
 #End Region
 #Region "Playing, opening and exporting"
 
+    ''' <summary>A grid's selected rows, in the grid's order.</summary>
+    Private Function SelectedRows(ByVal dgv As DataGridView) As List(Of DataGridViewRow)
+        Return dgv.Rows.Cast(Of DataGridViewRow).Where(Function(row) row.Selected AndAlso Not row.IsNewRow).ToList
+    End Function
+
     ''' <summary>The full paths of a grid's selected rows, in the grid's order.</summary>
     Private Function SelectedFullPaths(ByVal dgv As DataGridView) As List(Of String)
-        Dim files As New List(Of String)
-        For Each row As DataGridViewRow In dgv.Rows
-            If row.Selected AndAlso Not row.IsNewRow Then files.Add(row.Cells("FullPath").Value.ToString)
-        Next
-        Return files
+        Return SelectedRows(dgv).Select(Function(row) row.Cells("FullPath").Value.ToString).ToList
     End Function
 
     ''' <summary>Opens each file with Program, or with the program the desktop has for it where Program is empty.</summary>
@@ -792,8 +793,7 @@ Partial Public Class FormDataChooser
         Dim cs As New CString
         Dim pieces As ArrayList = cs.CSVLineToArraylist(New FormDataFormulaEditor().GetSchemaRegistryEntries("Default"), ";"c, """"c, 0)
         Dim renames As New List(Of String())
-        For Each row As DataGridViewRow In dgvAll.Rows
-            If Not row.Selected OrElse row.IsNewRow Then Continue For
+        For Each row As DataGridViewRow In SelectedRows(dgvAll)
             Dim strFile As String = row.Cells("FullPath").Value.ToString
             Dim strPath As String = "", strName As String = "", strExt As String = ""
             cs.FileSplit(strFile, strPath, strName, strExt)
