@@ -131,6 +131,8 @@ Public Class FileOperationsTests
                                                                                                          chooser.ChangePosition(FormColumnChooser.ePosChange.Up)
                                                                                                          chooser.cmdOk.PerformClick()
                                                                                                      End Sub)
+        ' The dialog ended, the view can be used again.
+        Assert.True(view.Enabled)
         Dim shown As String() = view.dgvAll.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.Name).ToArray
         Assert.Equal({"Title", "Artist"}, shown)
         view.RefreshSub(True)

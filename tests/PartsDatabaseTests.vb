@@ -147,9 +147,28 @@ Public Class PartsDatabaseTests
         Assert.Contains("Partnumber", search.dgvData.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name))
         TestProgram.WaitFor(Function() search.tslRecCount.Text = "2 found", 5)
         Assert.Equal("2 found", search.tslRecCount.Text)
-        ' Part details show the current part.
+        ' Part details show the current part, inside the Tree pane's visible area.
         search.PartDetailsToolStripMenuItem.PerformClick()
         Assert.Equal(search.dgvData.CurrentRow.Cells("Partname").Value.ToString, search.txtPartName.Text)
+        ' (FormMain, an MDI child of the hidden FormMaster, is not shown: the bounds are added up to the pane.)
+        Dim inPane As Rectangle = search.txtPartName.Bounds
+        For Each parent As Control In {search.pnlPartDetails, search.pnlAllDetails, search.dcwTree.ContainerPanel}
+            inPane.Offset(parent.Location)
+        Next
+        Assert.True(search.dcwTree.ClientRectangle.Contains(inPane), inPane.ToString)
+        ' The column chooser without Description: the grid shows the chosen columns.
+        Dim chosen As ArrayList = CType(search.g_arlSelectedCols.Clone, ArrayList)
+        TestProgram.AnswerDialogs(Sub() search.ColumnChooserToolStripMenuItem.PerformClick(), Answer:=Sub(f)
+                                                                                                       Dim chooser As FormColumnChooser = TryCast(f, FormColumnChooser)
+                                                                                                       If chooser Is Nothing Then Exit Sub
+                                                                                                       chooser.RemoveCol(chooser.dgvSelectedCols.Rows.Cast(Of DataGridViewRow).Single(Function(r) "Parts.Description".Equals(r.Cells(0).Value)))
+                                                                                                       chooser.cmdOk.PerformClick()
+                                                                                                   End Sub)
+        Dim shown As String() = search.dgvData.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.DataPropertyName).ToArray
+        search.g_arlSelectedCols = chosen
+        search.WriteRegistryEntries()
+        Assert.Equal(search.m_dtData.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName), shown)
+        Assert.DoesNotContain("Description", shown)
         ' The library tree (here from a navigation CSV): a checked part node keeps the search to that part.
         Dim csv As String = IO.Path.Combine(TestProgram.DataFolder, "tree.csv")
         IO.File.WriteAllText(csv, "ID;ParentID;Name;Action" & vbCrLf & "1;0;Lib;" & vbCrLf & "2;1;R1;" & vbCrLf & "3;1;C1;" & vbCrLf)
@@ -356,6 +375,9 @@ Public Class PartsDatabaseTests
         ' hidden FormMaster among the open forms, so the view is filled here as the window would.)
         CMyApp.g_frmPartsStock.FillTree()
         Assert.Equal({"North", "South"}, CMyApp.g_frmPartsStock.trvLibTree.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        ' With no columns chosen, the view's search shows the table's columns.
+        TestProgram.Raise(CMyApp.g_frmPartsStock, "Search_Click", EventArgs.Empty)
+        Assert.Equal({"SYSTEM_MRPLINK_ID", "Article", "Shelf"}, CMyApp.g_frmPartsStock.dgvData.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name))
     End Sub
 
     ''' <summary>

@@ -186,7 +186,7 @@ Public Class FormColumnChooser
     Public Sub OkSub()
         m_blnOldColsAreSaved = False
         ColSelectorRefresh()
-        Hide()
+        DialogResult = Windows.Forms.DialogResult.OK
         If _MyParentForm IsNot Nothing Then
 
             _MyParentForm.WriteRegistryEntries()
@@ -394,7 +394,7 @@ Public Class FormColumnChooser
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         m_blnOldColsAreSaved = False
-        Hide()
+        DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
 
     Private Sub cmdAddFormula_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddFormula.Click

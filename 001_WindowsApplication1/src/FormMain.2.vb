@@ -85,7 +85,8 @@ Partial Public Class FormMain
             If Not tables.Contains(t) Then tables.Add(t)
             cols.Add(colName(t, c) & " AS [" & c & "]")
         Next
-        If cols.Count = 0 Then cols.Add("[" & db.GetRealName(nr, psn, constr, BaseTable) & "].*")
+        ' With no columns chosen, all of the base table's columns, by their alias names.
+        If g_arlSelectedCols.Count < 2 Then cols.AddRange(db.GetAllColumnAliasFromTable(nr, psn, constr, New ArrayList From {BaseTable}, False, False).Cast(Of String).Select(Function(c) colName(BaseTable, c) & " AS [" & c & "]"))
 
         For Each row As DataGridViewRow In dgvFilter.Rows
             If row.IsNewRow OrElse row.Cells("Property").Value Is Nothing OrElse row.Cells("Property").Value.ToString = "" Then Continue For
@@ -126,6 +127,8 @@ Partial Public Class FormMain
         End While
         BindingSource1.DataSource = m_dtData
         BindingNavigator1.BindingSource = BindingSource1
+        ' Bound anew, so that Mono's grid builds the columns of this search.
+        dgvData.DataSource = Nothing
         dgvData.DataSource = BindingSource1
         tslTime.Text = m_dtData.Rows.Count & " parts"
         While bgwRowCounter.IsBusy

@@ -103,6 +103,11 @@ Public Class DockingWindow
         If m_frmDockShow IsNot Nothing AndAlso Me.Dock <> DockStyle.None Then m_frmDockShow.Hide()
     End Sub
 
+    ''' <summary>The body fills the pane under the header, whatever size a form's designer code gave it.</summary>
+    Private Sub DockingWindow_Layout(ByVal sender As Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles Me.Layout
+        pnlContainer.SetBounds(1, lblHeader.Bottom + 1, ClientSize.Width - 2, ClientSize.Height - lblHeader.Bottom - 2)
+    End Sub
+
     Private Sub DockingWindow_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
         If _MyActiveLayout Then lblHeader.BackColor = SystemColors.GradientActiveCaption
     End Sub
