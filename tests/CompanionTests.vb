@@ -112,11 +112,20 @@ Public Class CompanionTests
     End Sub
 
     <Fact>
-    Public Sub GhostScreenShowsThePictureBehindTheAvatarAndHidesIt()
-        ChoosePicture(CMyApp.g_frmGetFiles, "GhostScreen", Picture("ghost", Color.Gray))
+    Public Sub GhostScreenCheckedInThePropertiesShowsThePictureBehindTheAvatarAndItsItemHidesIt()
+        Dim properties As FormAvatarProperties = CMyApp.g_frmGetFiles
+        properties.Show()
+        ChoosePicture(properties, "GhostScreen", Picture("ghost", Color.Gray))
+        Dim shownGhost = Function() Application.OpenForms.OfType(Of FormReflex).SingleOrDefault(Function(f) f.Visible)
+        ' Unchecked, the avatar comes without it; checked after its Options, the next avatar shows it.
+        properties.cbxGhostScreen.Checked = False
         Dim view As FormPicView = Avatar()
-        view.PicToBackgroundToolStripMenuItem.PerformClick()
-        Dim ghost As FormReflex = Application.OpenForms.OfType(Of FormReflex).Single(Function(f) f.Visible)
+        Assert.Null(shownGhost())
+        view.PropertiesToolStripMenuItem.PerformClick()
+        properties.cbxGhostScreen.Checked = True
+        properties.cmdPicView.PerformClick()
+        view = Application.OpenForms.OfType(Of FormPicView).Single(Function(f) f.Visible)
+        Dim ghost As FormReflex = shownGhost()
         Assert.NotNull(ghost.PictureBox1.Image)
         view.PicToBackgroundToolStripMenuItem.PerformClick()
         Assert.False(ghost.Visible)

@@ -40,12 +40,17 @@ Public Module TestProgram
         Grid.Rows(Index).Selected = True
     End Sub
 
+    ''' <summary>The folder of the music view's songs.</summary>
+    Public ReadOnly MusicFolder As String = Path.Combine(DataFolder, "music") & "/"
+
     ''' <summary>The music view over a library of songs A, B, C, D (sorted by title), with the rows PlaylistRows in a new playlist.</summary>
     Friend Function MusicView(ByVal ParamArray PlaylistRows() As Integer) As FormDataChooser
         Dim view As FormDataChooser = TestProgram.OpenView(CMyApp.g_frmDataChooserMusic, FormDataChooser.eShowFormat.Music)
         Dim library As DataTable = view.GetEmptyDT()
+        Directory.CreateDirectory(MusicFolder)
         For Each t As String In {"A", "B", "C", "D"}
-            library.Rows.Add("/music/" & t & ".mp3", "/music/", t, ".mp3", "Artist", t)
+            File.WriteAllBytes(MusicFolder & t & ".mp3", New Byte(999) {})
+            library.Rows.Add(MusicFolder & t & ".mp3", MusicFolder, t, ".mp3", "Artist", t)
         Next
         view.SaveXML(library, CMyApp.g_DralatixFolderInPersonal & "\AllFiles.xml")
         view.ClearFilter()

@@ -46,8 +46,8 @@ Public Class ToolsAndWindowsTests
         report.cmdSendToBrowser.PerformClick()
         report.Close()
         Dim xml As String = File.ReadAllText(CMyApp.g_DralatixFolderInPersonal & "\Report.xml")
-        Assert.Contains("/music/C.mp3", xml)
-        Assert.DoesNotContain("/music/A.mp3", xml)
+        Assert.Contains(TestProgram.MusicFolder & "C.mp3", xml)
+        Assert.DoesNotContain(TestProgram.MusicFolder & "A.mp3", xml)
         Assert.Contains("ReportStyle.xsl", xml)
         Assert.Contains("xsl:stylesheet", File.ReadAllText(CMyApp.g_DralatixFolderInPersonal & "\ReportStyle.xsl"))
     End Sub

@@ -8,16 +8,16 @@ Public Class FormAvatarProperties
     Private m_frmPicView As New FormPicView
     Private m_strSoftware As String = "Software"
     Private m_strFavorites As String = "Favorites"
-    Private m_strRegPathVersion As String = "TorteTra\Avatar\1.0"
+    Private m_strRegPathVersion As String = "DralatixEngineering\Avatar\1.0"
     Private m_strRegPathFavorites As String = ""  'Company\AllUser\<User>\Favorites
-    Private m_strRegPathCurrentUser As String = "TorteTra\Avatar\1.0\CurrentUser"
+    Private m_strRegPathCurrentUser As String = "DralatixEngineering\Avatar\1.0\CurrentUser"
     ''' <summary>
     ''' m_strRegPathPics and m_strRegPathSettings stay empty until InitializeCurrentUser or profile
     ''' creation builds them. Registry calls using them must come after that.
     ''' </summary>
     Private m_strRegPathPics As String = ""
     Private m_strRegPathSettings As String = ""
-    Private m_strRegPathAllUser As String = "TorteTra\Avatar\1.0\AllUser"
+    Private m_strRegPathAllUser As String = "DralatixEngineering\Avatar\1.0\AllUser"
 
     Private m_strPic As String = "Pics"
     Private m_strStandard As String = "Standard"
@@ -731,10 +731,11 @@ Public Class FormAvatarProperties
 
                     CMyApp.g_insPicControl.ShowPic(CPicControl.ePicType.Standard, CPicControl.eFlip.NONE)
                     myPicViewForm.Text = "Avatar"
-                    myPicViewForm.Show()
-                    ' The settings are written only after the view is shown. Hide, unlike Close,
-                    ' does not raise FormClosing, so this is the only save on this path.
+                    ' The settings are written before the view is shown, which reads its own (the
+                    ' GhostScreen option) as it becomes visible. Hide, unlike Close, does not raise
+                    ' FormClosing, so this is the only save on this path.
                     WriteRegistryEntries()
+                    myPicViewForm.Show()
                     Me.Hide()
                 End If
             End If

@@ -314,14 +314,21 @@ Partial Public Class FormDataChooser
         End If
     End Sub
 
+    ''' <summary>The rows selected as Enter goes down: the grid moves to the next row before its KeyPress comes.</summary>
+    Private m_lstRowsAtEnter As New List(Of DataGridViewRow)
+
+    Private Sub Grids_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgvAll.KeyDown, dgvSelected.KeyDown
+        If e.KeyCode = Keys.Enter Then m_lstRowsAtEnter = SelectedRows(CType(sender, DataGridView))
+    End Sub
+
     ''' <summary>Enter puts the selected files into the playlist.</summary>
     Private Sub dgvAll_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dgvAll.KeyPress
-        If e.KeyChar = ControlChars.Cr Then AddSelectedToPlaylist()
+        If e.KeyChar = ControlChars.Cr Then AddToPlaylist(m_lstRowsAtEnter.Select(Function(row) CType(row.DataBoundItem, DataRowView).Row))
     End Sub
 
     ''' <summary>Enter opens the selected playlist files.</summary>
     Private Sub dgvSelected_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dgvSelected.KeyPress
-        If e.KeyChar = ControlChars.Cr Then OpenFiles(SelectedFullPaths(dgvSelected))
+        If e.KeyChar = ControlChars.Cr Then OpenFiles(m_lstRowsAtEnter.Select(Function(row) row.Cells("FullPath").Value.ToString).ToList)
     End Sub
 
     Private Sub cmsAll_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsAll.Opening
