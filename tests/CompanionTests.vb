@@ -31,6 +31,8 @@ Public Class CompanionTests
         properties.Show()
         Application.DoEvents()
         ChoosePicture(properties, "Standard", Picture("standard", Color.Blue))
+        ' The ghost screen, on by default, says it can't load where no GhostScreen picture is chosen.
+        properties.cbxGhostScreen.Checked = False
         properties.cmdPicView.PerformClick()
         Application.DoEvents()
         Return Application.OpenForms.OfType(Of FormPicView).Single(Function(f) f.Visible)
@@ -118,7 +120,6 @@ Public Class CompanionTests
         ChoosePicture(properties, "GhostScreen", Picture("ghost", Color.Gray))
         Dim shownGhost = Function() Application.OpenForms.OfType(Of FormReflex).SingleOrDefault(Function(f) f.Visible)
         ' Unchecked, the avatar comes without it; checked after its Options, the next avatar shows it.
-        properties.cbxGhostScreen.Checked = False
         Dim view As FormPicView = Avatar()
         Assert.Null(shownGhost())
         view.PropertiesToolStripMenuItem.PerformClick()
