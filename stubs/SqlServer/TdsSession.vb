@@ -70,7 +70,6 @@ Friend Class TdsSession
         Return True
     End Function
 
-    ''' <summary>Sends the response built so far as a tabular-result message.</summary>
     ''' <summary>A bit column's value as SQLite keeps it, which may be a string such as 'TRUE'.</summary>
     Private Function RawText(ByVal Reader As IDataReader, ByVal Index As Integer) As Object
         Try
@@ -80,6 +79,7 @@ Friend Class TdsSession
         End Try
     End Function
 
+    ''' <summary>Sends the response built so far as a tabular-result message.</summary>
     Private Sub Flush()
         Dim data() As Byte = m_out.ToArray
         Dim pos As Integer = 0, packet As Byte = 1
