@@ -74,19 +74,20 @@ Partial Public Class FormMain
         Dim cols As New List(Of String)
         Dim where As String = "", order As New List(Of String), values As New List(Of Object)
         Dim colName = Function(t As String, c As String) "[" & db.GetRealName(nr, psn, constr, t) & "].[" & db.GetRealName(nr, psn, constr, t, c) & "]"
+        Dim aliased = Function(t As String, c As String) colName(t, c) & " AS [" & c & "]"
         Dim param = Function(v As Object) As String
                         values.Add(v)
                         Return "@p" & (values.Count - 1)
                     End Function
 
-        If Not WithoutID Then cols.Add(colName(BaseTable, m_strID) & " AS [" & m_strID & "]")
+        If Not WithoutID Then cols.Add(aliased(BaseTable, m_strID))
         For i As Integer = 0 To g_arlSelectedCols.Count - 2 Step 2
             Dim t As String = g_arlSelectedCols(i).ToString, c As String = g_arlSelectedCols(i + 1).ToString
             If Not tables.Contains(t) Then tables.Add(t)
-            cols.Add(colName(t, c) & " AS [" & c & "]")
+            cols.Add(aliased(t, c))
         Next
         ' With no columns chosen, all of the base table's columns, by their alias names.
-        If g_arlSelectedCols.Count < 2 Then cols.AddRange(db.GetAllColumnAliasFromTable(nr, psn, constr, New ArrayList From {BaseTable}, False, False).Cast(Of String).Select(Function(c) colName(BaseTable, c) & " AS [" & c & "]"))
+        If g_arlSelectedCols.Count < 2 Then cols.AddRange(db.GetAllColumnAliasFromTable(nr, psn, constr, New ArrayList From {BaseTable}, False, False).Cast(Of String).Select(Function(c) aliased(BaseTable, c)))
 
         For Each row As DataGridViewRow In dgvFilter.Rows
             If row.IsNewRow OrElse row.Cells("Property").Value Is Nothing OrElse row.Cells("Property").Value.ToString = "" Then Continue For
