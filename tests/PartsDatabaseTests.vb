@@ -133,6 +133,13 @@ Public Class PartsDatabaseTests
         Search.dgvFilter.Rows(0).Cells("Value").Value = Value
     End Sub
 
+    ''' <summary>A filter cell of row 0 made current and edited as the user does: Edit picks or types in its editing control.</summary>
+    Private Sub EditFilterCell(ByVal Search As FormMain, ByVal Column As String, ByVal Edit As Action(Of Control))
+        Search.dgvFilter.CurrentCell = Search.dgvFilter.Rows(0).Cells(Column)
+        Search.dgvFilter.BeginEdit(True)
+        Edit(Search.dgvFilter.EditingControl)
+    End Sub
+
     Private Function Found(ByVal Search As FormMain) As String()
         Return Search.m_dtData.Rows.Cast(Of DataRow).Select(Function(r) r("Partname").ToString.Trim).OrderBy(Function(n) n).ToArray
     End Function
@@ -141,8 +148,13 @@ Public Class PartsDatabaseTests
     Public Sub SearchShowsAndCountsTheMatchingPartsAndACheckedNodeRestrictsIt()
         ConnectedWithParts("Search")
         Dim search As FormMain = CMyApp.g_frmMain
-        SetFilter(search, "Parts.Description", "Resistor*")
-        TestProgram.Raise(search, "Search_Click", EventArgs.Empty)
+        ' As opened, the search lists all parts.
+        Assert.Equal(0, TestProgram.AnswerDialogs(Sub() search.tsbSearch.PerformClick()))
+        Assert.Equal({"C1", "R1", "R2"}, Found(search))
+        ' A property picked from the Property cell's list and a value typed into the Value cell; the Search button takes no focus.
+        EditFilterCell(search, "Property", Sub(c) CType(c, ComboBox).SelectedIndex = CType(c, ComboBox).FindStringExact("CADSTAR Description"))
+        EditFilterCell(search, "Value", Sub(c) c.Text = "Resistor*")
+        Assert.Equal(0, TestProgram.AnswerDialogs(Sub() search.tsbSearch.PerformClick()))
         Assert.Equal({"R1", "R2"}, Found(search))
         Assert.Contains("Partnumber", search.dgvData.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name))
         TestProgram.WaitFor(Function() search.tslRecCount.Text = "2 found", 5)
@@ -220,6 +232,7 @@ Public Class PartsDatabaseTests
         Assert.DoesNotContain("Capacitors", favorites())
         TestProgram.Raise(chooser, "cmdOk_Click", EventArgs.Empty)
         Assert.Equal("200", search.dgvFilter.Rows(0).Cells("Value").Value)
+        Assert.Equal("CADSTAR Partnumber", search.dgvFilter.Rows(0).Cells("Property").FormattedValue)
         Assert.Equal({"C1"}, Found(search))
     End Sub
 

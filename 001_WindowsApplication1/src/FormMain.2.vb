@@ -284,6 +284,8 @@ Partial Public Class FormMain
     End Sub
 
     Private Sub Search_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SearchToolStripMenuItem.Click, tsbSearch.Click, SearchFilterToolStripMenuItem.Click
+        ' A toolbar button takes no focus: the cell being edited is committed first.
+        dgvFilter.EndEdit()
         Searching(True, False, False)
     End Sub
 
@@ -432,9 +434,44 @@ Partial Public Class FormMain
     End Sub
 
     Private Sub dgvFilter_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvFilter.CellValueChanged
-        If e.RowIndex >= 0 AndAlso dgvFilter.Columns(e.ColumnIndex).Name = "Property" AndAlso dgvFilter.Rows(e.RowIndex).Cells("Comparator").Value Is Nothing Then
-            SetDefaultValuesInFilterRow(e.RowIndex)
+        If e.RowIndex < 0 OrElse dgvFilter.Columns(e.ColumnIndex).Name <> "Property" OrElse dgvFilter.Rows(e.RowIndex).IsNewRow Then Exit Sub
+        ' Mono's combo cell commits the property's text, or "" where none is chosen: the cell keeps the property's Table value.
+        Dim cell As DataGridViewCell = dgvFilter.Rows(e.RowIndex).Cells(e.ColumnIndex)
+        Dim strTable As String = If(FilterProperty(cell.Value, "Property", "Table"), "").ToString
+        If strTable = "" Then Exit Sub
+        If Not strTable.Equals(cell.Value) Then
+            cell.Value = strTable
+            Exit Sub
         End If
+        ' A value set in code while the cell is edited goes into the editing control, which the next commit reads.
+        If dgvFilter.IsCurrentCellInEditMode AndAlso dgvFilter.CurrentCellAddress = New Point(e.ColumnIndex, e.RowIndex) Then CType(dgvFilter.EditingControl, ComboBox).SelectedValue = strTable
+        If dgvFilter.Rows(e.RowIndex).Cells("Comparator").Value Is Nothing Then SetDefaultValuesInFilterRow(e.RowIndex)
+    End Sub
+
+    ''' <summary>A row begun in the new row is added as its edit ends: its property is read as its cell is left.</summary>
+    Private Sub dgvFilter_CellLeave(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvFilter.CellLeave
+        dgvFilter_CellValueChanged(sender, e)
+    End Sub
+
+    ''' <summary>The From value of a property (its Table value or its Property text) as its To value; Value itself where no property has it.</summary>
+    Private Function FilterProperty(ByVal Value As Object, ByVal From As String, ByVal [To] As String) As Object
+        Dim row As DataRow = g_dtProperties.Rows.Cast(Of DataRow).FirstOrDefault(Function(r) r(From).Equals(Value))
+        Return If(row Is Nothing, Value, row([To]))
+    End Function
+
+    ''' <summary>Mono's combo cell shows the cell's value: the Property cell shows its property's text.</summary>
+    Private Sub dgvFilter_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgvFilter.CellFormatting
+        If e.RowIndex >= 0 AndAlso dgvFilter.Columns(e.ColumnIndex).Name = "Property" AndAlso e.Value IsNot Nothing Then e.Value = FilterProperty(e.Value, "Table", "Property") : e.FormattingApplied = True
+    End Sub
+
+    ''' <summary>Mono's combo editing control selects its list's first item: it selects the cell's own property, or none.</summary>
+    Private Sub dgvFilter_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles dgvFilter.EditingControlShowing
+        Dim combo As ComboBox = TryCast(e.Control, ComboBox)
+        If combo Is Nothing OrElse combo.DataSource Is Nothing Then Exit Sub
+        ' Its own list position, not the one the last edited cell left in the form's.
+        combo.BindingContext = New BindingContext
+        combo.SelectedIndex = -1
+        If dgvFilter.CurrentCell.Value IsNot Nothing Then combo.SelectedValue = dgvFilter.CurrentCell.Value
     End Sub
 
     Private Sub dgvFilter_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles dgvFilter.KeyDown
