@@ -48,6 +48,8 @@ Public Class CompanionTests
         Application.DoEvents()
         Assert.True(CMyApp.g_frmGetFiles.Visible)
         Assert.True(view.IsDisposed)
+        ' The user box shows the current user (Mono's registry keeps the key names of the users in lower case).
+        Assert.Equal(CMyApp.g_insPicControl.CurrentUser, CStr(CMyApp.g_frmGetFiles.cboUser.SelectedItem), ignoreCase:=True)
     End Sub
 
     <Fact>

@@ -23,6 +23,8 @@ Public Class DockingWindowTests
     Public Sub MovedWindowDocksOnTheHoveredSide()
         Dim dcw As DockingWindow = MoveByHeader(True)
         Assert.Equal(DockStyle.None, dcw.Dock)
+        ' Floating, the pane's body lies inside it.
+        Assert.True(dcw.ClientRectangle.Contains(dcw.ContainerPanel.Bounds), dcw.ContainerPanel.Bounds.ToString & " in " & dcw.ClientRectangle.ToString)
         Dim dockShow As Form = Application.OpenForms.OfType(Of FormDockShow)().Single()
         Assert.True(dockShow.Visible)
         Raise(dockShow.Controls("cmdBottom"), "OnMouseEnter", EventArgs.Empty)

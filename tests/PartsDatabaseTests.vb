@@ -193,6 +193,10 @@ Public Class PartsDatabaseTests
         SetFilter(search, "Parts.Description", "Inductor*")
         Assert.Equal(1, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(search, "Search_Click", EventArgs.Empty)))
         Assert.Empty(Found(search))
+        ' The next search's grid shows just its parts.
+        SetFilter(search, "Parts.Description", "Resistor*")
+        Assert.Equal(0, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(search, "Search_Click", EventArgs.Empty)))
+        Assert.Equal({"R1"}, search.dgvData.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("Partname").Value.ToString.Trim))
     End Sub
 
     <Fact>

@@ -353,9 +353,9 @@ Public Class FormAvatarProperties
             End If
         Next idxUser
         For idxUser = 0 To Me.cboUser.Items.Count - 1
-            ' The match is against the trimmed item text. If the stored user is not in the list,
-            ' the selection is left unchanged.
-            If Me.cboUser.Items(idxUser).ToString.Trim = m_strMyCurrentUser Then
+            ' The match is against the trimmed item text, in any case, as registry key names are. If the
+            ' stored user is not in the list, the selection is left unchanged.
+            If String.Compare(Me.cboUser.Items(idxUser).ToString.Trim, m_strMyCurrentUser, True) = 0 Then
                 Me.cboUser.SelectedIndex = idxUser
                 Exit For
             End If

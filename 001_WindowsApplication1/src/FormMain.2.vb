@@ -126,10 +126,11 @@ Partial Public Class FormMain
         While bgwSearch.IsBusy
             Application.DoEvents()
         End While
+        ' Bound anew, so that Mono's grid builds the columns of this search; unbound while the rows change,
+        ' as its current cell in the new row of an empty result would add a blank row to them.
+        dgvData.DataSource = Nothing
         BindingSource1.DataSource = m_dtData
         BindingNavigator1.BindingSource = BindingSource1
-        ' Bound anew, so that Mono's grid builds the columns of this search.
-        dgvData.DataSource = Nothing
         dgvData.DataSource = BindingSource1
         tslTime.Text = m_dtData.Rows.Count & " parts"
         While bgwRowCounter.IsBusy

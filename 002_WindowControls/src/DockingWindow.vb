@@ -82,7 +82,12 @@ Public Class DockingWindow
 
     Private Sub lblHeader_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblHeader.MouseMove
         If Not _Moveable OrElse e.Button <> Windows.Forms.MouseButtons.Left Then Exit Sub
-        Me.Dock = DockStyle.None
+        If Me.Dock <> DockStyle.None Then
+            Me.Dock = DockStyle.None
+            ' Mono gives the pane back its undocked bounds but keeps its docked client size: both are set again, and it is laid out.
+            UpdateBounds(Left, Top, Width, Height)
+            PerformLayout()
+        End If
         Me.Location = New Point(Me.Left + e.X - m_ptMouseDown.X, Me.Top + e.Y - m_ptMouseDown.Y)
     End Sub
 
