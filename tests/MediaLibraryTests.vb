@@ -57,6 +57,14 @@ Public Class MediaLibraryTests
         TestProgram.Raise(music, "dgvAll_CellMouseDown", New DataGridViewCellMouseEventArgs(artistColumn, 0, 0, 0, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)))
         music.SearchSameToolStripMenuItem.PerformClick()
         Assert.Equal({"Beta"}, Column(music, "Artist").ToArray)
+        ' The menu's filter box: Enter keeps the rows whose clicked column holds its text, and the library takes the keys again.
+        TestProgram.Raise(music, "dgvAll_CellMouseDown", New DataGridViewCellMouseEventArgs(titleColumn, 0, 0, 0, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)))
+        music.cmsAll.Show(music.dgvAll, Point.Empty)
+        music.ToolStriptxtFilter.Text = "Th"
+        music.ToolStriptxtFilter.Focus()
+        TestProgram.Raise(music, "ToolStriptxtFilter_KeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Equal({"Song Three"}, Column(music, "Title").ToArray)
+        Assert.True(music.dgvAll.Focused)
         music.FilterToolStripMenuItem.PerformClick()
         Assert.Equal(3, music.dgvAll.Rows.Count)
     End Sub

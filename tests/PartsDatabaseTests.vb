@@ -193,8 +193,11 @@ Public Class PartsDatabaseTests
         SetFilter(search, "Parts.Description", "Inductor*")
         Assert.Equal(1, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(search, "Search_Click", EventArgs.Empty)))
         Assert.Empty(Found(search))
-        ' The next search's grid shows just its parts.
+        ' The next search's grid shows just its parts, also after a click on the grid's last row.
         SetFilter(search, "Parts.Description", "Resistor*")
+        Assert.Equal(0, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(search, "Search_Click", EventArgs.Empty)))
+        Assert.Equal({"R1"}, search.dgvData.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("Partname").Value.ToString.Trim))
+        search.dgvData.CurrentCell = search.dgvData.Rows(search.dgvData.Rows.Count - 1).Cells(0)
         Assert.Equal(0, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(search, "Search_Click", EventArgs.Empty)))
         Assert.Equal({"R1"}, search.dgvData.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("Partname").Value.ToString.Trim))
     End Sub

@@ -276,7 +276,9 @@ Partial Public Class FormDataChooser
     Private Sub ToolStriptxtFilter_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ToolStriptxtFilter.KeyDown
         If e.KeyCode <> Keys.Enter OrElse m_strDgvAllCurrentColName = "" Then Exit Sub
         m_strDgvAllFilter = "[" & m_strDgvAllCurrentColName & "] LIKE " & FilterLiteral("%" & ToolStriptxtFilter.Text.Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]") & "%")
-        cmsAll.Close()
+        ' The menu closes as a click on an item closes it, since under Mono Close() leaves the keys with the closed menu; they go back to the library.
+        FilterTitleToolStripMenuItem1.PerformClick()
+        dgvAll.Focus()
         RefreshFirstPage()
     End Sub
 

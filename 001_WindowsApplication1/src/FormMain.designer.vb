@@ -188,6 +188,7 @@ Partial Class FormMain
         Me.dgvData.Location = New System.Drawing.Point(0, 0)
         Me.dgvData.Name = "dgvData"
         Me.dgvData.ReadOnly = True
+        Me.dgvData.AllowUserToAddRows = False
         Me.dgvData.Size = New System.Drawing.Size(514, 229)
         Me.dgvData.TabIndex = 1
         '

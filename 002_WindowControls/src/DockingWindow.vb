@@ -12,6 +12,8 @@ Public Class DockingWindow
     Private _Moveable As Boolean = True
     Private m_ptMouseDown As Point
     Private m_frmDockShow As FormDockShow
+    ''' <summary>The pane's place among its form's controls while it floats in front of them, or -1.</summary>
+    Private m_intDockedIndex As Integer = -1
 
     <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)> _
     Public ReadOnly Property ContainerPanel() As Panel
@@ -82,13 +84,19 @@ Public Class DockingWindow
 
     Private Sub lblHeader_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblHeader.MouseMove
         If Not _Moveable OrElse e.Button <> Windows.Forms.MouseButtons.Left Then Exit Sub
+        ' e is relative to the header where it was, docked or not.
+        Dim ptFrom As Point = Me.Location
         If Me.Dock <> DockStyle.None Then
             Me.Dock = DockStyle.None
             ' Mono gives the pane back its undocked bounds but keeps its docked client size: both are set again, and it is laid out.
             UpdateBounds(Left, Top, Width, Height)
             PerformLayout()
+            ' In front of the form's other panes, held at a point of its header, which may now be narrower.
+            m_intDockedIndex = Parent.Controls.GetChildIndex(Me)
+            BringToFront()
+            m_ptMouseDown.X = Math.Min(m_ptMouseDown.X, lblHeader.Width - 1)
         End If
-        Me.Location = New Point(Me.Left + e.X - m_ptMouseDown.X, Me.Top + e.Y - m_ptMouseDown.Y)
+        Me.Location = New Point(ptFrom.X + e.X - m_ptMouseDown.X, ptFrom.Y + e.Y - m_ptMouseDown.Y)
     End Sub
 
     Private Sub lblHeader_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblHeader.MouseUp
@@ -106,6 +114,11 @@ Public Class DockingWindow
 
     Private Sub DockingWindow_DockChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DockChanged
         If m_frmDockShow IsNot Nothing AndAlso Me.Dock <> DockStyle.None Then m_frmDockShow.Hide()
+        ' Docked again, it takes its place back, which sets the order in which the form lays out its panes.
+        If Me.Dock <> DockStyle.None AndAlso m_intDockedIndex >= 0 Then
+            Parent.Controls.SetChildIndex(Me, m_intDockedIndex)
+            m_intDockedIndex = -1
+        End If
     End Sub
 
     ''' <summary>The body fills the pane under the header, whatever size a form's designer code gave it.</summary>
