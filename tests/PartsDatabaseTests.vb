@@ -144,6 +144,11 @@ Public Class PartsDatabaseTests
         Return Search.m_dtData.Rows.Cast(Of DataRow).Select(Function(r) r("Partname").ToString.Trim).OrderBy(Function(n) n).ToArray
     End Function
 
+    ''' <summary>The parts the result grid shows, in its order, past any new-entry row.</summary>
+    Private Function GridParts(ByVal Search As FormMain) As String()
+        Return Search.dgvData.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("Partname").Value.ToString.Trim).ToArray
+    End Function
+
     <Fact>
     Public Sub SearchShowsAndCountsTheMatchingPartsAndACheckedNodeRestrictsIt()
         ConnectedWithParts("Search")
@@ -196,10 +201,10 @@ Public Class PartsDatabaseTests
         ' The next search's grid shows just its parts, also after a click on the grid's last row.
         SetFilter(search, "Parts.Description", "Resistor*")
         Assert.Equal(0, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(search, "Search_Click", EventArgs.Empty)))
-        Assert.Equal({"R1"}, search.dgvData.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("Partname").Value.ToString.Trim))
+        Assert.Equal({"R1"}, GridParts(search))
         search.dgvData.CurrentCell = search.dgvData.Rows(search.dgvData.Rows.Count - 1).Cells(0)
         Assert.Equal(0, TestProgram.AnswerDialogs(Sub() TestProgram.Raise(search, "Search_Click", EventArgs.Empty)))
-        Assert.Equal({"R1"}, search.dgvData.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("Partname").Value.ToString.Trim))
+        Assert.Equal({"R1"}, GridParts(search))
     End Sub
 
     <Fact>
