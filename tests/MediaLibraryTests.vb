@@ -67,6 +67,11 @@ Public Class MediaLibraryTests
         Assert.True(music.dgvAll.Focused)
         music.FilterToolStripMenuItem.PerformClick()
         Assert.Equal(3, music.dgvAll.Rows.Count)
+        ' Closed by Escape after the box had the keys, the menu gives them back as well.
+        music.cmsAll.Show(music.dgvAll, Point.Empty)
+        music.ToolStriptxtFilter.Focus()
+        music.cmsAll.Close(ToolStripDropDownCloseReason.Keyboard)
+        Assert.True(music.dgvAll.Focused)
     End Sub
 
     <Fact>

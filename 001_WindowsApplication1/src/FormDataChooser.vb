@@ -276,10 +276,17 @@ Partial Public Class FormDataChooser
     Private Sub ToolStriptxtFilter_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ToolStriptxtFilter.KeyDown
         If e.KeyCode <> Keys.Enter OrElse m_strDgvAllCurrentColName = "" Then Exit Sub
         m_strDgvAllFilter = "[" & m_strDgvAllCurrentColName & "] LIKE " & FilterLiteral("%" & ToolStriptxtFilter.Text.Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]") & "%")
-        ' The menu closes as a click on an item closes it, since under Mono Close() leaves the keys with the closed menu; they go back to the library.
+        cmsAll.Close()
+        RefreshFirstPage()
+    End Sub
+
+    ''' <summary>
+    ''' However the menu closes (Enter in its filter box, Escape, a click elsewhere), the library takes the
+    ''' keys again: under Mono only an item's click takes them from the closed menu, whose filter box keeps the focus.
+    ''' </summary>
+    Private Sub cmsAll_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripDropDownClosedEventArgs) Handles cmsAll.Closed
         FilterTitleToolStripMenuItem1.PerformClick()
         dgvAll.Focus()
-        RefreshFirstPage()
     End Sub
 
     ''' <summary>"Search same": the rows that hold the clicked cell's value in its column.</summary>

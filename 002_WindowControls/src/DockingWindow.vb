@@ -12,8 +12,8 @@ Public Class DockingWindow
     Private _Moveable As Boolean = True
     Private m_ptMouseDown As Point
     Private m_frmDockShow As FormDockShow
-    ''' <summary>The pane's place among its form's controls while it floats in front of them, or -1.</summary>
-    Private m_intDockedIndex As Integer = -1
+    ''' <summary>While the pane floats in front of its form's controls, their order as they lie docked, or Nothing.</summary>
+    Private m_ctlsLayout As Control()
 
     <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)> _
     Public ReadOnly Property ContainerPanel() As Panel
@@ -80,6 +80,19 @@ Public Class DockingWindow
 
     Private Sub lblHeader_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblHeader.MouseDown
         m_ptMouseDown = e.Location
+        If _Moveable AndAlso e.Button = Windows.Forms.MouseButtons.Left AndAlso Me.Dock = DockStyle.None Then LeaveLayout()
+    End Sub
+
+    ''' <summary>
+    ''' The pane comes in front of its form's other panes. Leaving their layout, it notes their order as
+    ''' they lie docked, where another floating pane has not noted it already.
+    ''' </summary>
+    Private Sub LeaveLayout()
+        If m_ctlsLayout Is Nothing Then
+            Dim dcwFloating As DockingWindow = Parent.Controls.OfType(Of DockingWindow)().FirstOrDefault(Function(dcw) dcw.m_ctlsLayout IsNot Nothing)
+            m_ctlsLayout = If(dcwFloating Is Nothing, Parent.Controls.Cast(Of Control)().ToArray(), dcwFloating.m_ctlsLayout)
+        End If
+        BringToFront()
     End Sub
 
     Private Sub lblHeader_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblHeader.MouseMove
@@ -92,8 +105,7 @@ Public Class DockingWindow
             UpdateBounds(Left, Top, Width, Height)
             PerformLayout()
             ' In front of the form's other panes, held at a point of its header, which may now be narrower.
-            m_intDockedIndex = Parent.Controls.GetChildIndex(Me)
-            BringToFront()
+            LeaveLayout()
             m_ptMouseDown.X = Math.Min(m_ptMouseDown.X, lblHeader.Width - 1)
         End If
         Me.Location = New Point(ptFrom.X + e.X - m_ptMouseDown.X, ptFrom.Y + e.Y - m_ptMouseDown.Y)
@@ -105,7 +117,10 @@ Public Class DockingWindow
             m_frmDockShow = New FormDockShow
             m_frmDockShow.MyDockingWindow(Me)
         End If
-        ' The dock buttons stand over the middle of the pane's form.
+        ' The dock buttons stand over the middle of the pane's form, where another floating pane's buttons are hidden.
+        For Each dcw As DockingWindow In Parent.Controls.OfType(Of DockingWindow)()
+            If dcw IsNot Me AndAlso dcw.m_frmDockShow IsNot Nothing Then dcw.m_frmDockShow.Hide()
+        Next
         Dim frm As Form = Me.FindForm
         m_frmDockShow.StartPosition = FormStartPosition.Manual
         m_frmDockShow.Location = New Point(frm.Left + (frm.Width - m_frmDockShow.Width) \ 2, frm.Top + (frm.Height - m_frmDockShow.Height) \ 2)
@@ -114,10 +129,14 @@ Public Class DockingWindow
 
     Private Sub DockingWindow_DockChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DockChanged
         If m_frmDockShow IsNot Nothing AndAlso Me.Dock <> DockStyle.None Then m_frmDockShow.Hide()
-        ' Docked again, it takes its place back, which sets the order in which the form lays out its panes.
-        If Me.Dock <> DockStyle.None AndAlso m_intDockedIndex >= 0 Then
-            Parent.Controls.SetChildIndex(Me, m_intDockedIndex)
-            m_intDockedIndex = -1
+        ' Docked again, it takes its place back in the order in which the form lays out its panes, behind the panes that still float.
+        If Me.Dock <> DockStyle.None AndAlso m_ctlsLayout IsNot Nothing Then
+            Dim ctlsOrder As New List(Of Control)(Parent.Controls.OfType(Of DockingWindow)().Where(Function(dcw) dcw IsNot Me AndAlso dcw.m_ctlsLayout IsNot Nothing))
+            ctlsOrder.AddRange(m_ctlsLayout.Where(Function(ctl) ctl.Parent Is Parent AndAlso Not ctlsOrder.Contains(ctl)))
+            m_ctlsLayout = Nothing
+            For i As Integer = 0 To ctlsOrder.Count - 1
+                Parent.Controls.SetChildIndex(ctlsOrder(i), i)
+            Next
         End If
     End Sub
 
