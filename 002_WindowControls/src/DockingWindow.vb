@@ -89,11 +89,16 @@ Public Class DockingWindow
     ''' </summary>
     Private Sub LeaveLayout()
         If m_ctlsLayout Is Nothing Then
-            Dim dcwFloating As DockingWindow = Parent.Controls.OfType(Of DockingWindow)().FirstOrDefault(Function(dcw) dcw.m_ctlsLayout IsNot Nothing)
+            Dim dcwFloating As DockingWindow = FloatingPanes().FirstOrDefault()
             m_ctlsLayout = If(dcwFloating Is Nothing, Parent.Controls.Cast(Of Control)().ToArray(), dcwFloating.m_ctlsLayout)
         End If
         BringToFront()
     End Sub
+
+    ''' <summary>The other panes of the form that float, having left its layout.</summary>
+    Private Function FloatingPanes() As IEnumerable(Of DockingWindow)
+        Return Parent.Controls.OfType(Of DockingWindow)().Where(Function(dcw) dcw IsNot Me AndAlso dcw.m_ctlsLayout IsNot Nothing)
+    End Function
 
     Private Sub lblHeader_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblHeader.MouseMove
         If Not _Moveable OrElse e.Button <> Windows.Forms.MouseButtons.Left Then Exit Sub
@@ -131,7 +136,7 @@ Public Class DockingWindow
         If m_frmDockShow IsNot Nothing AndAlso Me.Dock <> DockStyle.None Then m_frmDockShow.Hide()
         ' Docked again, it takes its place back in the order in which the form lays out its panes, behind the panes that still float.
         If Me.Dock <> DockStyle.None AndAlso m_ctlsLayout IsNot Nothing Then
-            Dim ctlsOrder As New List(Of Control)(Parent.Controls.OfType(Of DockingWindow)().Where(Function(dcw) dcw IsNot Me AndAlso dcw.m_ctlsLayout IsNot Nothing))
+            Dim ctlsOrder As New List(Of Control)(FloatingPanes())
             ctlsOrder.AddRange(m_ctlsLayout.Where(Function(ctl) ctl.Parent Is Parent AndAlso Not ctlsOrder.Contains(ctl)))
             m_ctlsLayout = Nothing
             For i As Integer = 0 To ctlsOrder.Count - 1
