@@ -118,14 +118,21 @@ Public Class CompanionTests
     <Fact>
     Public Sub GhostScreenCheckedInThePropertiesShowsThePictureBehindTheAvatarAndItsItemHidesIt()
         Dim properties As FormAvatarProperties = CMyApp.g_frmGetFiles
-        properties.Show()
-        ChoosePicture(properties, "GhostScreen", Picture("ghost", Color.Gray))
         Dim shownGhost = Function() Application.OpenForms.OfType(Of FormReflex).SingleOrDefault(Function(f) f.Visible)
-        ' Unchecked, the avatar comes without it; checked after its Options, the next avatar shows it.
+        ' Unchecked, the avatar comes without it.
         Dim view As FormPicView = Avatar()
         Assert.Null(shownGhost())
+        ' Checked without a GhostScreen picture, the avatar says once that it can't load one, and its item shows off.
         view.PropertiesToolStripMenuItem.PerformClick()
+        CMyApp.g_insPicControl.GhostScreenPic = ""
         properties.cbxGhostScreen.Checked = True
+        Assert.Equal(1, TestProgram.AnswerDialogs(Sub() properties.cmdPicView.PerformClick()))
+        view = Application.OpenForms.OfType(Of FormPicView).Single(Function(f) f.Visible)
+        TestProgram.Raise(view, "cmsPicMain_Opening", New System.ComponentModel.CancelEventArgs)
+        Assert.False(view.PicToBackgroundToolStripMenuItem.Checked)
+        ' With its picture, the next avatar shows it.
+        view.PropertiesToolStripMenuItem.PerformClick()
+        ChoosePicture(properties, "GhostScreen", Picture("ghost", Color.Gray))
         properties.cmdPicView.PerformClick()
         view = Application.OpenForms.OfType(Of FormPicView).Single(Function(f) f.Visible)
         Dim ghost As FormReflex = shownGhost()

@@ -1086,11 +1086,11 @@ Public Class FormPicView
                 m_frmReflex.Hide()
                 tmrBackgroundPic.Enabled = False
             Else
-                ' The timer is switched on before the image is loaded. If FromFile throws, the
-                ' timer stays on, and its tick calls ShowReflex again every 4000 ms.
-                tmrBackgroundPic.Enabled = True
                 m_frmReflex.MyParentForm = Me
                 m_frmReflex.PictureBox1.Image = System.Drawing.Image.FromFile(g_insPicControl.GhostScreenPic)
+                ' The re-show timer runs only once the picture has loaded, so a picture that can't
+                ' be loaded gives its message once.
+                tmrBackgroundPic.Enabled = True
                 m_frmReflex.FormBorderStyle = Windows.Forms.FormBorderStyle.None
                 m_frmReflex.Show()
                 m_frmReflex.Visible = True
