@@ -22,6 +22,11 @@ Public Class CompanionTests
         TestProgram.AnswerDialogs(Sub() TestProgram.Raise(Properties, "cmdOpen_Click", EventArgs.Empty), Properties.OpenFileDialog1, File)
     End Sub
 
+    ''' <summary>The avatar that the Properties window's OK shows.</summary>
+    Private Shared Function ShownAvatar() As FormPicView
+        Return Application.OpenForms.OfType(Of FormPicView).Single(Function(f) f.Visible)
+    End Function
+
     ''' <summary>The Properties window with a Standard picture, and the avatar its OK shows.</summary>
     Private Shared Function Avatar() As FormPicView
         For Each old As FormPicView In Application.OpenForms.OfType(Of FormPicView).ToList
@@ -35,7 +40,7 @@ Public Class CompanionTests
         properties.cbxGhostScreen.Checked = False
         properties.cmdPicView.PerformClick()
         Application.DoEvents()
-        Return Application.OpenForms.OfType(Of FormPicView).Single(Function(f) f.Visible)
+        Return ShownAvatar()
     End Function
 
     <Fact>
@@ -127,14 +132,14 @@ Public Class CompanionTests
         CMyApp.g_insPicControl.GhostScreenPic = ""
         properties.cbxGhostScreen.Checked = True
         Assert.Equal(1, TestProgram.AnswerDialogs(Sub() properties.cmdPicView.PerformClick()))
-        view = Application.OpenForms.OfType(Of FormPicView).Single(Function(f) f.Visible)
+        view = ShownAvatar()
         TestProgram.Raise(view, "cmsPicMain_Opening", New System.ComponentModel.CancelEventArgs)
         Assert.False(view.PicToBackgroundToolStripMenuItem.Checked)
         ' With its picture, the next avatar shows it.
         view.PropertiesToolStripMenuItem.PerformClick()
         ChoosePicture(properties, "GhostScreen", Picture("ghost", Color.Gray))
         properties.cmdPicView.PerformClick()
-        view = Application.OpenForms.OfType(Of FormPicView).Single(Function(f) f.Visible)
+        view = ShownAvatar()
         Dim ghost As FormReflex = shownGhost()
         Assert.NotNull(ghost.PictureBox1.Image)
         view.PicToBackgroundToolStripMenuItem.PerformClick()
