@@ -142,6 +142,10 @@ Public Class CompanionTests
         view = ShownAvatar()
         Dim ghost As FormReflex = shownGhost()
         Assert.NotNull(ghost.PictureBox1.Image)
+        ' The avatar walks or is dragged, and its picture stays where it lies.
+        Dim ghostBounds As Rectangle = ghost.Bounds
+        view.Location = New Point(view.Left + 40, view.Top + 30)
+        Assert.Equal(ghostBounds, ghost.Bounds)
         view.PicToBackgroundToolStripMenuItem.PerformClick()
         Assert.False(ghost.Visible)
     End Sub

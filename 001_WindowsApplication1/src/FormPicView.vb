@@ -370,7 +370,6 @@ Public Class FormPicView
         ' Passing True only repositions the favorites window and never shows it. Dragging the
         ' avatar therefore carries an open panel along without opening a closed one.
         Me.ShowFavorites(True)
-        Me.m_frmReflex.Location = Me.Location
     End Sub
 
     Private Sub FormPicView_MaximumSizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MaximumSizeChanged
