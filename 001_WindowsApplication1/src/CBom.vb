@@ -117,6 +117,7 @@ Public Class CBom
         If ErrCode <> 0 Then
 
             l_blnRet = CreateFK(ProviderNr, ProviderSystemname, constr, m_strTabBomHead, m_strTabBomTitle, True)
+            If Not l_blnRet Then Throw New InvalidOperationException("Foreign key could not be created on " & m_strTabBomHead)
 
         End If
 
@@ -143,6 +144,7 @@ Public Class CBom
         If ErrCode <> 0 Then
 
             l_blnRet = CreateFK(ProviderNr, ProviderSystemname, constr, m_strTabBomValue1, m_strTabBomHead, True)
+            If Not l_blnRet Then Throw New InvalidOperationException("Foreign key could not be created on " & m_strTabBomValue1)
 
         End If
 
@@ -166,6 +168,7 @@ Public Class CBom
         If ErrCode <> 0 Then
 
             l_blnRet = CreateFK(ProviderNr, ProviderSystemname, constr, m_strTabBomValue2, m_strTabBomHead, True)
+            If Not l_blnRet Then Throw New InvalidOperationException("Foreign key could not be created on " & m_strTabBomValue2)
 
         End If
 
@@ -189,6 +192,7 @@ Public Class CBom
         If ErrCode <> 0 Then
 
             l_blnRet = CreateFK(ProviderNr, ProviderSystemname, constr, m_strTabBomValue3, m_strTabBomHead, True)
+            If Not l_blnRet Then Throw New InvalidOperationException("Foreign key could not be created on " & m_strTabBomValue3)
 
         End If
 
@@ -212,6 +216,7 @@ Public Class CBom
         If ErrCode <> 0 Then
 
             l_blnRet = CreateFK(ProviderNr, ProviderSystemname, constr, m_strTabBomValue4, m_strTabBomHead, True)
+            If Not l_blnRet Then Throw New InvalidOperationException("Foreign key could not be created on " & m_strTabBomValue4)
 
         End If
 
