@@ -168,7 +168,7 @@ Partial Public Class CCadstarCom
             If IsNumeric(strMom) Then
                 MaxSubIndex = CInt(strMom)
             Else
-                Debugger.Break() 'Das dürfte nicht passieren
+                If Debugger.IsAttached Then Debugger.Break() 'Das dürfte nicht passieren
                 MaxSubIndex = 0
             End If
 
@@ -353,7 +353,7 @@ Partial Public Class CCadstarCom
                             Case m_strColVersionControl
                                 strVersion = strMom
                             Case Else
-                                Debugger.Break() 'Hier sollte man nie hinkommen!
+                                If Debugger.IsAttached Then Debugger.Break() 'Hier sollte man nie hinkommen!
                         End Select
                     End If
                 Next
@@ -397,6 +397,7 @@ Partial Public Class CCadstarCom
             ' the Catch still lets the writer be closed below.
             strRet = VB.vbNewLine & ".END"
             objIO.Write(strRet)
+            BooRet = True
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
         Finally
