@@ -348,7 +348,7 @@ Partial Public Class CCadstarCom
                                 thisLineType = eLineType.PinnumPos
                             End If
                         Else
-                            Stop
+                            If System.Diagnostics.Debugger.IsAttached Then Stop
                         End If
 
                         ' A line ending in '&' is joined with the next one, with a CRLF between
@@ -842,12 +842,6 @@ Partial Public Class CCadstarCom
                                         relation_sub_index = relation_sub_index + 1
 
                                         Cells_PartsProp.Clear()
-                                        Cells_PartsProp.Add(m_strColSubIndex)
-                                        Cells_PartsProp.Add(relation_sub_index_S_Sym)
-                                        Cells_PartsProp.Add(m_strColPartName)
-                                        Cells_PartsProp.Add(CellsPartsName.Item(count_Parts_s).ToString)
-                                        Cells_PartsProp.Add(m_strFKColFile_Infos)
-                                        Cells_PartsProp.Add(PathID)
 
                                         count_Attr = CellsPartsOldS.Count
                                         If count_Attr > 0 Then
@@ -905,12 +899,12 @@ Partial Public Class CCadstarCom
                         dummyString = ExtractRootValue(ExternalFileLine)
                         ' '+N0' must be tested before the general '+' case, which it also matches.
                         ' It names the tree root after the library file: 'PARTS.LIB' gives
-                        ' 'PARTS'. IndexOf is case sensitive, so a LibName without '.LIB' in
-                        ' capitals makes Substring throw.
+                        ' 'PARTS'. The search ignores case, so only a LibName without '.LIB'
+                        ' makes Substring throw.
                         If ExternalFileLine.Trim.StartsWith("+N0") Then
                             Dim parentnode As String
                             parentnode = LibName
-                            parentnode = parentnode.Substring(0, parentnode.IndexOf(".LIB"))
+                            parentnode = parentnode.Substring(0, parentnode.IndexOf(".LIB", StringComparison.OrdinalIgnoreCase))
                             tmpMostFKChildID = parentnode
                             dummyString = parentnode
                         Else
