@@ -413,6 +413,7 @@ ByVal LibFiles As ArrayList _
                     ' The lock is held only while the library file is read. It is released before
                     ' the database work starts.
                     SetLockCs(sFileToImport)
+                    Try
 
                     ' primäre Attributnamen und deren Typ und Länge extrahieren.
                     ExtractAttributeNames( _
@@ -427,7 +428,9 @@ ByVal LibFiles As ArrayList _
                         strLibName & ".LIB", strFileName, _
                         arlAttributeNames, arlAttributePropNames, arlCols)
 
-                    UnLockCs(sFileToImport)
+                    Finally
+                        UnLockCs(sFileToImport)
+                    End Try
 
                     cCTimeSpan.WriteReportLine("LibToCsv Nr. " & (intI + 1) & " von " & intC)
 
@@ -640,7 +643,7 @@ ByVal LibFiles As ArrayList _
                         End If
 
                         If LibPath.EndsWith("\") = False Then LibPath = LibPath & "\"
-                        System.IO.File.Delete(LibPath & strFullName)
+                        System.IO.File.Delete(_TempFolder & strFullName)
 
 
                         cCDbCom_L1.InitializeNullFields(ProviderNr, ProviderSystemname, constr, strCSVTable, False)
@@ -795,7 +798,11 @@ ByVal ProviderSystemname As String, _
                     & sFun & "'.;"
             End If
 
-            strFile = System.IO.File.ReadAllText(_TempFolder & strLibName & ".csk")
+            If System.IO.File.Exists(_TempFolder & strLibName & ".csk") = True Then
+                strFile = System.IO.File.ReadAllText(_TempFolder & strLibName & ".csk")
+            Else
+                strFile = ""
+            End If
 
             ' A file of fewer than 8 characters counts as empty and is not exported.
             If strFile.Length < 8 Then
@@ -867,6 +874,7 @@ ByVal ProviderSystemname As String, _
 
 
                 Catch ex3
+                    MessageString = MessageString & "'" & sFileToExport & "' could not be exported: " & ex3.Message & ";"
                 End Try
 
                 ' The lock is released whether or not the moves succeeded, since both sit in their
