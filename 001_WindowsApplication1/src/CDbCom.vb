@@ -116,7 +116,7 @@ Class CDbCom
             Case 1
                 GetProviderSystemname = "System.Data.OleDb"
             Case 9
-                GetProviderSystemname = "System.Data.SqlClient"
+                GetProviderSystemname = "System.Data.OleDb"
             Case 3
                 MessageBox.Show("Provider ungültig!")
                 GetProviderSystemname = ""
@@ -147,6 +147,7 @@ Class CDbCom
             m_da = m_provider.CreateDataAdapter()
         Catch ex As Exception
             MessageBox.Show(ex.ToString, CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Throw
         End Try
     End Sub
 
@@ -362,6 +363,7 @@ Class CDbCom
             m_dr = m_cmd.ExecuteReader(CommandBehavior.CloseConnection)
         Catch ex As Exception
             MessageBox.Show(ex.ToString, CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            m_conn.Close()
         Finally
             '
             '******************************************************************
@@ -457,9 +459,10 @@ Class CDbCom
 
                     Try
                         m_conn.Open()
-                        result = m_cmd.BeginExecuteNonQuery()
+                        result = m_cmd.BeginExecuteNonQuery(AddressOf AsyncCommandCompleted, m_cmd)
                     Catch ex As Exception
                         MessageBox.Show(ex.ToString)
+                        m_conn.Close()
                     End Try
                 Case Else
                     MessageBox.Show("Asynchronous processing is not able for this provider.", CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -469,7 +472,7 @@ Class CDbCom
 
         End If
 
-        ObjectMemoryClean()
+        If m_conn IsNot Nothing Then ObjectMemoryClean()
         '
         '******************************************************************
         '* Die Funktion wird geschlossen
@@ -481,6 +484,17 @@ Class CDbCom
         Return result
 
     End Function
+
+    Private Shared Sub AsyncCommandCompleted(ByVal ar As IAsyncResult)
+        Dim cmd As System.Data.SqlClient.SqlCommand = DirectCast(ar.AsyncState, System.Data.SqlClient.SqlCommand)
+        Try
+            cmd.EndExecuteNonQuery(ar)
+        Catch ex As Exception
+        Finally
+            cmd.Connection.Close()
+            cmd.Dispose()
+        End Try
+    End Sub
 
     Public Function OneResult(ByVal ProviderSystemname As String, ByVal Constr As String, ByVal sql_str As String) As String
 
@@ -1324,7 +1338,7 @@ Class CDbCom
 
         Select Case ProviderNr
             Case 1
-                System.Diagnostics.Debugger.Break()
+                If System.Diagnostics.Debugger.IsAttached Then System.Diagnostics.Debugger.Break()
             Case 2, 5
 
                 If dtype.ToUpper = "CHAR" Or dtype.ToUpper = "NCHAR" Or _
@@ -1952,8 +1966,8 @@ Class CDbCom
 
                                 'Welche Datentypen sollen nicht angesprochen werden
                                 ' siehe auch BitColumn_TwoValues_Class
-                                If dtype.ToUpper <> "BIT" And dtype.ToUpper <> "BOOLEAN" And _
-                                    dtype.ToUpper <> "UNIQUEIDENTIFIER" And dtype.ToUpper <> "BIGINT" Or dtype = "" Then
+                                If (dtype.ToUpper <> "BIT" And dtype.ToUpper <> "BOOLEAN" And _
+                                    dtype.ToUpper <> "UNIQUEIDENTIFIER" And dtype.ToUpper <> "BIGINT" Or dtype = "") And maxlength <> "" Then
                                     dtype = dtype & "(" & maxlength & ")"
                                 End If
 
@@ -2319,7 +2333,7 @@ Class CDbCom
         Select Case ProviderNr
             Case 1
                 Ary_length = ColumnsValue.Count
-                Stop
+                If System.Diagnostics.Debugger.IsAttached Then Stop
                 Dim i As Integer
                 For i = 0 To Ary_length - 3 Step 3
                     'i wird bei jedm. step 3 erhöht
@@ -2847,6 +2861,7 @@ Class CDbCom
                         Catch
                         End Try
                         BulkCopyColumns = 0.0
+                        If Not connDest Is Nothing Then connDest.Dispose()
                     End Try
 
                 Case Else
@@ -3169,6 +3184,12 @@ Class CDbCom
                         sql_str = "EXEC sp_droprolemember '" & sRole & "', '" & sLogin & "'"
                     Case 14
                         sRole = "db_backupoperator"
+                        sql_str = "EXEC sp_droprolemember '" & sRole & "', '" & sLogin & "'"
+                    Case 15
+                        sRole = "db_denydatareader"
+                        sql_str = "EXEC sp_droprolemember '" & sRole & "', '" & sLogin & "'"
+                    Case 16
+                        sRole = "db_denydatawriter"
                         sql_str = "EXEC sp_droprolemember '" & sRole & "', '" & sLogin & "'"
                 End Select
 
@@ -3553,6 +3574,7 @@ Class CDbCom
             '   name, length , type,
             sTableSource = DestColumns.Item(i + 1).ToString
 
+            listargOla.Clear()
             listargOla.Add(sColSource) 'immer pro ARRAYLIST
             listargOla.Add(sTableSource)
             'Destablecolumns
@@ -3608,6 +3630,7 @@ Class CDbCom
 
         'Namen der Puffertabelle suchen
         Do
+            listarg2.Clear()
             listarg2.Add("_" & Now.Ticks.ToString & "_MyTempPufferTable_CSK123_from_TableRepair")
 
             'überprüfen ob Puffertabelle schon existiert
@@ -3622,9 +3645,11 @@ Class CDbCom
         Else
             'In die Pufferdatenbank wird die Tabelle aufgebaut
             dblResult = CopyTable(g_Providernummer, g_ProviderSystemName, g_ConnectionString, Table, listarg2)
-            'Lösche Tabelle aus der User-DB
-            dblResult = DropTable(g_Providernummer, g_ProviderSystemName, g_ConnectionString, Table)
-            bolbreak = RenameTable(g_Providernummer, g_ProviderSystemName, g_ConnectionString, listarg2, Table)
+            If TableExist(g_Providernummer, g_ProviderSystemName, g_ConnectionString, listarg2) Then
+                'Lösche Tabelle aus der User-DB
+                dblResult = DropTable(g_Providernummer, g_ProviderSystemName, g_ConnectionString, Table)
+                bolbreak = RenameTable(g_Providernummer, g_ProviderSystemName, g_ConnectionString, listarg2, Table)
+            End If
         End If
 
         Return bolbreak
