@@ -112,6 +112,7 @@ Partial Class CDbCom_L1
             If CheckColumn = False Then
 
                 AddColumns = 0
+                c1 = 0
 
                 ParamColumnMyC.Clear()
                 ParamColumnMyC.Add("MySysColumnDef")
@@ -174,7 +175,8 @@ Partial Class CDbCom_L1
         ParamWhereMyC = Nothing
 
 
-        ' Returns the result of the CDbCom add, or 0 when a group was refused before it.
+        ' Returns the result of the CDbCom add, or 0 when a group was refused before it or a
+        ' column is missing afterwards.
         Return c1
 
 
@@ -467,11 +469,11 @@ Partial Class CDbCom_L1
             If IsNumeric(TabITEMSStr) Then
                 TabITEMS = CInt(TabITEMSStr)
             Else
-                Debugger.Break()
+                If Debugger.IsAttached Then Debugger.Break()
                 TabITEMS = 0
             End If
         Else
-            Debugger.Break()
+            If Debugger.IsAttached Then Debugger.Break()
             TabITEMS = 0
         End If
 
@@ -830,12 +832,13 @@ Partial Class CDbCom_L1
         Dim strSecond As String
         Dim SQLTime As String
 
-        Dim strYear As String = DateTime.UtcNow.Year.ToString
-        strMonth = DateTime.UtcNow.Month.ToString
-        strDay = DateTime.UtcNow.Day.ToString
-        strHour = DateTime.UtcNow.Hour.ToString
-        strMinute = DateTime.UtcNow.Minute.ToString
-        strSecond = DateTime.UtcNow.Second.ToString
+        Dim NowUtc As DateTime = DateTime.UtcNow
+        Dim strYear As String = NowUtc.Year.ToString
+        strMonth = NowUtc.Month.ToString
+        strDay = NowUtc.Day.ToString
+        strHour = NowUtc.Hour.ToString
+        strMinute = NowUtc.Minute.ToString
+        strSecond = NowUtc.Second.ToString
 
         If strMonth.Length < 2 Then strMonth = "0" + strMonth
         If strDay.Length < 2 Then strDay = "0" + strDay
