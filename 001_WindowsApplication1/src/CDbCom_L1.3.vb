@@ -194,9 +194,11 @@ Partial Friend Class CDbCom_L1
         End If
         aryRealDest = m_instanzStr.ConvertArraylistAliasToReal(ProviderNr, ProviderSystemname, constr, aryHilfean, 2)
 
-        ' The Constraints argument is not forwarded. The copy always runs with Nothing as its
-        ' constraints.
-        dNr = m_instanz.InsertSelect(ProviderNr, ProviderSystemname, constr, aryHilfeSrc, aryRealSrc, aryHilfeDest, aryRealDest, Nothing)
+        ' The Constraints argument is converted to real names and forwarded. Without it, the copy
+        ' runs with Nothing as its constraints.
+        Dim aryConstraintsReal As ArrayList = Nothing
+        If Not Constraints Is Nothing Then aryConstraintsReal = m_instanzStr.ConvertArraylistAliasToReal(ProviderNr, ProviderSystemname, constr, Constraints, 4)
+        dNr = m_instanz.InsertSelect(ProviderNr, ProviderSystemname, constr, aryHilfeSrc, aryRealSrc, aryHilfeDest, aryRealDest, aryConstraintsReal)
         Return dNr
     End Function
 
@@ -247,10 +249,9 @@ Partial Friend Class CDbCom_L1
         Try
             For Each c In DT.Columns
                 strColumnName = c.ColumnName.ToString
-                iPos = InStr(".", strColumnName)
+                iPos = InStr(strColumnName, ".")
                 If iPos > 0 Then
-                    Stop
-                    strColumn = strColumnName.Substring(iPos + 1)
+                    strColumn = strColumnName.Substring(iPos)
                     strTable = strColumnName.Substring(0, iPos - 1)
                     aryResult.Add(strTable)
                     aryResult.Add(strColumn)
@@ -268,7 +269,7 @@ Partial Friend Class CDbCom_L1
                 End If
             Next
         Catch ex As Exception
-            Stop
+            Throw
         End Try
         Return aryResult
     End Function
