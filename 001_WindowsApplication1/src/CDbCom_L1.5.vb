@@ -145,7 +145,11 @@ Partial Class CDbCom_L1
                             ' quotes are doubled, so it's becomes 'it''s'. In this method the name
                             ' and type lookups run again for every row and key column.
                             If IsString = True Then
-                                DestValues.Add("" & Trim(dr(OldDestClmName).ToString) & "")
+                                If IsDBNull(dr(OldDestClmName)) Then
+                                    DestValues.Add("NULL")
+                                Else
+                                    DestValues.Add("" & Trim(Convert.ToString(dr(OldDestClmName), Globalization.CultureInfo.InvariantCulture)) & "")
+                                End If
                             Else
                                 DestValues.Add("'" & Trim(dr(OldDestClmName).ToString).Replace("'", "''") & "'")
                             End If
@@ -597,7 +601,7 @@ Partial Class CDbCom_L1
                     'selektiert wird immer der von der Indexspalte referenzierte Wert
                     IndexClmAls = IndexColumns(i + 1).ToString
                     DestClmnRealName = GetRealName(ProviderNr, ProviderSystemname, constr, destColAls, IndexClmAls)
-                    neuerOriginalname = neuerOriginalname & DestClmnRealName & ","
+                    neuerOriginalname = neuerOriginalname & "[" & DestClmnRealName & "],"
                 Next i
                 ' Drops the trailing comma of the column list.
                 neuerOriginalname = neuerOriginalname.Remove(neuerOriginalname.Length - 1)
@@ -607,7 +611,7 @@ Partial Class CDbCom_L1
                 ' columns are written; other destination columns get whatever the table supplies
                 ' for omitted columns. No DISTINCT is applied, so duplicate keys in the source are
                 ' inserted as duplicates.
-                Dim strMySql_Str2 As String = "INSERT INTO " & DestTblName & " (" & neuerOriginalname & ") " & strMySql_Str
+                Dim strMySql_Str2 As String = "INSERT INTO [" & DestTblName & "] (" & neuerOriginalname & ") " & strMySql_Str
                 InsertResult = MyOwnDirectCommand_SQL(ProviderSystemname, constr, strMySql_Str2)
                 ' Debug.WriteLine is compiled only when DEBUG is defined, and the report line
                 ' above logs only the SELECT part. Release builds therefore do not record the full
@@ -626,6 +630,7 @@ Partial Class CDbCom_L1
         End Try
         SelectTable = Nothing
         MyDbCom = Nothing
+        Return InsertResult
     End Function
 
 End Class
