@@ -167,7 +167,7 @@ Partial Friend Class CDbCom_L1
 
                 ' Database SysTableDef updaten
                 '----------------------------------------------------------------------------------------------------------
-                Dim Result1 As Double = MySysColumnDefUpdate(ProviderNr, ProviderSystemname, constr, cColumn, userId, timestamp, "", False, "", desc, access, "", "")
+                Dim Result1 As Double = MySysColumnDefUpdate(ProviderNr, ProviderSystemname, constr, Column(i + 1).ToString, userId, timestamp, "", False, "", desc, access, "", "")
 
             End If
 A000:
@@ -426,7 +426,7 @@ A000:
                             ' Numeric keys are written bare. All other keys are quoted, with
                             ' embedded quotes doubled, so that it's becomes 'it''s'.
                             If c_Dbc.IsNumericalDatatype(ProviderNr, ProviderSystemname, constr, ttable, columnName_dest) Then
-                                sdColumns.Add("" & Trim(drSourceRows.Item(columnName_dest).ToString) & "")
+                                sdColumns.Add("" & Trim(Convert.ToString(drSourceRows.Item(columnName_dest), System.Globalization.CultureInfo.InvariantCulture)) & "")
 
                             Else
                                 sdColumns.Add("'" & Trim(drSourceRows.Item(columnName_dest).ToString).Replace("'", "''") & "'")
@@ -703,7 +703,6 @@ A000:
             If Not result1 = 0 Then
 
             Else
-                Stop
                 GoTo A000
             End If
 
@@ -725,7 +724,6 @@ A000:
         result1 = CopyDatatypes(ProviderNr, ProviderSystemname, constr, Table, coll, NewTable, lists)
 
         If result1 = 0 Then
-            Stop
             GoTo A000
         End If
 
@@ -839,7 +837,6 @@ A000:
             If Not result1 = 0 Then
 
             Else
-                Stop
                 GoTo A000
             End If
 
@@ -896,7 +893,6 @@ A000:
         Loop
 
         If result1 = 0 Then
-            Stop
             GoTo A000
         End If
 
@@ -918,7 +914,6 @@ A000:
         result1 = CopyDatatypes(ProviderNr, ProviderSystemname, constr, Table, Columns, TableDeclarationK, newDatatypeAlias)
 
         If result1 = 0 Then
-            Stop
             GoTo A000
         End If
 
@@ -944,7 +939,6 @@ A000:
         result1 = InsertSelect(ProviderNr, ProviderSystemname, constr, Table, ColumnsWithoutID, TableDeclarationK, newDatatypeAlias, Nothing)
 
         If result1 = 0 Then
-            Stop
             GoTo A000
         End If
 
@@ -953,7 +947,6 @@ A000:
         result1 = DropColumns(ProviderNr, ProviderSystemname, constr, Table, Columns)
 
         If result1 = 0 Then
-            Stop
             GoTo A000
         End If
 
