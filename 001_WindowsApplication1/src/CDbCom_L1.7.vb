@@ -165,7 +165,7 @@ Partial Class CDbCom_L1
                             ' different tables. Text is trimmed and wrapped in single quotes with
                             ' embedded quotes doubled; numbers are written unquoted.
                             If mydb.IsNumericalDatatype(ProviderNr, ProviderSystemname, constr, SourceColumnTableName, SourceColumnName) = True Then
-                                columnst.Add("" & Trim(mydr(SourceColumnName).ToString) & "")
+                                columnst.Add("" & Trim(Convert.ToString(mydr(SourceColumnName), System.Globalization.CultureInfo.InvariantCulture)) & "")
                             Else
                                 columnst.Add("'" & Trim(mydr(SourceColumnName).ToString).Replace("'", "''") & "'")
                             End If
@@ -234,6 +234,7 @@ Partial Class CDbCom_L1
         If timeout < 3333 Then
             CDbCom.CommandObject.Timeout = 3333
         End If
+        Try
         DbTime.Path = CMyApp.g_TempFolder
         DbTime.Filename = "DeleteOldRowsInDestTable_MultiTable.txt"
         DbTime.StartTimer()
@@ -378,7 +379,7 @@ Partial Class CDbCom_L1
                             ' becomes 'O''Neil'.
                             If mydb.IsNumericalDatatype(ProviderNr, ProviderSystemname, constr, DestColumnTableName, DestColumnName) = True Then
                                 ArrayListErsatz.Add("=")
-                                ArrayListErsatz.Add("" & Trim(mydr(DestColumnName).ToString) & "")
+                                ArrayListErsatz.Add("" & Trim(Convert.ToString(mydr(DestColumnName), System.Globalization.CultureInfo.InvariantCulture)) & "")
                             Else
                                 ArrayListErsatz.Add("=")
                                 ArrayListErsatz.Add("'" & Trim(mydr(DestColumnName).ToString).Replace("'", "''") & "'")
@@ -407,8 +408,10 @@ Partial Class CDbCom_L1
             mydb = Nothing
         Catch ex As Exception
         End Try
-        ' This restores the saved timeout after either branch of the Select Case.
-        CDbCom.CommandObject.Timeout = timeout
+        Finally
+            ' This restores the saved timeout after either branch of the Select Case.
+            CDbCom.CommandObject.Timeout = timeout
+        End Try
     End Function
 
     ''' <summary>
