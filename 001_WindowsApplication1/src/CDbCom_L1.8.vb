@@ -44,7 +44,7 @@ Partial Class CDbCom_L1
                 tmpstr2 = GetColumnNameFromAlias(ProviderNr, ProviderSystemname, constr, nexttablename, tmpstr2)
             End If
 
-            If tablename <> nexttablename Then
+            If tablesusedarray.IndexOf(nexttablename) = i + 1 Then
                 strtables = strtables + " JOIN [" + nexttablename + "] ON [" + tablename + "].[" + columnname + "] = [" + nexttablename + "].[" + tmpstr2 + "] "
             End If
         Next i
@@ -121,6 +121,7 @@ Partial Class CDbCom_L1
                 Next
             Catch ex As Exception
                 MessageBox.Show(ex.ToString)
+                Return ("")
             End Try
 
 
@@ -206,6 +207,7 @@ Partial Class CDbCom_L1
         Try
 
             NewRowID = GetNewRowID(ProviderNr, ProviderSystemname, constr, Table)
+            If String.IsNullOrEmpty(NewRowID) Then Return returnvalueT
 
             TableName = Table(0).ToString
             FK_DestTable = "FK_" + Table(0).ToString
@@ -310,9 +312,9 @@ Partial Class CDbCom_L1
                     ncolumns = tablesarray.Count
                     Dim b2 As Boolean
                     For i = 0 To ncolumns - 4 Step 5
-                        b2 = False
+                        b2 = (tablesarray(i).ToString = Srcstr1)
                         For j As Integer = 0 To i - 1 Step 5
-                            If tablesarray(i).ToString <> Srcstr1 Or tablesarray(j).ToString = tablesarray(i).ToString Then
+                            If tablesarray(j).ToString = tablesarray(i).ToString Then
                                 ' table already processed ... 
                                 b2 = True
                             End If
@@ -522,8 +524,9 @@ Partial Class CDbCom_L1
                     dummy.Clear()
                     dummy = GetTableOfColumnInMultiTable(ProviderNr, ProviderSystemname, constr, SourceTable(0).ToString, columnalias, True)
                     If dummy.Count <> 1 Then
-                        ' multiple tables
-                        Stop
+                        ' column not found in exactly one table
+                        MessageBox.Show("Cannot add column '" + columnalias + "' to '" + ColumnToDelete + "'.", g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Continue For
                     End If
 
                     DestinationTable = dummy(0).ToString
@@ -615,6 +618,7 @@ Partial Class CDbCom_L1
         NeedColumns.Add("is ")
         NeedColumns.Add("NULL")
         returnvalue = UpdateJoin(ProviderNr, ProviderSystemname, constr, DestinationTables, Columns, SourceTables, ColumnValue, NeedColumns)
+        Return returnvalue <> 0
 
     End Function
 
@@ -633,11 +637,11 @@ Partial Class CDbCom_L1
             ColumnValues = GetAllColumnAliasFromTable(ProviderNr, ProviderSystemname, constr, tempList, InclStandardCols, False)
             ncolumns = ColumnValues.Count
 
+            InitializeNullFields = True
             For i = 0 To ncolumns - 1
                 StringValue = ColumnValues(i).ToString.Trim
-                InitializeNullFields = InitializeNullFields(ProviderNr, ProviderSystemname, constr, TableName, StringValue)
+                If Not InitializeNullFields(ProviderNr, ProviderSystemname, constr, TableName, StringValue) Then InitializeNullFields = False
             Next i
-            InitializeNullFields = True
         Catch ex As Exception
             InitializeNullFields = False
         End Try
