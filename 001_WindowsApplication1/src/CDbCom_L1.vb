@@ -262,7 +262,7 @@ Partial Friend Class CDbCom_L1
             End If
         Else
             ' Stops in an attached debugger. Execution then continues with 0 as the start value.
-            Diagnostics.Debugger.Break()
+            If Diagnostics.Debugger.IsAttached Then Diagnostics.Debugger.Break()
             dTableID = 0
         End If
         SysTableID2 = dTableID  ' Start the counter for the new Id at the current maximum
@@ -337,7 +337,7 @@ Partial Friend Class CDbCom_L1
                 dTableID = 0
             End If
         Else
-            Diagnostics.Debugger.Break()
+            If Diagnostics.Debugger.IsAttached Then Diagnostics.Debugger.Break()
             dTableID = 0
         End If
         SysTableID2 = dTableID  ' Start the counter for the new Id at the current maximum
@@ -406,6 +406,9 @@ Partial Friend Class CDbCom_L1
             If strTableReal = "" Then
                 If MySys = False Then
                     strTableReal = CreateNewTableNameForAlias(ProviderNr, ProviderSystemname, constr, strTable)
+                    If strTableReal = "" Or strTableReal = "0" Then
+                        Return 0
+                    End If
                 Else
                     strTableReal = strTable
                 End If
@@ -566,11 +569,10 @@ Partial Friend Class CDbCom_L1
             End If
 
         Catch ex As Exception
-
+            Default1 = 0
         End Try
 
-        ' Exceptions inside the Try are swallowed. The result is whatever Default1 held when the
-        ' exception occurred, 0 if it came before CreateTable returned.
+        ' Exceptions inside the Try are swallowed. The result is then 0.
         Return Default1
     End Function
 
