@@ -203,11 +203,11 @@ Public Class CGroupUserAdmin
                 ' The deputy table links two users: the user and the deputy.
                 L1.CreateDefaultTable(ProviderNr, ProviderSystemname, constr, TableListRel, False)
                 ColumnListRel.Clear()
-                ColumnListRel.Add(m_strUserGroupTable)
+                ColumnListRel.Add(m_strUserRepresentativeTable)
                 ColumnListRel.Add("FK_User")
                 ColumnListRel.Add("UNIQUEIDENTIFIER")
                 ColumnListRel.Add("")
-                ColumnListRel.Add(m_strUserGroupTable)
+                ColumnListRel.Add(m_strUserRepresentativeTable)
                 ColumnListRel.Add("FK_Representative")
                 ColumnListRel.Add("UNIQUEIDENTIFIER")
                 ColumnListRel.Add("")
@@ -484,7 +484,7 @@ Public Class CGroupUserAdmin
                                         GroupColumnList, _
                                         Nothing)
                     If dSuccess = 0 Then
-                        System.Diagnostics.Debugger.Break()
+                        MessageBox.Show("Error in SynchronizeMenueTabAndGroupTab.", CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
                 End If
             Next
@@ -504,6 +504,7 @@ Public Class CGroupUserAdmin
                         End If
                     Next
                     If bBool = False Then
+                        DropColumnList.Clear()
                         DropColumnList.Add(m_strGroupTable)
                         DropColumnList.Add(iName)
                         dSuccess = L1.DropColumns(ProviderNr, _
@@ -516,8 +517,11 @@ Public Class CGroupUserAdmin
             Next
 
         Catch ex As Exception
-
+            dSuccess = 0
+            MessageBox.Show("Error in SynchronizeMenueTabAndGroupTab.", CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+
+        Return dSuccess
 
     End Function
 
