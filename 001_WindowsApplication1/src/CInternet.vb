@@ -33,7 +33,7 @@ Public Class CInternet
           strURL = "http://service.ipcheck.example/myip.ashx"
       End Select
       Dim request2 As HttpWebRequest = CType(WebRequest.Create(strURL), HttpWebRequest)
-      Dim response1 As HttpWebResponse = CType(request2.GetResponse, HttpWebResponse)
+      Using response1 As HttpWebResponse = CType(request2.GetResponse, HttpWebResponse)
 
       stream2 = response1.GetResponseStream()
       reader2 = New StreamReader(stream2, Encoding.UTF8)
@@ -41,6 +41,7 @@ Public Class CInternet
       content2 = reader2.ReadToEnd()
       stream2.Close()
       response1.Close()
+      End Using
 
       ' The response body is returned unchanged, with no trimming or checks on the address format.
       strReturn = content2
