@@ -79,7 +79,7 @@ Public Class CMP3Tag
         _Genre = ""
 
         ' Open the MP3 file for reading
-        Dim stream As FileStream = New FileStream(filename, FileMode.Open, FileAccess.Read)
+        Using stream As FileStream = New FileStream(filename, FileMode.Open, FileAccess.Read)
         ' The ID3v1 tag sits in the last 128 bytes of the file. Seek throws for files shorter than
         ' that.
         stream.Seek(-128, SeekOrigin.End)
@@ -128,6 +128,7 @@ Public Class CMP3Tag
 
         ' Close the MP3 file
         stream.Close()
+        End Using
     End Sub
 
     ' Extracts data from the tag based on the
