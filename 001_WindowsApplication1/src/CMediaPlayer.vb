@@ -59,6 +59,9 @@ Public Class CMediaPlayer
 
         ' Must be set before the command is built, because VideoWindow reads this field on the
         ' next lines.
+        If Not Me.ctlVideoWindow Is Nothing Then
+            RemoveHandler Me.ctlVideoWindow.SizeChanged, AddressOf videoWindow_SizeChanged
+        End If
         Me.ctlVideoWindow = ctlVideoWindow
 
         ' Example: open "C:\MUSIC~1\SONG~1.MP3" alias CMediaPlayerFromCS12340
@@ -103,7 +106,14 @@ Public Class CMediaPlayer
     ''' Equivalent to "close"
     ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        Close()
+        If Not ctlVideoWindow Is Nothing Then
+            RemoveHandler ctlVideoWindow.SizeChanged, AddressOf videoWindow_SizeChanged
+        End If
+        Try
+            Close()
+        Catch ex As Exception
+            'No file which could be closed => no Error
+        End Try
     End Sub
 
     ''' <summary>
