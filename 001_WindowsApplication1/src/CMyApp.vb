@@ -473,6 +473,8 @@ Friend Class CMyApp
         ' until SetTempPicPaths is called.
         g_TempFolder = SetFolderInApplicationData("DralatixEngineering\TEMP", ClearFolders)
 
+        Return True
+
     End Function
 
     Public Function GetInstallationPath() As String
