@@ -79,6 +79,9 @@ Public Class COperationLock
 
         dbret = datKomm.AddColumns(ProviderNr, ProviderSystemname, constr, InfoArray, Table2Create)
 
+        bRetWert = (dbret <> 0)
+        CreateLockTable = bRetWert
+
     End Function
 
     Public Function SetLock(ByVal ProviderNr As Integer, ByVal ProviderSystemname As String, ByVal constr As String, ByVal MyLockName As COperationLock.eLockName, Optional ByVal UserDefinedLock As String = "", Optional ByVal TooOldInMinutes As Integer = 120) As Boolean
@@ -176,7 +179,7 @@ Public Class COperationLock
                     ParameterInfoArray.Add("'" & Replace(strLockName, "'", "''") & "'")
                     dblFuncRet = datKomm.UpdateWhere(ProviderNr, ProviderSystemname, constr, whereInfoArray, table2create, ParameterInfoArray)
 
-                Else
+                ElseIf strCurrLockID IsNot Nothing Then
 
                     'INSERT
 
@@ -294,7 +297,7 @@ Public Class COperationLock
                         'Lock hat anderer
                         bRetWert = False
                     End If
-                Else
+                ElseIf strCurrLockID IsNot Nothing Then
                     'Kein Eintrag ... ist also eh "unlocked"
                     bRetWert = True
                 End If
