@@ -115,6 +115,7 @@ Public Class CPaint
 
                 'Pic darstellen
                 Try
+                    If mybitmap Is Nothing Then Return False
                     MyPic.Image = mybitmap
                     MyPic.SizeMode = PictureBoxSizeMode.Zoom
                     bRetWert = True
@@ -152,7 +153,8 @@ Public Class CPaint
                     Dim t As Image
                     Dim sbSize As Integer = MyPic.Width
                     t = GetThumb(sbSize, mybitmap)
-                    MyPic.Image = mybitmap
+                    mybitmap.Dispose()
+                    MyPic.Image = t
                     MyPic.SizeMode = PictureBoxSizeMode.Zoom
                 Catch myException As Exception
 
@@ -359,6 +361,7 @@ Public Class CPaint
 
         PicBox.Image = grayScaleBitmap
         PicBox.Refresh()
+        originalBitmap.Dispose()
 
     End Sub
 
@@ -404,6 +407,7 @@ Public Class CPaint
 
         PicBox.Image = grayScaleBitmap
         PicBox.Refresh()
+        originalBitmap.Dispose()
 
     End Sub
 
