@@ -326,6 +326,7 @@ Public Class CPicControl
             strValue = AlarmValues(6).ToString
             MyReg.AddNewKey("Software", strKeyPath2, "Header", strValue, CRegistry.eRegFolder.CurrentUser)
             MyReg.SetKeyValue("Software", strKeyPath2, "Header", strValue, CRegistry.eRegFolder.CurrentUser)
+            SetAlarmValues = True
         End If
 
     End Function
@@ -544,6 +545,7 @@ Public Class CPicControl
     ''' is 0, 1, 2, 0. Needs a filled list, since an empty or unset list throws.
     ''' </summary>
     Public Function GetNextPicFromImageList() As String
+        If _ImageList.Count <= m_intStepImageRotation Then m_intStepImageRotation = 0
         GetNextPicFromImageList = _ImageList.Item(m_intStepImageRotation).ToString
         m_intStepImageRotation = m_intStepImageRotation + 1
         If _ImageList.Count <= m_intStepImageRotation Then m_intStepImageRotation = 0
