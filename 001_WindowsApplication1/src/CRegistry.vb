@@ -73,21 +73,21 @@ Public Class CRegistry
 
             Select Case MainFolder
                 Case CRegistry.eRegFolder.CurrentUser
-                    key = Registry.CurrentUser.OpenSubKey(OpenKey, True)
+                    key = Registry.CurrentUser.OpenSubKey(OpenKey, False)
                     subKeys = key.GetSubKeyNames()
 
                     For Each strRet In subKeys
                         TmpArrayList.Add(strRet)
                     Next
                 Case CRegistry.eRegFolder.LocalMachine
-                    key = Registry.LocalMachine.OpenSubKey(OpenKey, True)
+                    key = Registry.LocalMachine.OpenSubKey(OpenKey, False)
                     subKeys = key.GetSubKeyNames()
 
                     For Each strRet In subKeys
                         TmpArrayList.Add(strRet)
                     Next
                 Case CRegistry.eRegFolder.ClassesRoot
-                    key = Registry.ClassesRoot.OpenSubKey(OpenKey, True)
+                    key = Registry.ClassesRoot.OpenSubKey(OpenKey, False)
                     subKeys = key.GetSubKeyNames()
 
                     For Each strRet In subKeys
@@ -119,6 +119,8 @@ Public Class CRegistry
                         keyParent = Registry.LocalMachine.OpenSubKey(OpenKey, True)
                         key = keyParent.CreateSubKey(KeyPath)
                         key.SetValue(MyKey, KeyValue)
+                        key.Close()
+                        keyParent.Close()
                     Catch ex As Exception
 
                     End Try
@@ -128,6 +130,8 @@ Public Class CRegistry
                         keyParent = Registry.CurrentUser.OpenSubKey(OpenKey, True)
                         key = keyParent.CreateSubKey(KeyPath)
                         key.SetValue(MyKey, KeyValue)
+                        key.Close()
+                        keyParent.Close()
                     Catch ex As Exception
 
                     End Try
@@ -155,10 +159,12 @@ Public Class CRegistry
                 Case CRegistry.eRegFolder.LocalMachine
                     key = Registry.LocalMachine.OpenSubKey(OpenKey + "\" + KeyPath, False)
                     KeyValue = key.GetValue(MyKey)
+                    key.Close()
 
                 Case CRegistry.eRegFolder.CurrentUser
                     key = Registry.CurrentUser.OpenSubKey(OpenKey + "\" + KeyPath, False)
                     KeyValue = key.GetValue(MyKey)
+                    key.Close()
 
             End Select
         Catch ex As Exception
@@ -198,6 +204,8 @@ Public Class CRegistry
                         'Default Wert erstmalig setzen
                         key.SetValue(KeyPath + "\" + MyKey, DefaultValue)
                     End Try
+                    key.Close()
+                    keyParent.Close()
 
 
                 Case CRegistry.eRegFolder.CurrentUser
@@ -214,6 +222,8 @@ Public Class CRegistry
                         'Default Wert erstmalig setzen
                         key.SetValue(MyKey, DefaultValue)
                     End Try
+                    key.Close()
+                    keyParent.Close()
             End Select
         Catch ex As Exception
 
@@ -299,6 +309,8 @@ Public Class CRegistry
                 Catch ex As Exception
 
                 End Try
+                key.Close()
+                keyParent.Close()
 
 
             Case CRegistry.eRegFolder.CurrentUser
@@ -317,6 +329,8 @@ Public Class CRegistry
                 Catch ex As Exception
 
                 End Try
+                key.Close()
+                keyParent.Close()
         End Select
 
 
