@@ -92,6 +92,7 @@ Public Class CReport
             ' matches.
             DS.WriteXml(writer)
             writer.Close()
+            WriteXMLReport = True
 
         Catch ex As Exception
             'Show exception if it fails
@@ -99,6 +100,9 @@ Public Class CReport
             ' Closing here releases the file, but whatever was written before the error stays
             ' as incomplete XML.
             writer.Close()
+        Finally
+            ' Detaches the caller's tables so they can be added to another DataSet later.
+            DS.Tables.Clear()
         End Try
 
     End Function
@@ -217,7 +221,7 @@ Public Class CReport
             Else
 
                 writer.WriteComment("Logo-Example")
-                writer.WriteStartElement("img", ReportTitle)
+                writer.WriteStartElement("img")
                 writer.WriteAttributeString("src", HeaderLogoFullPath) 'relative path or URL
                 writer.WriteEndElement()
 
@@ -338,6 +342,7 @@ Public Class CReport
             ' Closing flushes the buffered output; without it the file can stay empty or
             ' incomplete.
             root.Close()
+            WriteXSLStyleSheet = True
             writer = Nothing
         Catch ex As Exception
             MessageBox.Show("Error in WriteXSLStyleSheet." & vbCrLf & ex.ToString)
@@ -415,7 +420,7 @@ Public Class CReport
             ' The logo is written unconditionally, so an empty HeaderLogoFullPath still yields
             ' an img element with an empty src.
             writer.WriteComment("Logo-Example")
-            writer.WriteStartElement("img", ReportTitle)
+            writer.WriteStartElement("img")
             writer.WriteAttributeString("src", HeaderLogoFullPath) 'relative path or URL
             writer.WriteEndElement()
             writer.WriteStartElement("font")
