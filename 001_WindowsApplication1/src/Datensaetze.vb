@@ -93,11 +93,11 @@ Public Class Datensaetze
             lsl2.Add(ColName(j))
             lsl2.Add("'A" & dtl.Rows.Count.ToString & j.ToString & "'")
         Next
-        Stop
+        If System.Diagnostics.Debugger.IsAttached Then Stop
         lsl3.Clear()
         lsl3.Add(CStatic.Tabelle)
         dbl = lrc.InsertInto(CDbCom.g_Providernummer, CDbCom.g_ProviderSystemName, CDbCom.g_ConnectionString, lsl3, lsl2)
-        Stop
+        If System.Diagnostics.Debugger.IsAttached Then Stop
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
