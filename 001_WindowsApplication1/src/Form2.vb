@@ -65,7 +65,7 @@ Public Class Form2
         Dim Tablename As String, Columnname As String
         Dim fieldt As New System.Collections.ArrayList
         Dim fieldc As New System.Collections.ArrayList
-        Tablename = "Tabelle8-3-07-2"
+        Tablename = "Tabelle8-3-07-20"
         fieldt.Add(Tablename)
         Label1.Text = "Neuer Test"
         Columnname = "neu10"
@@ -121,7 +121,7 @@ Public Class Form2
         fieldc.Add(Columnname1)
         fieldc.Add("=")
         fieldc.Add("'Inhalt1'")
-        RetCode = myCON.DeleteWhere(CDbCom.g_Providernummer, CDbCom.g_ProviderSystemName, CDbCom.g_ConnectionString, fieldt, Nothing)
+        RetCode = myCON.DeleteWhere(CDbCom.g_Providernummer, CDbCom.g_ProviderSystemName, CDbCom.g_ConnectionString, fieldt, fieldc)
         Label1.Text = RetCode.ToString
     End Sub
 
@@ -264,7 +264,7 @@ Public Class Form2
     End Sub
 
     Private Sub cmdTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTest.Click
-        Stop
+        If System.Diagnostics.Debugger.IsAttached Then Stop
         Dim mypath As String, mytable As String, mysql As String, myPubList As String, myConStr As String
         Dim myCON As New CDbCom, myProvname As String
         Dim DT As New DataTable
@@ -340,7 +340,7 @@ Public Class Form2
         ' The procedure body is passed as a single string. The procedure is then run by name
         ' through myprocname, which still holds "sp_BulkInsert2".
         RetCode = myCON.CreateProcedure(CDbCom.g_Providernummer, CDbCom.g_ProviderSystemName, CDbCom.g_ConnectionString, myprocname, proccode, Nothing)
-        Stop
+        If System.Diagnostics.Debugger.IsAttached Then Stop
         proccode_param.Clear()
         proccode_param.Add("Defau")
         RetCode = myCON.ExecuteProcedureNonQuery(CDbCom.g_Providernummer, CDbCom.g_ProviderSystemName, CDbCom.g_ConnectionString, myprocname, Nothing)
@@ -448,8 +448,9 @@ Public Class Form2
 
     Private Sub cmdCSVImportThread_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCSVImportThread.Click
         ' The timer is started before RunWorkerAsync, so the time shown in RunWorkerCompleted
-        ' covers the whole import. RunWorkerAsync throws InvalidOperationException while the
-        ' worker is still busy, so a second click during an import fails.
+        ' covers the whole import. A second click while the worker is still busy is ignored, so
+        ' the running measurement is kept.
+        If BackgroundWorker1.IsBusy Then Exit Sub
         myTimer.StartTimer()
         BackgroundWorker1.RunWorkerAsync()
         Timer1.Enabled = True
@@ -563,7 +564,7 @@ Public Class Form2
 
 
         RetCode = myCON.AddColumns(CDbCom.g_Providernummer, CDbCom.g_ProviderSystemName, CDbCom.g_ConnectionString, fieldt, fieldc)
-        Stop
+        If System.Diagnostics.Debugger.IsAttached Then Stop
 
     End Sub
 
@@ -577,7 +578,7 @@ Public Class Form2
         ' after cmdUpdateTableVorbereitung has run.
         fieldtS.Add("Neu22")
         fieldt.Add("Neu21")
-        fieldCS.Add("Neu21")
+        fieldCS.Add("Neu22")
         fieldCS.Add("Neue Spalte9")
         FieldP.Add("")
         FieldP.Add("")
