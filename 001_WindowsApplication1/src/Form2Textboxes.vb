@@ -245,6 +245,8 @@ Public Class Form2Textboxes
 
         Next
 
+        Return bRetVal
+
     End Function
 
     Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOK.Click
