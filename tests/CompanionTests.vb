@@ -114,6 +114,21 @@ Public Class CompanionTests
                                                                                                                                          alarm.cmdCancel.PerformClick()
                                                                                                                                      End Sub)
         Assert.Equal("Time is up", edited)
+        ' Applied under a new time and then saved under another, it is kept once, under the last.
+        Dim applied As DateTime = ring.AddMinutes(2), saved As DateTime = ring.AddMinutes(3), resaved As Boolean = False
+        TestProgram.AnswerDialogs(Sub() TestProgram.Raise(overview, "dgvMain_CellDoubleClick", New DataGridViewCellEventArgs(0, row)), Answer:=Sub(f)
+                                                                                                                                         Dim alarm As FormAlarm = TryCast(f, FormAlarm)
+                                                                                                                                         If alarm Is Nothing OrElse resaved Then Exit Sub
+                                                                                                                                         resaved = True
+                                                                                                                                         alarm.dtpTime.Value = applied
+                                                                                                                                         alarm.cmdApply.PerformClick()
+                                                                                                                                         alarm.dtpTime.Value = saved
+                                                                                                                                         alarm.BeginInvoke(New MethodInvoker(AddressOf alarm.cmdOk.PerformClick))
+                                                                                                                                     End Sub)
+        Assert.DoesNotContain(applied.Hour & ":" & applied.ToString("mm"), CMyApp.g_insPicControl.GetAlarmNames.Cast(Of String))
+        name = saved.Hour & ":" & saved.ToString("mm")
+        Assert.Contains(name, CMyApp.g_insPicControl.GetAlarmNames.Cast(Of String))
+        row = overview.dgvMain.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value.ToString = name).Index
         overview.dgvMain.CurrentCell = overview.dgvMain.Rows(row).Cells(0)
         overview.DeleteToolStripMenuItem.PerformClick()
         Assert.DoesNotContain(name, CMyApp.g_insPicControl.GetAlarmNames.Cast(Of String))

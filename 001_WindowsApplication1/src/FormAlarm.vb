@@ -312,9 +312,9 @@ Public Class FormAlarm
                 strAlarmMinute = dtpTime.Value.Minute.ToString
 
         End Select
-        ' Drops the last three characters to remove the seconds, e.g. "07:05:30" becomes "07:05".
-        ' This relies on the long time pattern ending in ":ss".
-        strAlarmTime = strAlarmTime.Remove(strAlarmTime.Length - 3)
+        ' Uses the short time pattern to leave out the seconds, e.g. "07:05:30" becomes "07:05".
+        ' Any AM/PM designator in the pattern is kept.
+        strAlarmTime = dtpTime.Value.ToShortTimeString
 
         m_strAlarmHead = txtName.Text
 
@@ -357,6 +357,7 @@ Public Class FormAlarm
                 arrAlarm.Add(m_strAlarmHead)
 
                 CMyApp.g_insPicControl.SetAlarmValues(arrAlarm)
+                _AlarmName = strAlarm
                 txtName.Text = m_strAlarmHead
             End If
         End If
