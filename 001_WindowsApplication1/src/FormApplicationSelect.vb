@@ -128,9 +128,9 @@ Public Class FormApplicationSelect
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Try
-            ' List index i must match m_arlProgramPaths(i). A selected index of -1 or one past the
-            ' end throws here and is ignored.
-            _Output = m_arlProgramPaths(Me.lbxSelection.SelectedIndex).ToString.Trim
+            ' List entry i is the Input pair i, whose path is at index 2 * i + 1. A selected index
+            ' of -1 or one past the end throws here and is ignored.
+            _Output = _Input(Me.lbxSelection.SelectedIndex * 2 + 1).ToString.Trim
         Catch ex As Exception
         End Try
 
@@ -145,7 +145,7 @@ Public Class FormApplicationSelect
 
         Try
 
-            Dim filter As String = "Applications (*.exe)|*.exe" + "|All files (*.*)|*.*" + """"
+            Dim filter As String = "Applications (*.exe)|*.exe" + "|All files (*.*)|*.*"
             With Me.OpenFileDialog1
 
                 .Filter = filter
@@ -215,7 +215,7 @@ Public Class FormApplicationSelect
         'Get the paths of valid programs
         Dim intCount As Integer = arlPaths.Count
         Dim strPrgPath As String
-        m_arlProgramPaths.Clear()
+        Dim arlScanPaths As New ArrayList
 
         intCount = arlPaths.Count
         For i = 0 To intCount - 1
@@ -225,7 +225,7 @@ Public Class FormApplicationSelect
                 ' IndexOf matches anywhere in the path, so a name like "XSETUP.EXE" is dropped as
                 ' well.
                 If strPrgPath.ToUpper.IndexOf("UNINSTALL.EXE") < 0 And strPrgPath.ToUpper.IndexOf("CONFIG.EXE") < 0 And strPrgPath.ToUpper.IndexOf("SETUP.EXE") < 0 Then
-                    m_arlProgramPaths.Add(strPrgPath)
+                    arlScanPaths.Add(strPrgPath)
                 End If
             End If
         Next
@@ -260,8 +260,7 @@ Public Class FormApplicationSelect
 
 
         'Get the programs associated with each file type
-        m_arlPrograms.Clear()
-        m_arlPrograms = cfile.GetAppNamesToOpenFileTypes(arlFileTypes)
+        Dim arlScanPrograms As ArrayList = cfile.GetAppNamesToOpenFileTypes(arlFileTypes)
 
         Dim intCountPrgs As Integer
         Dim arlPrgPath As New ArrayList
@@ -269,22 +268,22 @@ Public Class FormApplicationSelect
         Dim blnTrue As Boolean
         Dim strPrg As String
 
-        intCountPrgs = m_arlPrograms.Count
+        intCountPrgs = arlScanPrograms.Count
 
         'add the paths 
-        intCount = m_arlProgramPaths.Count
+        intCount = arlScanPaths.Count
 
-        _Input.Clear()
+        Dim arlScanInput As New ArrayList
 
         ' The order here sets both the path list and the Input pairs, which keeps list box
         ' positions aligned with m_arlProgramPaths.
         For j = 0 To intCount - 1
 
             blnTrue = False
-            strPrgPath = m_arlProgramPaths(j).ToString
+            strPrgPath = arlScanPaths(j).ToString
 
             For i = 0 To intCountPrgs - 1
-                strPrg = m_arlPrograms(i).ToString
+                strPrg = arlScanPrograms(i).ToString
                 ' A case-insensitive substring match keeps a path if it contains any associated
                 ' program name. The first match wins, and Exit For leaves strPrg holding that
                 ' name.
@@ -299,20 +298,16 @@ Public Class FormApplicationSelect
                 arlPrgPath.Add(strPrgPath)
 
                 'add to input
-                _Input.Add(strPrg)
-                _Input.Add(strPrgPath)
+                arlScanInput.Add(strPrg)
+                arlScanInput.Add(strPrgPath)
 
             End If
 
         Next
 
-        ' The filtered lists replace the full scan so that indices line up with the rebuilt Input.
-        m_arlPrograms.Clear()
-        m_arlProgramPaths.Clear()
-
-        'load the new lists
-        m_arlPrograms = arlPrgNames
-        m_arlProgramPaths = arlPrgPath
+        ' The filtered lists are handed to the UI thread, which loads them so that indices line up
+        ' with the rebuilt Input.
+        e.Result = New ArrayList(New Object() {arlPrgNames, arlPrgPath, arlScanInput})
 
     End Sub
 
@@ -322,6 +317,24 @@ Public Class FormApplicationSelect
 
     Private Sub bgwAppPathsSearch_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwAppPathsSearch.RunWorkerCompleted
         Try
+            If e.Error Is Nothing Then
+                Dim arlResult As ArrayList = CType(e.Result, ArrayList)
+                Dim arlNames As ArrayList = CType(arlResult(0), ArrayList)
+                Dim arlPaths As ArrayList = CType(arlResult(1), ArrayList)
+                Dim arlPairs As ArrayList = CType(arlResult(2), ArrayList)
+                'keep programs browsed while the scan ran
+                For i = 0 To m_arlProgramPaths.Count - 1
+                    arlNames.Add(m_arlPrograms(i))
+                    arlPaths.Add(m_arlProgramPaths(i))
+                    arlPairs.Add(m_arlPrograms(i))
+                    arlPairs.Add(m_arlProgramPaths(i))
+                Next
+                'load the new lists
+                m_arlPrograms = arlNames
+                m_arlProgramPaths = arlPaths
+                _Input.Clear()
+                _Input.AddRange(arlPairs)
+            End If
             LoadLbx()
             m_frmReflex.Hide()
         Catch ex As Exception
