@@ -295,6 +295,7 @@ Public Class FormAvatarProperties
         ' the file list have been filled.
         LoadARL()
         LoadUser()
+        LoadStylecbo(Me.cboStyle)
         ReadRegistryEntries()
         ' From here on, selection changes in cboUser and cboStyle are handled; before this they
         ' are ignored.
@@ -311,6 +312,7 @@ Public Class FormAvatarProperties
                     ' tmrPropHide starts.
                     If IO.File.Exists(strFileName) = True Then
                         Dim blnPic As Image = Image.FromFile(strFileName)
+                        blnPic.Dispose()
                         blnPicLoaded = True
                     End If
                 End If
@@ -467,7 +469,7 @@ Public Class FormAvatarProperties
         CMyApp.g_insPicControl.ByeByePic = strByeByeValue
         strPreviewPic = ""
         'read favorites/moving
-        myRegistry.AddNewKey(m_strSoftware, m_strRegPathFavorites, m_strByeBye, strPreviewPic, CRegistry.eRegFolder.CurrentUser)
+        myRegistry.AddNewKey(m_strSoftware, m_strRegPathFavorites, m_strMoving, strPreviewPic, CRegistry.eRegFolder.CurrentUser)
         strMovingValue = myRegistry.GetKeyValue(m_strSoftware, m_strRegPathPics, m_strMoving, CRegistry.eRegFolder.CurrentUser)
         CMyApp.g_insPicControl.MovingPic = strMovingValue
 
@@ -775,7 +777,7 @@ Public Class FormAvatarProperties
         Dim dtmToday1, dtmToday2, dtmToday As Date
         dtmToday1 = Now
         dtmToday2 = #11:00:00 PM#
-        Stop
+        If System.Diagnostics.Debugger.IsAttached Then Stop
     End Sub
     Private Sub cmdAlarm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim frmAlrm As New FormAlarm
@@ -1046,6 +1048,7 @@ Public Class FormAvatarProperties
                             ' A file counts as a picture only if Image.FromFile accepts it. Any
                             ' other file leaves every picture setting unchanged.
                             Dim blnPic As Image = Image.FromFile(strFullPath)
+                            blnPic.Dispose()
                             blnPicLoaded = True
                         Catch ex As Exception
 
@@ -1098,9 +1101,10 @@ Public Class FormAvatarProperties
         CMyApp.g_insPicControl.ByeByeSound = Me.txtByeByeSound.Text.Trim
     End Sub
     Private Sub cmdClearByeBye_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClearByeBye.Click
-        ' Only the text box is cleared. ByeByeSound on g_insPicControl keeps its value, and that
-        ' value is what WriteRegistryEntries stores.
+        ' The text box and ByeByeSound on g_insPicControl are both cleared, so
+        ' WriteRegistryEntries stores an empty value.
         Me.txtByeByeSound.Text = ""
+        CMyApp.g_insPicControl.ByeByeSound = ""
     End Sub
     Private Sub cmdClearWelcome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClearWelcome.Click
         Me.txtWelcomeSound.Text = ""
@@ -1209,10 +1213,10 @@ Public Class FormAvatarProperties
                 myPicForm = CType(MyForm, FormPicView)
                 Select Case idx
                     Case 0
-                        ' This places the settings window, not the avatar. With a 1920 px working
-                        ' area and a 500 px wide window, X = 1920 - 500 + 110 = 1530, so 110 px
-                        ' hang off the right edge.
-                        Me.Location = New Point(My.Computer.Screen.WorkingArea.Width - Me.Width - Step1, My.Computer.Screen.WorkingArea.Height - Me.Height - Step1)
+                        ' This places the avatar at its start point. With a 1920 px working area
+                        ' and a 100 px wide avatar, X = 1920 - 100 + 110 = 1930, so it starts
+                        ' 110 px past the right edge.
+                        myPicForm.Location = New Point(My.Computer.Screen.WorkingArea.Width - myPicForm.Width - Step1, My.Computer.Screen.WorkingArea.Height - myPicForm.Height - Step1)
                         idx += 1
                     Case 1
                         If myPicForm.Location.X - Step1 < 0 Then
@@ -1257,7 +1261,7 @@ Public Class FormAvatarProperties
         Dim myRegistry As New CRegistry
         Dim blnReadOldUserValues As Boolean = True
         If m_blnIsStarting = False Then
-            If Me.cboUser.SelectedIndex = 0 Then
+            If Me.cboStyle.SelectedIndex = 0 Then
                 Dim frmEditField As New FormEditField
                 Dim idxUser As Integer
                 Dim blnUserExits As Boolean
@@ -1266,13 +1270,14 @@ Public Class FormAvatarProperties
                 frmEditField.ShowFormat = FormEditField.eShowFormat.OnlyValue
                 frmEditField.ShowDialog()
                 If frmEditField.EditIDValue <> "" Then
+                    SaveStyle(frmEditField.EditIDValue.Trim)
                 End If
 
 
             Else
 
-                m_strMyCurrentUser = Me.cboUser.Items(Me.cboUser.SelectedIndex).ToString
-                InitializeCurrentUser(m_strMyCurrentUser)
+                LoadStyle(Me.cboStyle.Items(Me.cboStyle.SelectedIndex).ToString)
+                WriteRegistryEntries()
             End If
             ReadRegistryEntries()
         End If
@@ -1292,6 +1297,7 @@ Public Class FormAvatarProperties
         Dim Dtr As DataRow
         Dim strPath As String = "c:\"
         Dtr = Dta.NewRow
+        Dta.Rows.Add(Dtr)
         strPath = My.Application.Info.DirectoryPath + "\Resources\Styles"
         xmlWriteMode = Data.XmlWriteMode.WriteSchema
         Dim strColumn, strValue As String
@@ -1356,7 +1362,7 @@ Public Class FormAvatarProperties
         Dtr(strColumn) = strValue
         strColumn = "cbxGhostScreen"
         Dta.Columns.Add(strColumn)
-        Dtr(strColumn) = strColumn = myRegistry.GetKeyValue("Software", m_strRegPathSettings, "GhostScreen", CRegistry.eRegFolder.CurrentUser)
+        Dtr(strColumn) = myRegistry.GetKeyValue("Software", m_strRegPathSettings, "GhostScreen", CRegistry.eRegFolder.CurrentUser)
         strColumn = "cbxImageRotation"
         Dta.Columns.Add(strColumn)
         If cbxImageRotation.Checked = True Then
@@ -1402,12 +1408,14 @@ Public Class FormAvatarProperties
         Dta.Columns.Add(strColumn)
         Dtr(strColumn) = myRegistry.GetKeyValue(m_strSoftware, m_strRegPathSettings, "Backcolor", CRegistry.eRegFolder.CurrentUser)
 
-        If strPath.EndsWith(".stl") = True Then
+        If FileName.EndsWith(".stl") = True Then
         Else
-            strPath = strPath + ".stl"
+            FileName = FileName + ".stl"
         End If
 
         Dta.TableName = "AvatarStyle"
+        ' A new installation has no styles folder yet.
+        System.IO.Directory.CreateDirectory(strPath)
         Dta.WriteXml(strPath + "\" + FileName, xmlWriteMode)
 
     End Sub
@@ -1416,12 +1424,16 @@ Public Class FormAvatarProperties
         Dim myRegistry As New CRegistry, xmlWriteMode As New Data.XmlWriteMode
         Dim myString As New CString
         Dim Dtr As DataRow
-        Dim strPath As String = "c:\"
+        Dim strPath As String = My.Application.Info.DirectoryPath + "\Resources\Styles"
         Dim xrsStyle As New System.Xml.XmlReaderSettings
         ' A style file containing a DTD raises an XmlException instead of being processed, and
         ' with no resolver no external resources are fetched.
         xrsStyle.DtdProcessing = System.Xml.DtdProcessing.Prohibit
         xrsStyle.XmlResolver = Nothing
+        If FileName.EndsWith(".stl") = True Then
+        Else
+            FileName = FileName + ".stl"
+        End If
         Using xrdStyle As System.Xml.XmlReader = System.Xml.XmlReader.Create(strPath + "\" + FileName, xrsStyle)
             ' DataTable.ReadXml needs the inline schema that SaveStyle writes with
             ' XmlWriteMode.WriteSchema.
@@ -1520,71 +1532,39 @@ Public Class FormAvatarProperties
         End If
 
         strColumn = "cbxGhostScreen"
-        Dta.Columns.Add(strColumn)
-        Dtr(strColumn) = strColumn = myRegistry.GetKeyValue("Software", m_strRegPathSettings, "GhostScreen", CRegistry.eRegFolder.CurrentUser)
+        strValue = Dta.Rows(0)(strColumn).ToString
+        If strValue <> "" Then
+            cbxGhostScreen.Checked = (strValue = "-1")
+        End If
 
         strColumn = "cbxImageRotation"
-        Dta.Columns.Add(strColumn)
-        If cbxImageRotation.Checked = True Then
-            strValue = "-1"
-        Else
-            strValue = "0"
+        strValue = Dta.Rows(0)(strColumn).ToString
+        If strValue <> "" Then
+            cbxImageRotation.Checked = (strValue = "-1")
         End If
-        Dtr(strColumn) = strValue
         strColumn = "cbxWithFrame"
-        Dta.Columns.Add(strColumn)
-        Dtr(strColumn) = myRegistry.GetKeyValue(m_strSoftware, m_strRegPathSettings, "WithFrame", CRegistry.eRegFolder.CurrentUser)
-        strColumn = "cbxAutostart"
-        Dta.Columns.Add(strColumn)
-        Dtr(strColumn) = ""
+        strValue = Dta.Rows(0)(strColumn).ToString
+        If strValue <> "" Then
+            cbxWithFrame.Checked = (strValue = "-1")
+        End If
 
         strColumn = "txtWelcome"
-        Dta.Columns.Add(strColumn)
-        Dtr(strColumn) = txtWelcome.Text
-
-        strColumn = "wbrMyINet"
-        Dta.Columns.Add(strColumn)
-        Dtr(strColumn) = ""
-
-        strColumn = "FileProcessStart"
-        Dta.Columns.Add(strColumn)
-        Dtr(strColumn) = "www.galmebex.net"
-
-        strColumn = "blnFileProcessStart"
-        Dta.Columns.Add(strColumn)
-        Dtr(strColumn) = "0"
-
-        strColumn = "FormReflexOpacity"
-        Dta.Columns.Add(strColumn)
-        Dtr(strColumn) = "0.3"
-
-        strColumn = "FormReflexSizeMode"
-        Dta.Columns.Add(strColumn)
-        Dtr(strColumn) = "CenterImage"
-
-        strColumn = "MoveInterval"
-        Dta.Columns.Add(strColumn)
-        Dtr(strColumn) = ""
-
-        strColumn = "ImageRotationInterval"
-        Dta.Columns.Add(strColumn)
-        Dtr(strColumn) = ""
-
-        strColumn = "PicViewTransparencyKey"
-        Dta.Columns.Add(strColumn)
-        Dtr(strColumn) = myRegistry.GetKeyValue(m_strSoftware, m_strRegPathSettings, m_strTransparencyKey, CRegistry.eRegFolder.CurrentUser)
-
-        strColumn = "PicViewBackColor"
-        Dta.Columns.Add(strColumn)
-        Dtr(strColumn) = myRegistry.GetKeyValue(m_strSoftware, m_strRegPathSettings, "Backcolor", CRegistry.eRegFolder.CurrentUser)
-
-        If strPath.EndsWith(".stl") = True Then
-        Else
-            strPath = strPath + ".stl"
+        strValue = Dta.Rows(0)(strColumn).ToString
+        If strValue <> "" Then
+            txtWelcome.Text = strValue
         End If
 
-        Dta.TableName = "AvatarStyle"
-        Dta.WriteXml(strPath + "\" + FileName, xmlWriteMode)
+        strColumn = "PicViewTransparencyKey"
+        strValue = Dta.Rows(0)(strColumn).ToString
+        If strValue <> "" Then
+            myRegistry.SetKeyValue(m_strSoftware, m_strRegPathSettings, m_strTransparencyKey, strValue, CRegistry.eRegFolder.CurrentUser)
+        End If
+
+        strColumn = "PicViewBackColor"
+        strValue = Dta.Rows(0)(strColumn).ToString
+        If strValue <> "" Then
+            myRegistry.SetKeyValue(m_strSoftware, m_strRegPathSettings, "Backcolor", strValue, CRegistry.eRegFolder.CurrentUser)
+        End If
 
     End Sub
 
