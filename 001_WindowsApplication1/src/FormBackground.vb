@@ -63,6 +63,7 @@ Public Class FormBackground
         Dim S_dt As New DataTable
 
         Try
+            ds.ReadXml(RssFilePath)
             Me.dcwRss.HeaderText = ds.Tables(0).Rows(0).Item("title").ToString
         Catch ex As Exception
 
