@@ -49,6 +49,7 @@ Public Class FormBuildPartsStockTree
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.ToString, CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
@@ -86,6 +87,11 @@ Public Class FormBuildPartsStockTree
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Dim MyPartsStock As New CPartsStock
         Dim AllCols As New ArrayList
+
+        If Not rbtBuildCsv.Checked AndAlso String.IsNullOrEmpty(m_strFileNameLong) Then
+            OpenFileDialogSub()
+            If String.IsNullOrEmpty(m_strFileNameLong) Then Exit Sub
+        End If
 
         Me.Cursor = Cursors.WaitCursor
 
