@@ -43,7 +43,8 @@ Public Class FormCSV
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' Throws when the tree has no root node, as before Button7 has been clicked.
+        ' Returns when the tree has no root node, as before Button7 has been clicked.
+        If TreeView2.Nodes.Count = 0 Then Return
         Dim i_count As Integer = TreeView2.Nodes(0).Nodes.Count
     End Sub
 End Class
