@@ -237,6 +237,8 @@ Partial Public Class FormCSVImport
                                                    Nothing, m_arlColDec, m_eCountryFormat, _
                                                    Me.txtMaxRowLength.Text, False)
 
+                If intRes = False Then GoTo ExitNOK
+
                 'Delete of rows
                 If Me.rbtExistingTableReplace.Checked = True Then
                     dblRes = dbCom_L1.DeleteWhere(CDbCom.g_Providernummer, CDbCom.g_ProviderSystemName, _
@@ -514,7 +516,7 @@ ExitOK:
                 CurrDecimalChar = "CurrencyDecimalSymbol=,"
             Else
                 DecimalChar = ""
-                CurrDecimalSymbol = ""
+                CurrDecimalChar = ""
             End If
 
             DateTimeFormat = "DateTimeFormat=mm\.dd\.yy hh\:nn\:ss"
@@ -610,7 +612,7 @@ ExitOK:
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Error in CreateSchemaIniFile." & vbCrLf & ex.Message, CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -643,15 +645,17 @@ ExitOK:
                     Dim line As String
                     Dim tmpFileName As String
                     Dim tmpfilePath As String
-                    Dim fi As System.IO.FileInfo
+                    Dim fi As System.IO.FileInfo = Nothing
                     Dim i As Integer = 0
+                    Dim sw As IO.StreamWriter = Nothing
+                    Try
 
                     ' The tick count makes the temp file name unique. AppendText would otherwise
                     ' add lines to a file that is already there.
                     tmpFileName = m_strFile & "_Temp_" & Now.Ticks.ToString & "." & m_strExt
                     tmpFilePathLong = m_strPath & tmpFileName
                     fi = New System.IO.FileInfo(tmpFilePathLong)
-                    Dim sw As IO.StreamWriter = fi.AppendText
+                    sw = fi.AppendText
 
                     ' Only the first 5 lines are copied, so the preview query reads a small file
                     ' instead of the whole import.
@@ -706,6 +710,11 @@ ExitOK:
                     End If
 
                     fi.Delete()
+                    Finally
+                        iStream.Close()
+                        If sw IsNot Nothing Then sw.Close()
+                        If fi IsNot Nothing Then fi.Delete()
+                    End Try
 
                     'Write the entry in schemafile for the original file
                     CreateSchemaIniFile(FileNameLong:=m_strFileNameLong, ToDo:=MyAction.WriteSchemaIni)
