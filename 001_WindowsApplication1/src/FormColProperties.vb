@@ -140,7 +140,7 @@ Public Class FormColProperties
         If cbxWriteProtected.Checked = True Then
             tempWP = "!"
         End If
-        tempTypeFormat = cboType.Items.Item(cboType.SelectedIndex).ToString
+        tempTypeFormat = cboType.Text
         tempTypeFormat += tempWP
 
         ' Only PARTS_ATT, matched in any letter case, is written; for any other table OK closes
