@@ -6,6 +6,7 @@ Public Class FormColumnChooser
     Private m_dtProperties As New DataTable
     Private m_dtSelected As New DataTable
     Private m_blnOldColsAreSaved As Boolean = False
+    Private m_blnDefaultsWritten As Boolean = False
     Private m_arlOldCols As New ArrayList
     Private m_dtOldCols As New DataTable
 
@@ -185,6 +186,7 @@ Public Class FormColumnChooser
 
     Public Sub OkSub()
         m_blnOldColsAreSaved = False
+        m_blnDefaultsWritten = False
         ColSelectorRefresh()
         DialogResult = Windows.Forms.DialogResult.OK
         If _MyParentForm IsNot Nothing Then
@@ -365,6 +367,7 @@ Public Class FormColumnChooser
 
         strDefaultColumns = cs.ArrayListToCsvLine(arlSelected, ";"c, """"c)
         reg.SetKeyValue("Software", strPath & strKeycolumn, "Columns", strDefaultColumns, CRegistry.eRegFolder.CurrentUser)
+        m_blnDefaultsWritten = True
         Dim strTestString As String = reg.GetKeyValue("Software", strPath & strKeycolumn, "Columns", CRegistry.eRegFolder.CurrentUser)
 
         intCount = arlSelected.Count
@@ -393,6 +396,17 @@ Public Class FormColumnChooser
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        If m_blnOldColsAreSaved Then
+            _SelectedColumns.Clear()
+            _SelectedColumns.AddRange(m_arlOldCols)
+            FillSelectedPropertiesGrid()
+            If m_blnDefaultsWritten Then
+                Dim cs As New CString
+                Dim reg As New CRegistry
+                reg.SetKeyValue("Software", "CAD Systeme Nordanix\MRPLINK\10.0\Forms\Columnchooser", "Columns", cs.ArrayListToCsvLine(m_arlOldCols, ";"c, """"c), CRegistry.eRegFolder.CurrentUser)
+            End If
+        End If
+        m_blnDefaultsWritten = False
         m_blnOldColsAreSaved = False
         DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
@@ -426,7 +440,8 @@ Public Class FormColumnChooser
             Try
                 SaveOldColumns()
                 intCount = 0
-                Dim dtgvRow As DataGridViewRow = dgvAllCols.Rows(intCount)
+                Dim dtgvRow As New DataGridViewRow
+                dtgvRow.CreateCells(dgvAllCols)
                 dtgvRow.Cells(0).Value = ("Formula" & "." & strString)
                 dtgvRow.Cells(1).Value = strString
                 AddCol(dtgvRow)
