@@ -345,7 +345,7 @@ Public Class FormColumnMapping
     Private Sub dgvColMap_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvColMap.CellMouseDown
         'rowselect for rightmousebutton-Contextmenüpunkt
         If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
-            dgvColMap.Rows(e.RowIndex).Cells(e.ColumnIndex).Selected = True
+            dgvColMap.CurrentCell = dgvColMap.Rows(e.RowIndex).Cells(e.ColumnIndex)
         End If
     End Sub
 
