@@ -64,7 +64,7 @@ Public Class FormConnect_to_Server
     Dim Datum As Date = Nothing
 
     Private Sub FormConnect_to_Server_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        If cboDatabase.SelectedIndex = -1 And cboDatabase.Text <> "<Create New Database>" Then
+        If cboDatabase.SelectedIndex = -1 Or cboDatabase.Text = "<Create New Database>" Then
             cmdConnect.Enabled = False
         Else
             cmdConnect.Enabled = True
@@ -406,7 +406,9 @@ Public Class FormConnect_to_Server
             chkSendLogontoCADSTAR.Enabled = True
 
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            cmdServerLogon.Enabled = True
+            MessageBox.Show("Cannot connect to server.Please check your Logon-parameters!" & ControlChars.NewLine & ex.Message, "Info", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
 
 
@@ -888,6 +890,7 @@ Public Class FormConnect_to_Server
         End If
     End Sub
     Private Sub chkRememberMe_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRememberMe.CheckedChanged
+        If m_blnFormLoaded = False Then Exit Sub
         Dim objRegistry As New CRegistry
         Dim strServer As String = cboServerName.SelectedItem.ToString
         Dim strDatabase As String = cboDatabase.SelectedItem.ToString
