@@ -54,25 +54,18 @@ Public Class ToolsAndWindowsTests
 
     <Fact>
     Public Sub RssViewShowsTheItemsOfTheFeedFileToTheLast()
-        ' The program reads its feed from the fixed name D:\Programmieren\Avatar\dradio.txt. Under
-        ' Mono, File.Exists looks for a file of that very name in the working folder, and the
-        ' reader opens D:/Programmieren/Avatar/dradio.txt there: the feed is put at both.
-        Dim folder As String = Path.Combine(TestProgram.DataFolder, "rss")
-        Directory.CreateDirectory(Path.Combine(folder, "D:/Programmieren/Avatar"))
-        File.WriteAllText(Path.Combine(folder, "D:/Programmieren/Avatar/dradio.txt"),
+        ' The program reads its feed from dradio.txt beside it.
+        Dim feed As String = Path.Combine(New CMyApp().GetInstallationPath(), "dradio.txt")
+        File.WriteAllText(feed,
             "<rss><channel><title>Radio</title><description>News</description>" &
             "<item><title>First</title><link>http://127.0.0.1/1</link><description>One</description></item>" &
             "<item><title>Second</title><link>http://127.0.0.1/2</link><description>Two</description></item>" &
             "<item><title>Third</title><description>Three</description></item></channel></rss>")
-        Dim copy As New ProcessStartInfo("cp", "D:/Programmieren/Avatar/dradio.txt ""D:\Programmieren\Avatar\dradio.txt""") With {.WorkingDirectory = folder, .UseShellExecute = False}
-        Process.Start(copy).WaitForExit()
         TestProgram.OpenView(CMyApp.g_frmDataChooserRss, FormDataChooser.eShowFormat.Rss)
-        Dim before As String = Environment.CurrentDirectory
-        Environment.CurrentDirectory = folder
         Try
             TestProgram.Raise(New FormDataMaster, "cmdRss_Click", EventArgs.Empty)
         Finally
-            Environment.CurrentDirectory = before
+            File.Delete(feed)
         End Try
         Dim titles As List(Of String) = CMyApp.g_frmDataChooserRss.dgvAll.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Title").Value.ToString).ToList
         Assert.Contains("First", titles)

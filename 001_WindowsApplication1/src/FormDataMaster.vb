@@ -34,7 +34,7 @@ Public Class FormDataMaster
         ' Browserfenster halb
         m_frmWB.Size = New System.Drawing.Size( _
             My.Computer.Screen.WorkingArea.Width - 200, _
-            My.Computer.Screen.WorkingArea.Size.Width / 2)
+            My.Computer.Screen.WorkingArea.Size.Height / 2)
 
         ' Fenstername
         m_frmWB.Text = CMyApp.g_MyApplicationName
@@ -199,7 +199,8 @@ Public Class FormDataMaster
 
         Dim rss As New CRss
         Dim dt As New DataTable
-        Dim f As String = "D:\Programmieren\Avatar\dradio.txt"
+        Dim oApp As New CMyApp
+        Dim f As String = oApp.GetInstallationPath & "\" & "dradio.txt"
 
         rss.RssFile = f
         dt = rss.ValueDT
