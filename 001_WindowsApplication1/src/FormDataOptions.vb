@@ -37,6 +37,7 @@ Public Class FormDataOptions
         frmFormulaEditor.lblDescription.ForeColor = CMyApp.g_colFontBackColor
         frmFormulaEditor.lblExample.ForeColor = CMyApp.g_colFontBackColor
         frmFormulaEditor.ShowDialog()
+        frmFormulaEditor.Dispose()
         ' ShowDialog blocks until the editor closes, so the example is rebuilt from the template
         ' saved there.
         Me.FillFileNameExample()
@@ -184,6 +185,7 @@ Public Class FormDataOptions
         Dim strEntries As String
         Dim frmFormulaEditor As New FormDataFormulaEditor
         strEntries = frmFormulaEditor.GetSchemaRegistryEntries("Default")
+        frmFormulaEditor.Dispose()
 
         Dim cstring As New CString
         Dim al_FNTemplate As New ArrayList()
