@@ -43,6 +43,8 @@ Public Class ToolsAndWindowsTests
         Dim view As FormDataChooser = TestProgram.MusicView(2)
         view.ReportDesignToolStripMenuItem.PerformClick()
         Dim report As FormDataReportDialog = Application.OpenForms.OfType(Of FormDataReportDialog).Last
+        ' Before any choice, the report has its two start columns.
+        Assert.Equal({"Artist", "Title"}, report.lbxCols.Items.Cast(Of String))
         report.cmdSendToBrowser.PerformClick()
         report.Close()
         Dim xml As String = File.ReadAllText(CMyApp.g_DralatixFolderInPersonal & "\Report.xml")

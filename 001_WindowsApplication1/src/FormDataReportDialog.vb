@@ -33,13 +33,15 @@ Public Class FormDataReportDialog
         ' table once the chooser has run.
         If AnzahlCols = 0 Then
             'give some start-cols
+            m_arlSelectedCols.Add("")
             m_arlSelectedCols.Add("Artist")
+            m_arlSelectedCols.Add("")
             m_arlSelectedCols.Add("Title")
             AnzahlCols = m_arlSelectedCols.Count
         End If
 
         lbxCols.Items.Clear()
-        For i = 0 To AnzahlCols - 1 Step 2
+        For i = 1 To AnzahlCols - 1 Step 2
             lbxCols.Items.Add(m_arlSelectedCols(i).ToString)
         Next
     End Sub
@@ -79,6 +81,8 @@ Public Class FormDataReportDialog
             End With
         Catch ex As Exception
 
+        Finally
+            frmChoose.Dispose()
         End Try
 
     End Sub
@@ -119,7 +123,7 @@ Public Class FormDataReportDialog
             If dgv.Columns(i).Visible Then   ' only add cols to array that are visible in dgv
                 ' The display index is put in front so that sorting the strings puts the columns
                 ' in display order.
-                Dim strX As String = "[" & dgv.Columns(i).DisplayIndex.ToString & "]" & dgv.Columns(i).Name.ToString
+                Dim strX As String = "[" & dgv.Columns(i).DisplayIndex.ToString("D5") & "]" & dgv.Columns(i).Name.ToString
                 arl.Add(strX)            ' add column info to arraylist
             End If
         Next
@@ -221,8 +225,9 @@ Public Class FormDataReportDialog
     Private Sub cmdPic_Click(sender As Object, e As EventArgs) Handles cmdPic.Click
         With Me.OpenFileDialog1
             .Filter = ""
-            .ShowDialog()
-            Me.txtPic.Text = .FileName
+            If .ShowDialog() = DialogResult.OK Then
+                Me.txtPic.Text = .FileName
+            End If
         End With
     End Sub
 
