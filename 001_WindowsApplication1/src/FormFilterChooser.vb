@@ -133,12 +133,14 @@ Public Class FormFilterChooser
 
                     FilldgvFilter()
                     If dgvFilterList.Rows.Count > 0 Then
-                        If IntSaveSelectedRowIndex = -1 Then IntSaveSelectedRowIndex = 0
+                        If IntSaveSelectedRowIndex < 0 OrElse IntSaveSelectedRowIndex >= dgvFilterList.Rows.Count OrElse dgvFilterList.Rows(IntSaveSelectedRowIndex).IsNewRow Then IntSaveSelectedRowIndex = 0
                         dgvFilterList.Rows(IntSaveSelectedRowIndex).Cells(0).Selected = True
-                        Dim FilterCsv As String = dgvFilterList.Rows(IntSaveSelectedRowIndex).Cells(1).Value.ToString
-                        ' CheckFilter False shows every stored condition, including ones the
-                        ' parent would drop.
-                        LoadFilter(FilterCsv, dgvPreview, False)
+                        If Not dgvFilterList.Rows(IntSaveSelectedRowIndex).IsNewRow Then
+                            Dim FilterCsv As String = dgvFilterList.Rows(IntSaveSelectedRowIndex).Cells(1).Value.ToString
+                            ' CheckFilter False shows every stored condition, including ones the
+                            ' parent would drop.
+                            LoadFilter(FilterCsv, dgvPreview, False)
+                        End If
                     End If
 
                     AddToFavoritesToolStripMenuItem1.Visible = True
@@ -384,6 +386,7 @@ Public Class FormFilterChooser
 
                     _MyParentForm.Searching(True, False, False)
                 Catch ex As Exception
+                    MessageBox.Show("Can't apply the selected filter." & vbNewLine & ex.Message, CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Case eFormat.Save
@@ -476,7 +479,8 @@ Public Class FormFilterChooser
                     End If
 
                 Catch ex As Exception
-
+                    MessageBox.Show("Can't save filter '" & str & "'." & vbNewLine & ex.Message, CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
                 End Try
         End Select
 
@@ -883,6 +887,11 @@ Public Class FormFilterChooser
     Private Sub AddToFavoritesToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddToFavoritesToolStripMenuItem1.Click
         Dim [cstr] As New CString
         Dim al As New ArrayList
+
+        If Me.dgvFilterList.SelectedCells.Count = 0 OrElse Me.dgvFilterList.Rows(Me.dgvFilterList.SelectedCells(0).RowIndex).IsNewRow Then
+            MessageBox.Show("There is no filter selected.", CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
 
         ' Unlike MenuSelect, this path has no check for an empty name.
         Dim strSelectedName As String = Me.dgvFilterList.Rows(Me.dgvFilterList.SelectedCells(0).RowIndex).Cells(0).Value.ToString.Trim
