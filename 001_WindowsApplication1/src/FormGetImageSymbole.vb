@@ -10,8 +10,8 @@ Public Class FormGetImageSymbole
 
         Dim strSymbolName As String = Me.TextBox1.Text
 
-        ' Any failure, from the automation calls or from loading the file, is swallowed, so
-        ' PictureBox1 keeps its previous image and nothing is reported.
+        ' Any failure, from the automation calls or from loading the file, clears
+        ' PictureBox1 and is reported in a message box.
         Try
             Dim strFilename, strCadstarVersion, strXMLString As String
             strCadstarVersion = objCCSvb_CadstarApp.Get_Cadstar_Version()
@@ -19,9 +19,13 @@ Public Class FormGetImageSymbole
             strFilename = objCCSvb_CadstarApp_IF.Get_Cadstar_ImageSymbol(strCadstarVersion, strSymbolName, CCSvb_CadstarApp_L1.eLibraryType.SCM, CMyApp.g_strPicPathSCM, "", "")
             ' The thumbnail is always 30x30, whatever the source proportions, so a 200x100 image
             ' gets squashed.
-            PictureBox1.Image = Image.FromFile(strFilename).GetThumbnailImage(30, 30, Nothing, Nothing)
+            Using imgSource As Image = Image.FromFile(strFilename)
+                PictureBox1.Image = imgSource.GetThumbnailImage(30, 30, Nothing, Nothing)
+            End Using
 
         Catch ex As Exception
+            PictureBox1.Image = Nothing
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -44,10 +48,14 @@ Public Class FormGetImageSymbole
             strCadstarVersion = objCCSvb_CadstarApp.Get_Cadstar_Version()
             strFilename = objCCSvb_CadstarApp_IF.Get_Cadstar_ImageSymbol(strCadstarVersion, strSymbolName, CCSvb_CadstarApp_L1.eLibraryType.PCB, CMyApp.g_strPicPathPCB, "", "")
 
-            PictureBox2.Image = Image.FromFile(strFilename).GetThumbnailImage(30, 30, Nothing, Nothing)
+            Using imgSource As Image = Image.FromFile(strFilename)
+                PictureBox2.Image = imgSource.GetThumbnailImage(30, 30, Nothing, Nothing)
+            End Using
 
 
         Catch ex As Exception
+            PictureBox2.Image = Nothing
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -62,10 +70,14 @@ Public Class FormGetImageSymbole
             strCadstarVersion = objCCSvb_CadstarApp.Get_Cadstar_Version()
             strFilename = objCCSvb_CadstarApp_IF.Get_Cadstar_ImageSymbol(strCadstarVersion, strSymbolName, CCSvb_CadstarApp_L1.eLibraryType.DOC, CMyApp.g_strPicPathDOC, "", "")
 
-            PictureBox3.Image = Image.FromFile(strFilename).GetThumbnailImage(30, 30, Nothing, Nothing)
+            Using imgSource As Image = Image.FromFile(strFilename)
+                PictureBox3.Image = imgSource.GetThumbnailImage(30, 30, Nothing, Nothing)
+            End Using
 
 
         Catch ex As Exception
+            PictureBox3.Image = Nothing
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
