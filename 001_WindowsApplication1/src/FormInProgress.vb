@@ -79,6 +79,8 @@ Public Class FormInProgress
         Else
             gr.FillEllipse(Brushes.DarkRed, PosX + 1, PosY + 1, Radius, Radius)
         End If
+        lsblGradientBrush.Dispose()
+        gr.Dispose()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -115,6 +117,8 @@ Public Class FormInProgress
         Dim newSize As Size
         newSize.Width = 130
         newSize.Height = 80
+        MinimumSize = newSize
+        MaximumSize = newSize
         Size = newSize               ' Größe des Forms ändern
     End Sub
 End Class
