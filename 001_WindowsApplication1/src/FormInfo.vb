@@ -89,6 +89,7 @@ Public Class FormInfo
 
         ' Cleared on every call so the returned flag reflects only this showing.
         cbxDontShowAgain.Checked = False
+        m_Return = False
         Me.TopMost = True
 
         ' Clicking either button calls Hide, which ends this modal loop. The same instance can
@@ -99,7 +100,7 @@ Public Class FormInfo
         ' Written only after the dialog has closed.
         DontShowMeAgainResult = cbxDontShowAgain.Checked
 
-        ' m_Return is not reset here, so it holds whichever button was clicked last.
+        ' m_Return is cleared before showing, so it is False unless the first button was clicked.
         Return m_Return
     End Function
 
