@@ -468,7 +468,7 @@ Public Class FormMaster
 
     ''' <summary>
     ''' Writes location and size in the same "a;b" form that ReadRegistryEntries parses, using the
-    ''' values at close, including a maximized or minimized state.
+    ''' normal (restored) bounds at close, also when the window is maximized or minimized.
     ''' </summary>
     Public Sub WriteRegistryEntries()
         Dim newPartType As New ArrayList
@@ -509,11 +509,15 @@ Public Class FormMaster
         strNameOfTheRegistryFolder3 = "CAD Systeme Nordanix\MRPLINK\10.0\"
         strTemp = """Parts"";""Partname"";""Parts"";""Partnumber"";""Parts"";""Description"";""Parts"";""Component"";""Parts"";""Alternate-Component"";""Parts_Map"";""Symbol"";""Parts_Map"";""Alternate-Symbol"""
         '---------------------------------------------------------------------------------------------
-        iLeft = Me.Location.X
-        iTop = Me.Location.Y
+        Dim rctBounds As System.Drawing.Rectangle = Me.Bounds
+        If Me.WindowState <> FormWindowState.Normal Then
+            rctBounds = Me.RestoreBounds
+        End If
+        iLeft = rctBounds.X
+        iTop = rctBounds.Y
         insRegistry.SetKeyValue("Software", strNameOfTheRegistryFolder2 & strMaster, strLocation, iLeft & ";" & iTop, CRegistry.eRegFolder.CurrentUser)
-        iLeft = Me.Size.Width
-        iTop = Me.Size.Height
+        iLeft = rctBounds.Width
+        iTop = rctBounds.Height
         insRegistry.SetKeyValue("Software", strNameOfTheRegistryFolder2 & strMaster, strSize, iLeft & ";" & iTop, CRegistry.eRegFolder.CurrentUser)
 
         ' The section is saved as is, so whatever value is stored comes back as the section on the
