@@ -241,7 +241,14 @@ Public Class FormMyExplorer
             End If
 
             'Get selected nodes in tree
-            m_arlSelectedNodesTags = mycCadstarTree.GetCheckedNodeIDs(trvMain)
+            Dim arlChecked As ArrayList = mycCadstarTree.GetCheckedNodeIDs(trvMain)
+            ' Stored folders whose nodes are not loaded in the tree yet stay selected
+            For Each objTag As Object In m_arlSelectedNodesTags
+                If objTag.ToString <> "" AndAlso Not TreeHasNodeTag(trvMain.Nodes, objTag.ToString) Then
+                    arlChecked.Add(objTag.ToString)
+                End If
+            Next
+            m_arlSelectedNodesTags = arlChecked
             'BackgroundWorker
             ButtonEnable(False)
             cmdSearch.Text = "Search"
@@ -249,6 +256,13 @@ Public Class FormMyExplorer
             bgwFileSearch.RunWorkerAsync()
         End If
     End Sub
+    Private Function TreeHasNodeTag(ByVal nodes As TreeNodeCollection, ByVal strTag As String) As Boolean
+        For Each tn As TreeNode In nodes
+            If tn.Tag IsNot Nothing AndAlso tn.Tag.ToString = strTag Then Return True
+            If TreeHasNodeTag(tn.Nodes, strTag) Then Return True
+        Next
+        Return False
+    End Function
     Sub FileSearch(Optional ByRef worker As System.ComponentModel.BackgroundWorker = Nothing)
         Dim mycfile As New CFile
         Dim mycCadstarTree As New CControls.CadstarTree
@@ -372,7 +386,7 @@ Public Class FormMyExplorer
                             myarlSelectedNodesTags.Remove(strName)
                         End If
                     Catch ex As Exception
-                        Stop
+                        If System.Diagnostics.Debugger.IsAttached Then Stop
                     End Try
                 Else
                 End If
