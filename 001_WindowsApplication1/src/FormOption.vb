@@ -136,9 +136,8 @@ Public Class FormOption
 
     Private Sub txtDatabaseName_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDatabaseName.KeyPress
         Dim enterKey As Integer = Asc(e.KeyChar)
-        ' Enter (13) calls the create handler directly, so it runs even while the button is
-        ' disabled.
-        If enterKey = 13 Then
+        ' Enter (13) calls the create handler directly when the name box is not empty.
+        If enterKey = 13 AndAlso txtDatabaseName.Text <> "" Then
             cmdCreateNewDB_Click(sender, e)
         End If
     End Sub
@@ -265,7 +264,13 @@ Exit_delete_db:
             End If
         Else
             MessageBox.Show("Database already exist : Please Enter a new Databasename", "Info", MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button3)
-            GoTo exit_new_db
+            txtDatabaseName.Text = txtDatabaseName.Text.Substring(strPrefix_DB_Name.Length)
+            cmdCreateNewDB.Enabled = True
+            cmdOK.Enabled = True
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            dtDatabases.Dispose()
+            dtDatabases = Nothing
+            Exit Sub
         End If
         Call ListLoad()
         Dim t_reg As New CRegistry
@@ -298,7 +303,7 @@ Exit_delete_db:
             CMyApp.g_insLibTree.SourceTable = CMyApp.g_LibTreeTable
             CMyApp.g_insLibTree.CreateNavigationTable()
         End If
-' Every path of the create handler ends here, including the duplicate-name and missing-path exits.
+' Every path of the create handler except the duplicate-name exit ends here, including the missing-path exit.
 ' It re-enables the buttons and then calls BackToConnect(False), which closes the form.
 exit_new_db:
         cmdCreateNewDB.Enabled = True
