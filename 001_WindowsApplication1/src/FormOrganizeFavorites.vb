@@ -107,11 +107,15 @@ Partial Public Class FormOrganizeFavorites
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         Try
             Dim strPath As String = trvFilesAndFolders.SelectedNode.Tag.ToString
-            Dim fi As New FileInfo(strPath)
-            fi.Delete()
+            If Directory.Exists(strPath) Then
+                Directory.Delete(strPath, True)
+            Else
+                Dim fi As New FileInfo(strPath)
+                fi.Delete()
+            End If
             FillTree()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
