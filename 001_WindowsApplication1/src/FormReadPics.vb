@@ -183,7 +183,9 @@ Public Class FormReadPics
 
         ' Takes the checkbox states once, so each later step uses the same selection.
         frmInPro.CheckCbxs(Me)
-        frmInPro.ShowForm()
+        ' The progress form is shown on the UI thread, whose message loop keeps it responsive.
+        Me.Invoke(New MethodInvoker(AddressOf frmInPro.ShowForm))
+        Try
 
         ' Get or sets the CadstarTempfolder to create the Exportfile
         oCadstar.TempFolder = CMyApp.g_TempFolder
@@ -241,8 +243,10 @@ Public Class FormReadPics
 
         End Select
 
+        Finally
         ' CloseForm swallows its own errors, so a failed close does not end DoWork with an error.
-        frmInPro.CloseForm()
+        Me.Invoke(New MethodInvoker(AddressOf frmInPro.CloseForm))
+        End Try
 
     End Sub
 
@@ -260,9 +264,17 @@ Public Class FormReadPics
 
         WriteOnly Property InfoText() As String
             Set(ByVal Value As String)
-                m_frm.InfoText = Value
+                If m_frm.InvokeRequired Then
+                    m_frm.Invoke(New Action(Of String)(AddressOf SetInfoText), Value)
+                Else
+                    m_frm.InfoText = Value
+                End If
             End Set
         End Property
+
+        Private Sub SetInfoText(ByVal Value As String)
+            m_frm.InfoText = Value
+        End Sub
 
         Property ImportPCB() As Boolean
             Get
@@ -362,6 +374,9 @@ Public Class FormReadPics
         cmdPicsImport.Enabled = True
         cmdClose.Enabled = True
         Me.Cursor = Cursors.Default
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
         Me.Close()
 
     End Sub
