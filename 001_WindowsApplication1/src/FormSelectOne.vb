@@ -58,6 +58,7 @@ Public Class FormSelectOne
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         ' Output is the trimmed list text, not the paired second item.
+        If lbxSelection.SelectedIndex < 0 Then Exit Sub
         _Output = lbxSelection.Items.Item(lbxSelection.SelectedIndex).ToString.Trim
         Me.Close()
     End Sub
