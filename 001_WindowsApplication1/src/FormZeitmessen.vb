@@ -22,6 +22,7 @@ Public Class FormZeitmessen
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' RunWorkerAsync throws InvalidOperationException if the worker is still busy, so a second
         ' click must wait until the run completes.
+        If Me.BackgroundWorker1.IsBusy Then Return
         Me.BackgroundWorker1.RunWorkerAsync()
         Me.TextBox1.BackColor = Color.Blue
     End Sub
@@ -58,12 +59,16 @@ Public Class FormZeitmessen
 
         dbCom = Nothing
 
-        System.Diagnostics.Debugger.Break()
+        If System.Diagnostics.Debugger.IsAttached Then System.Diagnostics.Debugger.Break()
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
 
         ' This handler runs on the UI thread, so the grid can be bound here.
+        If e.Error IsNot Nothing Then
+            System.Windows.Forms.MessageBox.Show(e.Error.Message)
+            Return
+        End If
         Me.DataGridView1.DataSource = Me.m_DT
         m_Timer.WriteReportLine("Ende der DT-Übertragung1")
 
@@ -79,14 +84,14 @@ Public Class FormZeitmessen
         GC.Collect()
         GC.Collect()
         GC.WaitForPendingFinalizers()
-        System.Diagnostics.Debugger.Break()
-        System.Diagnostics.Debugger.Break()
+        If System.Diagnostics.Debugger.IsAttached Then System.Diagnostics.Debugger.Break()
+        If System.Diagnostics.Debugger.IsAttached Then System.Diagnostics.Debugger.Break()
 
         ' Collecting again after the finalizers ran reclaims what they released.
         GC.Collect()
         GC.Collect()
         GC.WaitForPendingFinalizers()
-        System.Diagnostics.Debugger.Break()
+        If System.Diagnostics.Debugger.IsAttached Then System.Diagnostics.Debugger.Break()
     End Sub
 
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
