@@ -362,6 +362,12 @@ Public Class PartsDatabaseTests
         admin.dgvMyGroups.CurrentCell = rowOf(admin.dgvMyGroups, "Guest").Cells(0)
         TestProgram.AnswerDialogs(Sub() TestProgram.Raise(admin, "cmdRemoveGroup_Click", EventArgs.Empty))
         Assert.Equal({"Administrator"}, memberships())
+        ' The group window keeps the group Administrator when its row is deleted.
+        Dim groups As New Form_Group_Administration
+        TestProgram.AnswerDialogs(Sub() groups.Show())
+        groups.dgvAnzeige.CurrentCell = rowOf(groups.dgvAnzeige, "Administrator").Cells.Cast(Of DataGridViewCell).First(Function(c) c.OwningColumn.Visible)
+        TestProgram.AnswerDialogs(Sub() TestProgram.Raise(groups, "cmdDelete_Click", EventArgs.Empty))
+        Assert.NotNull(rowOf(groups.dgvAnzeige, "Administrator"))
     End Sub
 
 

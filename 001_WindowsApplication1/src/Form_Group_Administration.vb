@@ -160,7 +160,17 @@ Public Class Form_Group_Administration
         Dim atsug As New ArrayList
         Dim iStatus As Integer
         ' Die Namen Administrator und Guest können nicht gelöscht werden
-        If (Group_Name.ToUpper <> "ADMINISTRATOR") And (Group_Name.ToUpper <> "GUEST") Then
+        Dim strName As String = Group_Name
+        For Each row As DataGridViewRow In dgvAnzeige.Rows
+            If row.Cells(0).Value IsNot Nothing AndAlso row.Cells(0).Value.ToString = Group_Name Then
+                For Each col As DataGridViewColumn In dgvAnzeige.Columns
+                    If Trim(col.HeaderText) = "Group_Name" AndAlso row.Cells(col.Index).Value IsNot Nothing Then
+                        strName = row.Cells(col.Index).Value.ToString
+                    End If
+                Next
+            End If
+        Next
+        If (strName.ToUpper <> "ADMINISTRATOR") And (strName.ToUpper <> "GUEST") Then
             ' hole den Namen der Tabelle aus der Zeile
             lstTables.Add(CMyApp.g_GroupTable) 'Tablename
             lstWhere.Add(CMyApp.g_GroupTable) 'Table
@@ -270,7 +280,8 @@ Public Class Form_Group_Administration
             End If
 
         Catch Objection As Exception
-            System.Diagnostics.Debugger.Break()
+            If System.Diagnostics.Debugger.IsAttached Then System.Diagnostics.Debugger.Break()
+            Call MessageBox.Show(Objection.Message)
         End Try
     End Sub
 
