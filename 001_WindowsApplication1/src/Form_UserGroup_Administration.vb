@@ -601,7 +601,8 @@ Public Class Form_UserGroup_Administration
             FillDataGridViewNewStandard()
 
         Catch ex As Exception
-            System.Diagnostics.Debugger.Break()
+            MessageBox.Show(ex.Message, "MRPLINK CADSTAR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If System.Diagnostics.Debugger.IsAttached Then System.Diagnostics.Debugger.Break()
 
         End Try
     End Sub
@@ -683,7 +684,7 @@ Public Class Form_UserGroup_Administration
             FillDataGridViewUserDependent(strFK_User)
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "MRPLINK CADSTAR", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -770,7 +771,7 @@ Public Class Form_UserGroup_Administration
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "MRPLINK CADSTAR", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
