@@ -289,7 +289,7 @@ Partial Class CDbCom_L1
                         Next
 
                     Else
-                        Stop
+                        If System.Diagnostics.Debugger.IsAttached Then Stop
 
                     End If
 
