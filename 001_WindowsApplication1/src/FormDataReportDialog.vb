@@ -138,7 +138,7 @@ Public Class FormDataReportDialog
             ' Results are pairs of "" and column name, the same layout OrderDisplayColumns and the
             ' column chooser expect.
             col.Add("")                  ' use empty string insert to keep option rel selection after array being bound to combo
-            ' Drops everything up to the first "]", so "[3]Artist" becomes "Artist".
+            ' Drops everything up to the first "]", so "[00003]Artist" becomes "Artist".
             col.Add(arl(i).ToString.Remove(0, arl(i).ToString.IndexOf("]") + 1))
         Next
 
