@@ -273,10 +273,8 @@ Public Class FormApplicationSelect
         'add the paths 
         intCount = arlScanPaths.Count
 
-        Dim arlScanInput As New ArrayList
-
-        ' The order here sets both the path list and the Input pairs, which keeps list box
-        ' positions aligned with m_arlProgramPaths.
+        ' The order here sets both lists, from which the Input pairs are built, which keeps list
+        ' box positions aligned with m_arlProgramPaths.
         For j = 0 To intCount - 1
 
             blnTrue = False
@@ -297,17 +295,13 @@ Public Class FormApplicationSelect
                 arlPrgNames.Add(strPrg)
                 arlPrgPath.Add(strPrgPath)
 
-                'add to input
-                arlScanInput.Add(strPrg)
-                arlScanInput.Add(strPrgPath)
-
             End If
 
         Next
 
         ' The filtered lists are handed to the UI thread, which loads them so that indices line up
         ' with the rebuilt Input.
-        e.Result = New ArrayList(New Object() {arlPrgNames, arlPrgPath, arlScanInput})
+        e.Result = New ArrayList(New Object() {arlPrgNames, arlPrgPath})
 
     End Sub
 
@@ -321,19 +315,17 @@ Public Class FormApplicationSelect
                 Dim arlResult As ArrayList = CType(e.Result, ArrayList)
                 Dim arlNames As ArrayList = CType(arlResult(0), ArrayList)
                 Dim arlPaths As ArrayList = CType(arlResult(1), ArrayList)
-                Dim arlPairs As ArrayList = CType(arlResult(2), ArrayList)
                 'keep programs browsed while the scan ran
-                For i = 0 To m_arlProgramPaths.Count - 1
-                    arlNames.Add(m_arlPrograms(i))
-                    arlPaths.Add(m_arlProgramPaths(i))
-                    arlPairs.Add(m_arlPrograms(i))
-                    arlPairs.Add(m_arlProgramPaths(i))
-                Next
-                'load the new lists
+                arlNames.AddRange(m_arlPrograms)
+                arlPaths.AddRange(m_arlProgramPaths)
+                'load the new lists and the Input pairs built from them
                 m_arlPrograms = arlNames
                 m_arlProgramPaths = arlPaths
                 _Input.Clear()
-                _Input.AddRange(arlPairs)
+                For i = 0 To m_arlPrograms.Count - 1
+                    _Input.Add(m_arlPrograms(i))
+                    _Input.Add(m_arlProgramPaths(i))
+                Next
             End If
             LoadLbx()
             m_frmReflex.Hide()
