@@ -709,7 +709,6 @@ ExitOK:
                         Next 'i_width
                     End If
 
-                    fi.Delete()
                     Finally
                         iStream.Close()
                         If sw IsNot Nothing Then sw.Close()
