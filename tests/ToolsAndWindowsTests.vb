@@ -59,21 +59,23 @@ Public Class ToolsAndWindowsTests
         ' The program reads its feed from dradio.txt beside it.
         Dim feed As String = Path.Combine(New CMyApp().GetInstallationPath(), "dradio.txt")
         File.WriteAllText(feed,
-            "<rss><channel><title>Radio</title><description>News</description>" &
-            "<item><title>First</title><link>http://127.0.0.1/1</link><description>One</description></item>" &
-            "<item><title>Second</title><link>http://127.0.0.1/2</link><description>Two</description></item>" &
-            "<item><title>Third</title><description>Three</description></item></channel></rss>")
+            "<rss><channel><title>Radio news</title><link>http://127.0.0.1/</link><description>News</description>" &
+            "<item><title>First story</title><link>http://127.0.0.1/1</link><description>One</description></item>" &
+            "<item><title>Second story</title><link>http://127.0.0.1/2</link><description>Two</description></item>" &
+            "<item><title>Third story</title><description>Three</description></item></channel></rss>")
         TestProgram.OpenView(CMyApp.g_frmDataChooserRss, FormDataChooser.eShowFormat.Rss)
+        Dim rss As New CRss
         Try
             TestProgram.Raise(New FormDataMaster, "cmdRss_Click", EventArgs.Empty)
+            rss.GetFeed(feed)
         Finally
             File.Delete(feed)
         End Try
-        Dim titles As List(Of String) = CMyApp.g_frmDataChooserRss.dgvAll.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Title").Value.ToString).ToList
-        Assert.Contains("First", titles)
-        Assert.Contains("Second", titles)
-        ' The last item, which no item follows, too.
-        Assert.Contains("Third", titles)
+        ' The items, to the last one, which no item follows, and not the channel's own title.
+        Dim rows = CMyApp.g_frmDataChooserRss.dgvAll.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Title").Value.ToString & "|" & r.Cells("Link").Value.ToString)
+        Assert.Equal({"First story|http://127.0.0.1/1", "Second story|http://127.0.0.1/2", "Third story|"}, rows)
+        ' GetFeed reads the items of the feed's channel, and leaves out those without a link.
+        Assert.Equal({"First story|http://127.0.0.1/1", "Second story|http://127.0.0.1/2"}, rss.ValueDT.Rows.Cast(Of DataRow).Select(Function(r) r("Title").ToString & "|" & r("Link").ToString))
     End Sub
 
     <Fact>

@@ -10,7 +10,8 @@ Imports WindowsApplication1.CSform.CCommon          'for formcontrols
 Public Class CRss
 
     Private _RssFile As String = ""
-    Private _ValueDT As New DataTable
+    ' Empty, with the three columns that ProcessNode fills.
+    Private _ValueDT As DataTable = GetItemTable("")
     Private m_dsAllTables As New DataSet
     Private m_arlRss As New ArrayList
 
@@ -39,8 +40,9 @@ Public Class CRss
     ''' <summary>
     ''' Builds rows from the flat name/value list of ReadDocument. A row is added when an ITEM
     ''' or ITEMS marker is reached, and at the end of the list for the last item, where the title
-    ''' and description collected since the last row are both non-empty; the link may be empty.
-    ''' The collected values are then cleared.
+    ''' and description collected since the last marker are both non-empty; the link may be empty.
+    ''' The collected values are cleared at each marker. The values before the first marker are
+    ''' the channel's, not an item's, and make no row.
     ''' </summary>
     Private Function GetItemTable(ByVal FullPath As String) As DataTable
         'Returns table with parsed "Items" of rss
@@ -69,6 +71,7 @@ Public Class CRss
         tempstring3 = ""
 
         Dim NewRow As DataRow       'Define without datarow
+        Dim blnInItem As Boolean = False
         ' Entries come in pairs, so j walks the names and j + 1 is the value. Stopping at
         ' CountInt - 2 keeps j + 1 in range.
         For j = 0 To CountInt - 2 Step 2    'Per row, I have 2 entries: name/value.
@@ -76,16 +79,17 @@ Public Class CRss
             tempstring = ReadXMLAL.Item(j).ToString
             Select Case tempstring.ToUpper
                 Case "ITEM", "ITEMS"
-                    If Not tempstring1 = "" And Not tempstring2 = "" Then
+                    If blnInItem And Not tempstring1 = "" And Not tempstring2 = "" Then
                         NewRow.Item("Title") = tempstring1
                         NewRow.Item("Description") = tempstring2
                         NewRow.Item("Link") = tempstring3
                         ResTable.Rows.Add(NewRow)
-
-                        tempstring1 = ""
-                        tempstring2 = ""
-                        tempstring3 = ""
                     End If
+
+                    tempstring1 = ""
+                    tempstring2 = ""
+                    tempstring3 = ""
+                    blnInItem = True
                 Case "TITLE"
                     ' A later TITLE value overwrites an earlier one, so of several text or
                     ' CDATA parts only the last is kept.
@@ -97,7 +101,7 @@ Public Class CRss
             End Select
 
         Next j
-        If Not tempstring1 = "" And Not tempstring2 = "" Then ResTable.Rows.Add(tempstring1, tempstring3, tempstring2)
+        If blnInItem And Not tempstring1 = "" And Not tempstring2 = "" Then ResTable.Rows.Add(tempstring1, tempstring3, tempstring2)
 
         Return ResTable
 
@@ -181,8 +185,8 @@ Public Class CRss
             Dim dataset As New Xml.XPath.XPathDocument(FullPath)
             Dim node As Xml.XPath.XPathNavigator = dataset.CreateNavigator()
 
-            ' Get an XPathNodeIterator of all Item nodes.
-            Dim xpath As String = "Item"
+            ' Get an XPathNodeIterator of all item nodes.
+            Dim xpath As String = "rss/channel/item"
             Dim nodes As Xml.XPath.XPathNodeIterator
             nodes = node.Select(xpath)
 
@@ -212,7 +216,7 @@ Public Class CRss
         Dim Templink As String = ""
         Dim Tempdescr As String = ""
         Dim tempTitlestring As String = "Title"
-        Dim templinkstring As String = "Link "
+        Dim templinkstring As String = "Link"
         Dim tempdescrstring As String = "Description"
 
         ' False leaves the item node itself out of the descendants.
@@ -233,7 +237,7 @@ Public Class CRss
 
 
         'Delete wrong entries since feed is webserver which loses its brain from time to time!
-        If templinkstring.Length > 10 And tempTitlestring.Length > 10 Then
+        If Templink.Length > 10 And Temptitle.Length > 10 Then
             Dim NewRow As DataRow = _ValueDT.NewRow()
             NewRow.Item(tempTitlestring) = Temptitle
             NewRow.Item(templinkstring) = Templink
