@@ -96,6 +96,11 @@ Public Class MediaLibraryTests
         Assert.Equal("Page 3", view.txtPagin.Text)
         view.ToolStripButton7.PerformClick()
         Assert.Equal("Page 1", view.txtPagin.Text)
+        ' A saved catalogue without its table reloads as an empty one.
+        File.WriteAllText(CMyApp.g_DralatixFolderInPersonal & "\AllFiles.xml", "<NewDataSet />")
+        Assert.Equal(0, TestProgram.AnswerDialogs(Sub() view.RefreshSub(True)))
+        Assert.Equal("of {1}", view.lblPaging.Text)
+        Assert.Equal(0, view.dgvAll.Rows.Count)
     End Sub
 
     <Fact>

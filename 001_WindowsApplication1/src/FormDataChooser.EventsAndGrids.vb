@@ -430,8 +430,8 @@ Partial Public Class FormDataChooser
         Try
 
             ' On reload the catalogue is read from the "FileList" table of the XML file. A missing
-            ' file, or any failure while reading, falls back to an empty table with the standard
-            ' columns.
+            ' file, a file without that table, or any failure while reading, falls back to an
+            ' empty table with the standard columns.
             If Reload = True Then
                 Try
                     m_dtAll.Rows.Clear()
@@ -439,6 +439,7 @@ Partial Public Class FormDataChooser
                         Dim ds As New DataSet
                         ds.ReadXml(m_strPathXmlAll)
                         m_dtAll = ds.Tables("FileList")
+                        If m_dtAll Is Nothing Then m_dtAll = GetEmptyDT()
                     Else
                         m_dtAll = GetEmptyDT()
                     End If
