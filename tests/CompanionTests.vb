@@ -74,6 +74,11 @@ Public Class CompanionTests
         Assert.Empty(favorites.lbxFavorites.Items)
         view.FavoritesToolStripMenuItem.PerformClick()
         Assert.False(favorites.Visible)
+        ' Opened by a double click on the picture, which stops the avatar's clock, and closed by the menu, the clock goes on.
+        TestProgram.Raise(view, "picMain_DoubleClick", EventArgs.Empty)
+        Assert.True(favorites.Visible)
+        view.FavoritesToolStripMenuItem.PerformClick()
+        Assert.True(view.tmrMainClock.Enabled)
     End Sub
 
     <Fact>
@@ -161,6 +166,10 @@ Public Class CompanionTests
         Dim ghostBounds As Rectangle = ghost.Bounds
         view.Location = New Point(view.Left + 40, view.Top + 30)
         Assert.Equal(ghostBounds, ghost.Bounds)
+        ' The avatar hidden and brought back by the tray keeps its picture behind it.
+        view.Hide()
+        TestProgram.Raise(view, "myNotifyIcon_MouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+        Assert.True(ghost.Visible)
         view.PicToBackgroundToolStripMenuItem.PerformClick()
         Assert.False(ghost.Visible)
     End Sub
@@ -168,6 +177,8 @@ Public Class CompanionTests
     <Fact>
     Public Sub HideGoesToTheTrayAndTheTrayBringsItBack()
         Dim view As FormPicView = Avatar()
+        ' Also with favorites opened by a double click on the picture, which stops the avatar's clock.
+        TestProgram.Raise(view, "picMain_DoubleClick", EventArgs.Empty)
         view.HideToolStripMenuItem.PerformClick()
         TestProgram.WaitFor(Function() Not view.Visible)
         Assert.True(view.myNotifyIcon.Visible)
@@ -193,6 +204,24 @@ Public Class CompanionTests
         File.WriteAllText(notAPicture, "no picture")
         ChoosePicture(properties, "Standard", notAPicture)
         Assert.Equal(Path.Combine(TestProgram.DataFolder, "kept.png"), CMyApp.g_insPicControl.StandardPic)
+    End Sub
+
+    <Fact>
+    Public Sub WelcomeSoundChosenFromTheListIsTheWaveBesideTheProgram()
+        ' The list offers the waves in Resources/Waves beside the program.
+        Dim waves As String = Path.Combine(New CMyApp().GetInstallationPath(), "Resources", "Waves")
+        Directory.CreateDirectory(waves)
+        File.WriteAllBytes(Path.Combine(waves, "Hello.wav"), New Byte(43) {})
+        Dim properties As FormAvatarProperties = CMyApp.g_frmGetFiles
+        properties.Show()
+        properties.LoadSoundFileCbo(properties.cboWelcome)
+        Directory.Delete(waves, True)
+        properties.cboWelcome.SelectedItem = "Hello"
+        Assert.Equal("Hello.wav", Path.GetFileName(properties.txtWelcomeSound.Text.Replace("\", "/")))
+        ' Emptied, the box has no entry selected, and the sound stays as it is.
+        properties.cboWelcome.Text = Nothing
+        Assert.Equal(-1, properties.cboWelcome.SelectedIndex)
+        Assert.Equal("Hello.wav", Path.GetFileName(properties.txtWelcomeSound.Text.Replace("\", "/")))
     End Sub
 
 End Class

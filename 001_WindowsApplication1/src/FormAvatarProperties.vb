@@ -990,8 +990,8 @@ Public Class FormAvatarProperties
             Catch ex As Exception
 
             End Try
-        Else
-
+        ElseIf Cbo.SelectedIndex > 0 Then
+            ' A text that is no item, such as a profile's own sound, leaves no selection (-1).
             Dim strResourcePath As String = My.Application.Info.DirectoryPath + "\\Resources\Waves"
             ' Other entries must be names without extension. For the item "Hello" this gives
             ' DirectoryPath + "\\Resources\Waves\Hello.wav".

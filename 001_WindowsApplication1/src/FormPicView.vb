@@ -272,11 +272,10 @@ Public Class FormPicView
 
         Try
             If m_blnSetColor = True Then
-                ' This is the cursor position relative to the form's Location, not to picMain. A
-                ' point outside the bitmap, or a missing image, throws, and the catch below
-                ' ignores it.
-                x = Cursor.Position.X - Location.X
-                y = Cursor.Position.Y - Location.Y
+                ' The cursor position in picMain's client area. A point outside the bitmap, or a
+                ' missing image, throws, and the catch below ignores it.
+                x = picMain.PointToClient(Cursor.Position).X
+                y = picMain.PointToClient(Cursor.Position).Y
                 theColor = CType(picMain.Image, Bitmap).GetPixel(x, y)
 
                 If theColor.Name = "ff00" Then
@@ -479,6 +478,8 @@ Public Class FormPicView
         'favorites
         m_frmFavorites.Hide()
         m_blnFavorites = False
+        ' The bye-bye countdown runs in the main clock, which open favorites may have stopped.
+        Me.tmrMainClock.Enabled = True
 
         'smaller
         m_blnByeBye = True
@@ -498,6 +499,8 @@ Public Class FormPicView
             m_frmFavorites.MyParentPicView(Me)
             m_frmFavorites.Hide()
             m_blnFavorites = False
+            ' Favorites opened by a double click stopped the main clock.
+            Me.tmrMainClock.Enabled = True
             g_insPicControl.ShowPic(CPicControl.ePicType.Standard, CPicControl.eFlip.None)
         Else
             Me.ShowFavorites()
@@ -1035,7 +1038,8 @@ Public Class FormPicView
         'read last data
         Dim strActionMode As String
         strActionMode = myReg2.GetKeyValue("Software", strSubKey, "GhostScreen", CRegistry.eRegFolder.CurrentUser)
-        If strActionMode = "-1" Then
+        ' ShowReflex toggles, so a background already showing is left as it is.
+        If strActionMode = "-1" And m_frmReflex.Visible = False Then
             Me.ShowReflex()
         End If
     End Sub
