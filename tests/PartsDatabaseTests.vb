@@ -79,7 +79,8 @@ Public Class PartsDatabaseTests
         Assert.True(connect.IsDisposed)
         Assert.Equal("SYNORIX_MRPLINK_10_Std", CDbCom.g_Database)
         Assert.NotEmpty(CMyApp.g_frmMain.AllColumns)
-        ' Remembered, the log-on makes the /AutoConnect command line, which connects to the same database.
+        ' Remembered, the password is not kept in clear text, and the log-on makes the /AutoConnect command line, which connects to the same database.
+        Assert.NotEqual("secret", New CRegistry().GetKeyValue("Software", "CAD Systeme Nordanix\MRPLINK\10.0\Connection", "Login Pass", CRegistry.eRegFolder.CurrentUser))
         CDbCom.g_ConnectionString = ""
         Assert.True(New CMyApp().AnalyseCMDLine(New CMyApp().BuildAutoconnectString()))
         Assert.Equal(constr, CDbCom.g_ConnectionString)
@@ -332,6 +333,10 @@ Public Class PartsDatabaseTests
                          CDbCom.g_ConnectionString = m_server.ConnectionString("SYNORIX_MRPLINK_10_Locks", user)
                      End Sub
         Assert.Equal("True", click("Button1"))
+        ' The shared lock table names its owner without the password of the connection.
+        Dim owner As String = New CDbCom_L1().SelectWhere(5, "System.Data.SqlClient", CDbCom.g_ConnectionString, New ArrayList From {"MyLockTable"}, New ArrayList From {"MyLockTable", "LockID"}).Rows(0)(0).ToString
+        Assert.Contains("User ID=sa", owner)
+        Assert.DoesNotContain("secret", owner)
         ' Another user sees it locked, by the first one, and can't take it.
         asUser("bob")
         Assert.Equal("True", click("Button2"))
@@ -342,6 +347,7 @@ Public Class PartsDatabaseTests
         Assert.Equal("True", click("Button4"))
         asUser("bob")
         Assert.Equal("False", click("Button2"))
+        Assert.Equal("True", click("Button1"))
     End Sub
 
 
@@ -527,12 +533,14 @@ Public Class PartsDatabaseTests
         forms.FormGetLibraryDisplayName.TextBox1.Text = folder
         forms.FormGetLibraryDisplayName.cmdGetLibraryDisplayName.PerformClick()
         Assert.Equal(IO.Path.GetFileName(folder), forms.FormGetLibraryDisplayName.TextBox1.Text)
-        ' The symbol's picture shows; closing, the window always says it could not delete it.
+        ' The symbol's picture shows; closing, the window deletes it from the temporary folder without a word.
         forms.FormCadstarApp_ws.cmdGetImageForSymbol.PerformClick()
         forms.FormGetImageSymbole.TextBox1.Text = "RES"
         forms.FormGetImageSymbole.cmdGetImageSymbole_SCM.PerformClick()
         Assert.NotNull(forms.FormGetImageSymbole.PictureBox1.Image)
-        Assert.Equal(1, TestProgram.AnswerDialogs(Sub() forms.FormGetImageSymbole.Close()))
+        Assert.True(IO.File.Exists(CMyApp.g_strPicPathSCM))
+        Assert.Equal(0, TestProgram.AnswerDialogs(Sub() forms.FormGetImageSymbole.Close()))
+        Assert.False(IO.File.Exists(CMyApp.g_strPicPathSCM))
         ' The library editor opens on a library folder, and says so where there is none.
         Dim editor As New FormLibEditor
         editor.Show()

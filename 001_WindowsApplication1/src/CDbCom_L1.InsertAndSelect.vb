@@ -290,7 +290,7 @@ Partial Friend Class CDbCom_L1
         Dim strTableAlias As String
         Dim strTableReal As String
         Dim c As DataColumn
-        ' Any failure is swallowed. If it happens before the select returns, Nothing is returned.
+        ' Any failure is shown. If it happens before the select returns, Nothing is returned.
         ' Otherwise the table is returned with whatever columns were renamed so far.
         Try
             aryTablesReal = m_instanzStr.ConvertArraylistAliasToReal(ProviderNr, ProviderSystemname, constr, Tables, 1)
@@ -342,6 +342,7 @@ Partial Friend Class CDbCom_L1
                 End If
             Next i
         Catch ex As Exception
+            MessageBox.Show(ex.Message, g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
         Return DT
     End Function

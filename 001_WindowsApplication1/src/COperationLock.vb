@@ -172,11 +172,21 @@ Public Class COperationLock
 
                     ParameterInfoArray.Clear()
                     ' The WHERE list is read in groups of four: table, column, operator, quoted
-                    ' literal.
+                    ' literal, joined by AND or OR. The row is taken only while it is still free,
+                    ' expired or this caller's own, so of two callers that both found it free
+                    ' only the first one's update finds the row and counts.
                     ParameterInfoArray.Add(m_strLockTable)
                     ParameterInfoArray.Add(m_strColLockName)
                     ParameterInfoArray.Add("=")
                     ParameterInfoArray.Add("'" & Replace(strLockName, "'", "''") & "'")
+                    ParameterInfoArray.AddRange(New String() {"AND", m_strLockTable, m_strColLock, "=", "'FALSE'", "OR"})
+                    ' AND binds before OR, so each alternative repeats the lock name's group and
+                    ' its AND, the first five entries.
+                    ParameterInfoArray.AddRange(ParameterInfoArray.GetRange(0, 5))
+                    ' Too old as IsTimeTooOld counts it: TooOldInMinutes minute boundaries crossed.
+                    ParameterInfoArray.AddRange(New String() {m_strLockTable, m_strColTimeStamp, "<", "'" & Format(DateAdd(DateInterval.Minute, 1 - TooOldInMinutes, CDate(strTimeStamp)), "yyyy-MM-dd\THH:mm:00") & "'", "OR"})
+                    ParameterInfoArray.AddRange(ParameterInfoArray.GetRange(0, 5))
+                    ParameterInfoArray.AddRange(New String() {m_strLockTable, m_strColLockID, "=", "'" & Replace(strMyNewLockID, "'", "''") & "'"})
                     dblFuncRet = datKomm.UpdateWhere(ProviderNr, ProviderSystemname, constr, whereInfoArray, table2create, ParameterInfoArray)
 
                 ElseIf strCurrLockID IsNot Nothing Then
@@ -413,15 +423,16 @@ Public Class COperationLock
     End Function
 
     ''' <summary>
-    ''' The lock owner is the computer name plus "_" plus the connection string. The same machine
-    ''' connected to another database therefore gets a different ID.
+    ''' The lock owner is the computer name plus "_" plus the connection string without its
+    ''' password, which the shared lock table must not show. The same machine connected to
+    ''' another database therefore gets a different ID.
     ''' </summary>
     Private Function BuildLockID(ByVal constr As String) As String
         Dim myRetWert As String
 
         Try
 
-            myRetWert = My.Computer.Name & "_" & constr
+            myRetWert = My.Computer.Name & "_" & System.Text.RegularExpressions.Regex.Replace(constr, "(?i)\b(Password|Pwd)\s*=[^;]*;?", "")
 
         Catch myException As Exception
             MessageBox.Show("Error in BuildLockID.", CMyApp.g_MyApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Error)

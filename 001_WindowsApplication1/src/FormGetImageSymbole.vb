@@ -31,7 +31,15 @@ Public Class FormGetImageSymbole
 
     Private Sub FormGetImageSymbole_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim lLib As CCSvb_Miscellaneous = New CCSvb_Miscellaneous
-        Dim strRetour As String
+        Dim strRetour As String = "1"
+        ' The symbol pictures fetched into the temporary folder go with the window.
+        For Each strFile As String In New String() {CMyApp.g_strPicPathSCM, CMyApp.g_strPicPathPCB, CMyApp.g_strPicPathDOC}
+            Try
+                If System.IO.File.Exists(strFile) Then System.IO.File.Delete(strFile)
+            Catch ex As Exception
+                strRetour = "0"
+            End Try
+        Next
         If strRetour <> "1" Then
             MessageBox.Show("ImageSymbole can not Delete")
         End If
