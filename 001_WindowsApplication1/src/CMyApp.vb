@@ -645,7 +645,7 @@ EndAnalyseCmdLine:
             strDBSystem = insReg.GetKeyValue(m_strSoftware, m_strCADSystemeNordanix + "\" + m_strMRPLINK + "\" + m_strVersionNr + "\" + m_strConnection, m_strKeyDBSystem, CRegistry.eRegFolder.CurrentUser)
             strServer = insReg.GetKeyValue(m_strSoftware, m_strCADSystemeNordanix + "\" + m_strMRPLINK + "\" + m_strVersionNr + "\" + m_strConnection, m_strKeyServer, CRegistry.eRegFolder.CurrentUser)
             strLoginName = insReg.GetKeyValue(m_strSoftware, m_strCADSystemeNordanix + "\" + m_strMRPLINK + "\" + m_strVersionNr + "\" + m_strConnection, m_strKeyLoginName, CRegistry.eRegFolder.CurrentUser)
-            strLoginPass = insReg.GetKeyValue(m_strSoftware, m_strCADSystemeNordanix + "\" + m_strMRPLINK + "\" + m_strVersionNr + "\" + m_strConnection, m_strKeyLoginPass, CRegistry.eRegFolder.CurrentUser)
+            strLoginPass = insReg.UnprotectValue(insReg.GetKeyValue(m_strSoftware, m_strCADSystemeNordanix + "\" + m_strMRPLINK + "\" + m_strVersionNr + "\" + m_strConnection, m_strKeyLoginPass, CRegistry.eRegFolder.CurrentUser))
             strDatabase = insReg.GetKeyValue(m_strSoftware, m_strCADSystemeNordanix + "\" + m_strMRPLINK + "\" + m_strVersionNr + "\" + m_strConnection, m_strKeyDatabase, CRegistry.eRegFolder.CurrentUser)
         Catch ex As Exception
         End Try

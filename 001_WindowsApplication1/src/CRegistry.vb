@@ -176,6 +176,26 @@ Public Class CRegistry
     End Function
 
     ''' <summary>
+    ''' A secret, such as a remembered password, protected for the current user, so the value
+    ''' written to the registry is not the secret in clear text.
+    ''' </summary>
+    Public Function ProtectValue(ByVal Value As String) As String
+        Return Convert.ToBase64String(System.Security.Cryptography.ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(Value), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser))
+    End Function
+
+    ''' <summary>
+    ''' The secret in a value that ProtectValue wrote. Any other value, such as none or one stored
+    ''' in clear text, gives "", so the password is asked for again.
+    ''' </summary>
+    Public Function UnprotectValue(ByVal Value As String) As String
+        Try
+            Return System.Text.Encoding.UTF8.GetString(System.Security.Cryptography.ProtectedData.Unprotect(Convert.FromBase64String(Value), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser))
+        Catch ex As Exception
+            Return ""
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Writes DefaultValue only when MyKey is absent, so an existing setting survives.
     ''' </summary>
     Public Sub AddNewKey(ByVal OpenKey As String, ByVal KeyPath As String, ByVal MyKey As String, ByVal DefaultValue As String, Optional ByVal MainFolder As CRegistry.eRegFolder = eRegFolder.LocalMachine)

@@ -240,7 +240,7 @@ Public Class FormConnect_to_Server
         txtLoginName.Text = strLoginName
 
         strPW = objSearch_Installation.GetKeyValue(m_strSoftware, m_strCADSystemeNordanix & "\" & m_strMRPLINK & "\" & m_strVersionNr & "\" & m_strConnection, m_strKeyLoginPass, CRegistry.eRegFolder.CurrentUser)
-        txtPassword.Text = strPW
+        txtPassword.Text = objSearch_Installation.UnprotectValue(strPW)
         strServer = objSearch_Installation.GetKeyValue(m_strSoftware, m_strCADSystemeNordanix & "\" & m_strMRPLINK & "\" & m_strVersionNr & "\" & m_strConnection, m_strKeyServer, CRegistry.eRegFolder.CurrentUser)
         strTextToSearch = strServer
 
@@ -360,7 +360,7 @@ Public Class FormConnect_to_Server
                 objRegistry.SetKeyValue(m_strSoftware, m_strCADSystemeNordanix & "\" & m_strMRPLINK & "\" & m_strVersionNr & "\" & m_strForms & "\" & m_strConnectToServer, m_strRememberMe, "-1", CRegistry.eRegFolder.CurrentUser)
                 strTempPar = txtLoginName.Text.ToString
                 objRegistry.SetKeyValue(m_strSoftware, m_strCADSystemeNordanix & "\" & m_strMRPLINK & "\" & m_strVersionNr & "\" & m_strConnection, m_strKeyLoginName, strTempPar, CRegistry.eRegFolder.CurrentUser)
-                strTempPar = Me.txtPassword.Text.ToString
+                strTempPar = objRegistry.ProtectValue(Me.txtPassword.Text.ToString)
                 objRegistry.SetKeyValue(m_strSoftware, m_strCADSystemeNordanix & "\" & m_strMRPLINK & "\" & m_strVersionNr & "\" & m_strConnection, m_strKeyLoginPass, strTempPar, CRegistry.eRegFolder.CurrentUser)
             Else
                 Dim strTmp As String = ""
@@ -718,7 +718,7 @@ Public Class FormConnect_to_Server
             If AutoConnect = False Then
                 Dim strTempPar As String = txtLoginName.Text.ToString
                 objRegistry.SetKeyValue(m_strSoftware, m_strCADSystemeNordanix & "\" & m_strMRPLINK & "\" & m_strVersionNr & "\" & m_strConnection, m_strKeyLoginName, strTempPar, CRegistry.eRegFolder.CurrentUser)
-                strTempPar = txtPassword.Text.ToString
+                strTempPar = objRegistry.ProtectValue(txtPassword.Text.ToString)
                 objRegistry.SetKeyValue(m_strSoftware, m_strCADSystemeNordanix & "\" & m_strMRPLINK & "\" & m_strVersionNr & "\" & m_strConnection, m_strKeyLoginPass, strTempPar, CRegistry.eRegFolder.CurrentUser)
             End If
         Else
@@ -895,7 +895,7 @@ Public Class FormConnect_to_Server
         Dim strServer As String = cboServerName.SelectedItem.ToString
         Dim strDatabase As String = cboDatabase.SelectedItem.ToString
         Dim strLoginName As String = txtLoginName.Text.ToString
-        Dim strLoginPW As String = txtPassword.Text.ToString
+        Dim strLoginPW As String = objRegistry.ProtectValue(txtPassword.Text.ToString)
         Dim strTempPar As String = ""
         Dim strDBSystem As String
 
