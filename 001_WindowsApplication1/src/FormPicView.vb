@@ -274,8 +274,9 @@ Public Class FormPicView
             If m_blnSetColor = True Then
                 ' The cursor position in picMain's client area. A point outside the bitmap, or a
                 ' missing image, throws, and the catch below ignores it.
-                x = picMain.PointToClient(Cursor.Position).X
-                y = picMain.PointToClient(Cursor.Position).Y
+                Dim ptPick As Point = picMain.PointToClient(Cursor.Position)
+                x = ptPick.X
+                y = ptPick.Y
                 theColor = CType(picMain.Image, Bitmap).GetPixel(x, y)
 
                 If theColor.Name = "ff00" Then
