@@ -84,6 +84,8 @@ Public Class CompanionTests
     <Fact>
     Public Sub AlarmIsKeptListedRingsWhenItsTimeComesAndIsEditedAndDeletedInTheOverview()
         Dim view As FormPicView = Avatar()
+        ' An alarm saved once its minute has passed today rings tomorrow, so the minute must not turn before the save.
+        TestProgram.WaitFor(Function() DateTime.Now.Second < 50, 15)
         Dim ring As DateTime = DateTime.Now.AddMinutes(1)
         view.AlarmControlToolStripMenuItem.PerformClick()
         Dim overview As FormTimeOverview = Application.OpenForms.OfType(Of FormTimeOverview).Last
